@@ -1,0 +1,23 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace AppHost
+Partial Friend Class SingleInstanceApp
+    Inherits Global.Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
+
+    <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+    Public Sub New()
+        MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+        Me.IsSingleInstance = True
+        Me.EnableVisualStyles = True
+        Me.SaveMySettingsOnExit = True
+        Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+    Protected Overrides Sub OnCreateMainForm()
+        Me.MainForm = Global.ImageEditor.MainForm
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,31 @@
+Namespace ImageEditor
+Public Class EighthForm
+
+    Private Sub Dialog_loc_Load(sender As Object, e As EventArgs) Handles Me.Load
+
+        Call aOSinfo()
+
+    End Sub
+
+
+    Private Sub aOSinfo()
+        Dim sysInfo As String
+        Dim mid As String = GetWindowsProductId()
+        Dim mbit As String
+        Dim ops As System.OperatingSystem = System.Environment.OSVersion
+
+        Dim olen As String = ops.Version.Major.ToString() + "." + ops.Version.Minor.ToString()
+        If System.Environment.Is64BitOperatingSystem Then
+            mbit = "64bit"
+        Else
+            mbit = "32bit"
+        End If
+        sysInfo = "OS : " & olen & "   " & mbit & "     16°-17° &   ID =" & mid
+
+        TextBox_System.Text = sysInfo
+
+    End Sub
+
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace ImageEditor
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

@@ -1,0 +1,212 @@
+Imports System.Drawing.Imaging
+Imports System.Drawing.Drawing2D
+Namespace ImageEditor
+Partial Public Class MainForm
+    Inherits Form
+
+    ''' <summary>
+    ''' Sizes the target to the image's own pixel size. Image.FromFile keeps the file open until the
+    ''' image is disposed.
+    ''' </summary>
+    Public Sub ApplyImageFromFile(ByRef target As Object, ByVal imagePath As String)
+        Dim img As Image = Image.FromFile(imagePath)
+        target.BackgroundImage = img
+        target.Width = img.Width
+        target.Height = img.Height
+    End Sub
+    ''' <summary>
+    ''' sender must expose Tag and Image, both read late-bound. The previous frame tag is still used
+    ''' until the assignment near the end, so that assignment must stay last.
+    ''' </summary>
+    Public Sub ApplyLayoutPreset(sender As Object)
+        '編集タグの処理
+        Dim tag As String
+        tag = sender.tag
+        ' Choosing the layout already active keeps all edits.
+        If AppState.CurrentFrameTag = tag Then
+            '同じ枠タグであれば何もしない
+            Exit Sub
+        End If
+
+        ' Asks only when a layout is already chosen and the warning setting is on. Button2 makes
+        ' "No" the default, so pressing Enter keeps the edits.
+        If AppState.CurrentFrameTag <> "" And AppHost.SettingsModule.Settings.FramechangeWarning Then
+            Dim result As DialogResult = MessageBox.Show("現在、編集している画面はリセットされますが、いいですか？",
+                                                         "注意",
+                                                         MessageBoxButtons.YesNo,
+                                                         MessageBoxIcon.Exclamation,
+                                                         MessageBoxDefaultButton.Button2)
+
+            '何がクリックされたか調べる
+            If result = DialogResult.No Then
+                '「いいえ」が選択された時
+                Exit Sub
+            End If
+        End If
+        ' Runs before CurrentFrameTag changes, so it still sees the old tag.
+        ClearSelection(AppState.CurrentFrameTag, tag)
+
+        Dim rb As Button
+        ' The plain image restores the old button; the "s" suffix marks the selected one.
+        rb = ScreenLayout.GetButtonByCode(AppState.CurrentFrameTag)
+        '前の選択があればはずす
+        rb.Image = Image.FromFile(AppState.ImageFolder + "\img" + rb.Tag + ".jpg")
+
+        '今回の選択を行う
+        sender.image = Image.FromFile(AppState.ImageFolder + "\img" + sender.tag + "s.jpg")
+
+        TrackBar_brightness.Value = 5
+        TrackBar_contrast.Value = 5
+
+        If Not IsNothing(PictureBox1.Image) Then
+            PictureBox1.Image.Dispose()
+            Box1Layout.Canvas.Dispose()
+        End If
+
+        If Not IsNothing(PictureBox2.Image) Then
+            PictureBox2.Image.Dispose()
+            Box2Layout.Canvas.Dispose()
+        End If
+        If Not IsNothing(PictureBox3.Image) Then
+            PictureBox3.Image.Dispose()
+            Box3Layout.Canvas.Dispose()
+        End If
+        If Not IsNothing(PictureBox4.Image) Then
+            PictureBox4.Image.Dispose()
+            Box4Layout.Canvas.Dispose()
+        End If
+
+        ClearSlotFlags(Box1Layout)
+        ClearSlotFlags(Box2Layout)
+        ClearSlotFlags(Box3Layout)
+        ClearSlotFlags(Box4Layout)
+
+        Box1Layout.IsLoaded = False
+
+        Box2Layout.IsLoaded = False
+
+        Box3Layout.IsLoaded = False
+        Box4Layout.IsLoaded = False
+
+        ' Each array is one slot as {x, y, width, height} from the origin: l for PictureBox1, t
+        ' for 2, w for 3, h for 4. An array a case leaves alone stays all zero, so that slot has
+        ' no size.
+        Dim l(3) As Integer
+        Dim t(3) As Integer
+        Dim w(3) As Integer
+        Dim h(3) As Integer
+
+        ' The last 30 pixels of the 600 square hold the corner, right and bottom grips.
+        ArrowRegion = New HitRegion(0, 0, 600, 600, 1, "Arrow")
+        CornerGrip = New HitRegion(570, 570, 30, 30, 2, "SizeNWSE")
+        EastZone = New HitRegion(570, 0, 30, 570, 3, "SizeWE")
+        BottomEdgeRegion = New HitRegion(0, 570, 570, 30, 4, "SizeNS")
+
+        ' The outer size returns to 600 by 600, matching the grips above.
+        OuterHeight = 600
+        OuterWidth = 600
+        TextBox_OUterHeight.Text = OuterHeight
+        TextBox_OuterWidth.Text = OuterWidth
+
+        ' Every layout fills the 600 by 600 area. For example, "06" gives PictureBox1 350x350 at
+        ' 0,0 and PictureBox2 250x250 at 350,0. In "01" only PictureBox1 gets a size.
+        Select Case tag
+            Case "01"
+                l = {0, 0, 600, 600}
+                t = {0, 0, 0, 0}
+                w = {0, 0, 0, 0}
+                h = {0, 0, 0, 0}
+            Case "02"
+                l = {0, 0, 300, 600}
+                t = {300, 0, 300, 600}
+                w = {0, 0, 0, 0}
+                h = {0, 0, 0, 0}
+                ' Divider grips are 20 pixels wide and centred on the seam: 290 to 310 for a seam
+                ' at 300.
+                AppState.Frame2Divider = New HitRegion(290, 0, 20, 600, 5, "SizeWE")
+            Case "03"
+                l = {0, 0, 600, 300}
+                t = {0, 300, 600, 300}
+                w = {0, 0, 0, 0}
+                h = {0, 0, 0, 0}
+                AppState.Frame3Divider = New HitRegion(0, 290, 600, 20, 6, "SizeNS")
+            ' PictureBox4 stays zero-sized in "04" and "05".
+            Case "04"
+                l = {0, 0, 600, 300}
+                t = {0, 300, 300, 300}
+                w = {300, 300, 300, 300}
+                AppState.Frame4HDivider = New HitRegion(0, 290, 600, 20, 7, "SizeNS")
+                AppState.Frame4VDivider = New HitRegion(290, 300, 20, 600, 8, "SizeWE")
+            Case "05"
+                l = {0, 0, 300, 300}
+                t = {300, 0, 300, 300}
+                w = {0, 300, 600, 300}
+                AppState.Frame5HDivider = New HitRegion(0, 290, 600, 20, 9, "SizeNS")
+                AppState.Frame5VDivider = New HitRegion(290, 0, 20, 300, 10, "SizeWE")
+            Case "06"
+                l = {0, 0, 350, 350}
+                t = {350, 0, 250, 250}
+                w = {0, 350, 250, 250}
+                h = {250, 250, 350, 350}
+                AppState.Frame6Corner = New HitRegion(330, 330, 20, 20, 11, "SizeNWSE")
+                AppState.Frame6VDivider = New HitRegion(240, 350, 20, 250, 13, "SizeWE")
+                AppState.Frame6HDivider = New HitRegion(350, 240, 250, 20, 12, "SizeNS")
+            Case "07"
+                t = {250, 0, 350, 350}
+                w = {0, 250, 350, 350}
+                h = {350, 350, 250, 250}
+                l = {0, 0, 250, 250}
+                AppState.Frame7Corner = New HitRegion(250, 330, 20, 20, 14, "SizeNESW") 'こっちは逆斜めに
+                AppState.Frame7HDivider = New HitRegion(0, 240, 250, 20, 15, "SizeNS")
+                AppState.Frame7VDivider = New HitRegion(340, 350, 20, 250, 16, "SizeWE")
+            Case "08"
+                l = {0, 0, 350, 300}
+                t = {350, 0, 250, 300}
+                w = {0, 300, 250, 300}
+                h = {250, 300, 350, 300}
+                AppState.Frame8VDivider1 = New HitRegion(340, 0, 20, 300, 17, "SizeWE")
+                AppState.Frame8VDivider2 = New HitRegion(240, 300, 20, 300, 18, "SizeWE")
+                AppState.Frame8HDivider = New HitRegion(0, 290, 600, 20, 19, "SizeNS")
+            Case "09"
+                l = {0, 0, 300, 250}
+                t = {300, 0, 300, 350}
+                w = {0, 250, 300, 350}
+                h = {300, 350, 300, 250}
+                AppState.Frame9VDivider = New HitRegion(290, 0, 20, 600, 20, "SizeWE")
+                AppState.Frame9HDivider1 = New HitRegion(0, 240, 300, 20, 21, "SizeNS")
+                AppState.Frame9HDivider2 = New HitRegion(300, 340, 300, 20, 22, "SizeNS")
+        End Select
+        PictureBox1.Location = New Point(AppState.OriginX + l(0), AppState.OriginY + l(1))
+        PictureBox1.Width = l(2)
+        PictureBox1.Height = l(3)
+        PictureBox1.BorderStyle = BorderStyle.FixedSingle
+        PictureBox2.Location = New Point(AppState.OriginX + t(0), AppState.OriginY + t(1))
+        PictureBox2.Width = t(2)
+        PictureBox2.Height = t(3)
+        PictureBox3.Location = New Point(AppState.OriginX + w(0), AppState.OriginY + w(1))
+        PictureBox3.Width = w(2)
+        PictureBox3.Height = w(3)
+        PictureBox4.Location = New Point(AppState.OriginX + h(0), AppState.OriginY + h(1))
+        PictureBox4.Width = h(2)
+        PictureBox4.Height = h(3)
+        ' Set only after the old tag has served ClearSelection and the button reset.
+        AppState.CurrentFrameTag = tag
+        If Box1Layout.HasCanvas Then
+            Box1Layout.Canvas.Dispose()
+            Box1Layout.HasCanvas = False
+        End If
+        If Box2Layout.HasCanvas Then
+            Box2Layout.Canvas.Dispose()
+            Box2Layout.HasCanvas = False
+        End If
+        If Box3Layout.HasCanvas Then
+            Box3Layout.Canvas.Dispose()
+            Box3Layout.HasCanvas = False
+        End If
+        If Box4Layout.HasCanvas Then
+            Box4Layout.Canvas.Dispose()
+            Box4Layout.HasCanvas = False
+        End If
+    End Sub
+End Class
+End Namespace
