@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 
-Namespace AppHost
+Namespace My
     
     <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "10.0.0.0"),  _
      Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
@@ -18,7 +18,7 @@ Namespace AppHost
 
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
     Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
-        If MyServices.Application.SaveMySettingsOnExit Then
+        If My.Application.SaveMySettingsOnExit Then
             SettingsModule.Settings.Save()
         End If
     End Sub
@@ -30,7 +30,7 @@ Namespace AppHost
                If Not addedHandler Then
                     SyncLock addedHandlerLockObject
                         If Not addedHandler Then
-                            AddHandler MyServices.Application.Shutdown, AddressOf AutoSaveSettings
+                            AddHandler My.Application.Shutdown, AddressOf AutoSaveSettings
                             addedHandler = True
                         End If
                     End SyncLock
@@ -857,7 +857,7 @@ Namespace AppHost
     End Class
 End Namespace
 
-Namespace AppHost
+Namespace My
     
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _

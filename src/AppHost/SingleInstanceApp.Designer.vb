@@ -2,8 +2,8 @@ Option Strict On
 Option Explicit On
 
 
-Namespace AppHost
-Partial Friend Class SingleInstanceApp
+Namespace My
+Partial Friend Class MyApplication
     Inherits Global.Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
 
     <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _

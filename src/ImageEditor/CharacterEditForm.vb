@@ -47,9 +47,9 @@ Public Class CharacterEditForm
     '===============================================================================
     Private Sub LoadForm2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '文字書き込み画面をメイン画面の右上に配置する
-        Me.Top = Form1.Top + 20
+        Me.Top = MainForm.Top + 20
         ' Placed relative to the main form, so the preview on the picture stays visible.
-        Me.Left = Form1.Left + 700
+        Me.Left = MainForm.Left + 700
 
         '文字書き込み画面で文字を編集する場合
         If AppState.EditFlg Then
@@ -112,7 +112,7 @@ Public Class CharacterEditForm
         AppState.chr.Fonts(AppState.ChrTextCount) = TextBox_sample.Font    '文字のフォントをテキストボックスに反映
         AppState.chr.Texts(AppState.ChrTextCount) = TextBox_sample.Text        'チェックテキストにテキストボックスの内容をコピー
         AppState.chr.Colors(AppState.ChrTextCount) = TextBox_sample.ForeColor    'テキストボックスの文字の色を設定する
-        AppState.chr.Canvas.Invalidate()       '再描画する
+        AppState.chr.ViewBox.Invalidate()       '再描画する
     End Sub
     '===============================================================================
 
@@ -141,7 +141,7 @@ Public Class CharacterEditForm
         AppState.ClosingOK = False
         If AppState.EditFlg = False Then    '新規書き込みの場合
             Dim rtn As Boolean = False
-            For i As Integer = 1 To AppState.ChrTextMax   '文字カウントの最大数まで繰り返し
+            For i As Integer = 1 To AppState.MaxItems   '文字カウントの最大数まで繰り返し
                 If AppState.chr.Drawn(i) = False Then    '文字カウントのカウントに可能な番号があった場合
                     rtn = True
                     Exit For
@@ -149,19 +149,17 @@ Public Class CharacterEditForm
             Next
             If rtn = False Then      '文字カウントのカウントに可能な番号が無かった場合
                 MessageBox.Show("文字列の個数が制限値を超えたため、表示できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Form1.line.Drawn(0) = False
-                Form1.rect.Drawn(0) = False
-                Form1.ellipse.Drawn(0) = False
-                Form1.triangle.Drawn(0) = False
-                Form1.CharWrite = False
+                AppState.chr.LineVisible(0) = False
+                AppState.chr.EllipseVisible(0) = False
+                MainForm.CharacterAShown = False
                 AppState.ReChrWrite = False
                 Exit Sub
             End If
 
 			'描画する文字の設定を行う
             AppState.chr.Drawn(0) = True                               '文字を書く
-            AppState.chr.PosX(0) = Form1.pn_X                      '終点X座標を指定する
-            AppState.chr.PosY(0) = Form1.pn_Y                      '終点Y座標を指定する
+            AppState.chr.TextX(0) = MainForm.SavedPointX                      '終点X座標を指定する
+            AppState.chr.TextY(0) = MainForm.SavedPointY                      '終点Y座標を指定する
             AppState.chr.Fonts(0) = TextBox_sample.Font            '文字のフォントをテキストボックスに反映
             AppState.chr.Texts(0) = TextBox_sample.Text        '文字をテキストボックスから取得
             AppState.chr.Colors(0) = TextBox_sample.ForeColor
@@ -171,7 +169,7 @@ Public Class CharacterEditForm
             AppState.chr.Colors(AppState.ChrTextCount) = TextBox_sample.ForeColor
         End If
 
-        AppState.chr.Canvas.Invalidate()   '再描画する
+        AppState.chr.ViewBox.Invalidate()   '再描画する
     End Sub
     '===============================================================================
 
@@ -199,13 +197,13 @@ Public Class CharacterEditForm
             ' Takes the first free slot from 1 up. Slot 0 is never used for storage because it is
             ' the preview slot.
             Dim rtn As Boolean = False
-            For i As Integer = 1 To AppState.ChrTextMax   '文字カウントの最大数まで繰り返し
+            For i As Integer = 1 To AppState.MaxItems   '文字カウントの最大数まで繰り返し
                 If AppState.chr.Drawn(i) = False Then    '文字カウントのカウントに可能な番号があった場合
                     '新規の文字を空いている番号に移す
                     AppState.chr.Drawn(0) = False
                     AppState.chr.Drawn(i) = True
-                    AppState.chr.PosX(i) = AppState.chr.PosX(0)
-                    AppState.chr.PosY(i) = AppState.chr.PosY(0)
+                    AppState.chr.TextX(i) = AppState.chr.TextX(0)
+                    AppState.chr.TextY(i) = AppState.chr.TextY(0)
                     AppState.chr.Texts(i) = TextBox_sample.Text
                     AppState.chr.Fonts(i) = TextBox_sample.Font
                     AppState.chr.Colors(i) = TextBox_sample.ForeColor
@@ -216,13 +214,13 @@ Public Class CharacterEditForm
                     Dim sf As StringFormat = New StringFormat()
                     ' The bitmap only provides a Graphics for measuring. Its size does not limit
                     ' the result.
-                    Dim bmp As Bitmap = New Bitmap(Form1.PictureBox1.Width, Form1.PictureBox1.Height)
+                    Dim bmp As Bitmap = New Bitmap(MainForm.PictureBox1.Width, MainForm.PictureBox1.Height)
                     Dim g As Graphics = Graphics.FromImage(bmp)
                     ' A width of 1000 means text longer than 1000 pixels wraps, and the stored
                     ' height grows to match.
                     Dim stringSize As SizeF = g.MeasureString(TextBox_sample.Text, fnt, 1000, sf)
-                    AppState.chr.Widths(i) = stringSize.Width
-                    AppState.chr.Heights(i) = stringSize.Height
+                    AppState.chr.TextWidth(i) = stringSize.Width
+                    AppState.chr.TextHeight(i) = stringSize.Height
                     g.Dispose()
                     bmp.Dispose()
 
@@ -232,18 +230,16 @@ Public Class CharacterEditForm
             Next
 
             ' Cleared whether or not a free slot was found.
-            Form1.CharWrite = False
+            MainForm.CharacterAShown = False
             AppState.ReChrWrite = False
 
             ' When every slot 1 to ChrTextMax is in use, the form stays open and slot 0 keeps the
             ' preview.
             If rtn = False Then      '文字カウントのカウントに可能な番号が無かった場合
                 MessageBox.Show("文字列の個数が制限値を超えたため、表示できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Form1.line.Drawn(0) = False
-                Form1.rect.Drawn(0) = False
-                Form1.ellipse.Drawn(0) = False
-                Form1.triangle.Drawn(0) = False
-                Form1.CharWrite = False
+                AppState.chr.LineVisible(0) = False
+                AppState.chr.EllipseVisible(0) = False
+                MainForm.CharacterAShown = False
                 AppState.ReChrWrite = False
                 Exit Sub
             End If
@@ -256,11 +252,11 @@ Public Class CharacterEditForm
             Dim editFont As Font = New Font("MS UI Gothic", 30)
             editFont = TextBox_sample.Font
             Dim editFormat As StringFormat = New StringFormat()
-            Dim editBmp As Bitmap = New Bitmap(Form1.PictureBox1.Width, Form1.PictureBox1.Height)
+            Dim editBmp As Bitmap = New Bitmap(MainForm.PictureBox1.Width, MainForm.PictureBox1.Height)
             Dim editGraphics As Graphics = Graphics.FromImage(editBmp)
             Dim editSize As SizeF = editGraphics.MeasureString(TextBox_sample.Text, editFont, 1000, editFormat)
-            AppState.chr.Widths(AppState.ChrTextCount) = editSize.Width
-            AppState.chr.Heights(AppState.ChrTextCount) = editSize.Height
+            AppState.chr.TextWidth(AppState.ChrTextCount) = editSize.Width
+            AppState.chr.TextHeight(AppState.ChrTextCount) = editSize.Height
             editGraphics.Dispose()
             editBmp.Dispose()
 
@@ -268,17 +264,17 @@ Public Class CharacterEditForm
             AppState.EditFlg = False
         End If
 
-        Form1.CharWrite = False
+        MainForm.CharacterAShown = False
         ' character.bmp must exist in AppPath, otherwise Image.FromFile throws and the steps below
         ' do not run.
-        Form1.Button_A.Image = Image.FromFile(AppState.AppPath & "\character.bmp")
+        MainForm.Button_A.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
         ' Reset to 0 so that later edits write to the preview slot, not to the item just stored.
         AppState.ChrTextCount = 0
         ' Redrawn before AppState.chr is switched, so the canvas of the current object shows the
         ' change.
-        AppState.chr.Canvas.Invalidate()   '再描画する
-        ' From here on AppState.chr refers to Form1.memory_chr.
-        AppState.chr = Form1.memory_chr
+        AppState.chr.ViewBox.Invalidate()   '再描画する
+        ' From here on AppState.chr refers to MainForm.BaseSlot.
+        AppState.chr = MainForm.BaseSlot
         AppState.ClosingOK = True
         AppState.CharFormShown = False
         Me.Close()   '文字書き込み画面を閉じる
@@ -303,15 +299,15 @@ Public Class CharacterEditForm
 
         '文字情報の初期設定
         AppState.ChrTextCount = 0
-        Form1.CharWrite = False
+        MainForm.CharacterAShown = False
         AppState.ReChrWrite = False
-        Form1.Button_A.Image = Image.FromFile(AppState.AppPath & "\character.bmp")
+        MainForm.Button_A.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
 
         '文字書き込みを削除する
-        AppState.chr.Canvas.Invalidate()       '再描画する
+        AppState.chr.ViewBox.Invalidate()       '再描画する
 
         AppState.CharFormShown = False
-        AppState.chr = Form1.memory_chr
+        AppState.chr = MainForm.BaseSlot
 
         AppState.ClosingOK = True
         Me.Close()   '文字書き込み画面を閉じる
@@ -333,14 +329,14 @@ Public Class CharacterEditForm
             AppState.ChrTextCount = 0
         End If
 
-        Form1.CharWrite = False
+        MainForm.CharacterAShown = False
         AppState.ReChrWrite = False
         ' Slot 0 is cleared in both cases.
         AppState.chr.Drawn(0) = False
-        Form1.Button_A.Image = Image.FromFile(AppState.AppPath & "\character.bmp")
-        AppState.chr.Canvas.Invalidate()       '再描画する
+        MainForm.Button_A.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
+        AppState.chr.ViewBox.Invalidate()       '再描画する
 
-        AppState.chr = Form1.memory_chr
+        AppState.chr = MainForm.BaseSlot
     End Sub
     '===============================================================================
 
@@ -380,7 +376,7 @@ Public Class CharacterEditForm
         AppState.chr.Fonts(AppState.ChrTextCount) = TextBox_sample.Font    '文字のフォントをテキストボックスに反映
         AppState.chr.Texts(AppState.ChrTextCount) = TextBox_sample.Text        'チェックテキストにテキストボックスの内容をコピー
         AppState.chr.Colors(AppState.ChrTextCount) = TextBox_sample.ForeColor    'テキストボックスの文字の色を設定する
-        AppState.chr.Canvas.Invalidate()       '再描画する
+        AppState.chr.ViewBox.Invalidate()       '再描画する
     End Sub
 
     Private Sub TextChanged_LoadCharacter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_sample.TextChanged
@@ -392,18 +388,18 @@ Public Class CharacterEditForm
             AppState.chr.Texts(i) = TextBox_sample.Text        'チェックテキストにテキストボックスの内容をコピー
             AppState.chr.Colors(i) = TextBox_sample.ForeColor   'テキストボックスの文字の色を設定する
         Else
-            ' In new mode the preview is placed at Form1.pn_X and pn_Y on every change. It is
+            ' In new mode the preview is placed at MainForm.SavedPointX and pn_Y on every change. It is
             ' marked drawn even when the text is empty.
             AppState.chr.Drawn(0) = True
-            AppState.chr.PosX(0) = Form1.pn_X      '終点X座標を指定する
-            AppState.chr.PosY(0) = Form1.pn_Y      '終点Y座標を指定する
+            AppState.chr.TextX(0) = MainForm.SavedPointX      '終点X座標を指定する
+            AppState.chr.TextY(0) = MainForm.SavedPointY      '終点Y座標を指定する
             AppState.chr.Fonts(0) = TextBox_sample.Font    '文字のフォントをテキストボックスに反映
             AppState.chr.Texts(0) = TextBox_sample.Text        'チェックテキストにテキストボックスの内容をコピー
             AppState.chr.Colors(0) = TextBox_sample.ForeColor   'テキストボックスの文字の色を設定する
         End If
 
         ' Redrawn on every keystroke so the picture follows the text box.
-        AppState.chr.Canvas.Invalidate()       '再描画する
+        AppState.chr.ViewBox.Invalidate()       '再描画する
     End Sub
 
 End Class

@@ -496,12 +496,12 @@ Module LicenseCheck
         If AuthorizeLicenseKey(lkey, mid) = True Then
             My.Settings.F5forecolor = System.Drawing.Color.FromArgb(ComputeChecksum(lkey))
             My.Settings.F6forecolor = System.Drawing.Color.FromArgb(ComputeChecksum(ComputeMd5Hex(lkey + mid)))
-            AppState.IsAuthorized = True
+            alreadyLi = True
             AppState.LicenseKey = lkey
             MsgBox("ライセンスキーの登録が正しく完了しました。")
             Return True
         Else
-            AppState.IsAuthorized = False
+            alreadyLi = False
             Return False
         End If
     End Function
@@ -629,7 +629,7 @@ Module LicenseCheck
 
             End Try
             My.Settings.Licensefilepath = syuturyoku
-            My.Forms.Form3.TextBox_LicensePath.Text = syuturyoku
+            My.Forms.SetupForm.TextBox_LicensePath.Text = syuturyoku
 
             Return True
 
@@ -695,8 +695,8 @@ Module LicenseCheck
 
     Public Sub ShowSettingsForm()
         Dim dlg As New EighthForm
-        dlg.Top = My.Forms.Form3.Location.Y + 30
-        dlg.Left = My.Forms.Form3.Location.X + 30
+        dlg.Top = My.Forms.SetupForm.Location.Y + 30
+        dlg.Left = My.Forms.SetupForm.Location.X + 30
         dlg.ShowDialog()
     End Sub
 
@@ -769,7 +769,7 @@ Module LicenseCheck
             Dim today As DateTime = DateTime.Today
             Dim lastdate As String
             Dim todaystr As String = today.ToShortDateString()
-            If Not AppState.IsAuthorized Then
+            If Not alreadyLi Then
                 My.Settings.LastAccessDate = todaystr
                 Return
             End If

@@ -7,8 +7,8 @@ Public Class LineStyleForm
 
     Private Sub Form4_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        Me.Top = Form1.Top + 20
-        Me.Left = Form1.Left + 530
+        Me.Top = MainForm.Top + 20
+        Me.Left = MainForm.Left + 530
 
         If AppState.IsNewLineMode Then
 
@@ -31,14 +31,14 @@ Public Class LineStyleForm
             ' Editing an existing line: the snapshot and the working values both come from the
             ' selected line's entries, so the preview starts from that line's current style.
             AppState.SavedLineType = AppState.Canvas.LineTypes(AppState.SelectedLine)
-            AppState.SavedLineWidth = AppState.Canvas.LineWidths(AppState.SelectedLine)
-            AppState.SavedLineColor = AppState.Canvas.LineColors(AppState.SelectedLine)
-            AppState.SavedArrowSize = AppState.Canvas.ArrowSizes(AppState.SelectedLine)
+            AppState.SavedLineWidth = AppState.Canvas.LineWidth(AppState.SelectedLine)
+            AppState.SavedLineColor = AppState.Canvas.LineColor(AppState.SelectedLine)
+            AppState.SavedArrowSize = AppState.Canvas.LineArrowSize(AppState.SelectedLine)
 
             AppState.LineType = AppState.Canvas.LineTypes(AppState.SelectedLine)
-            AppState.LineWidth = AppState.Canvas.LineWidths(AppState.SelectedLine)
-            AppState.LineColor = AppState.Canvas.LineColors(AppState.SelectedLine)
-            AppState.ArrowSize = AppState.Canvas.ArrowSizes(AppState.SelectedLine)
+            AppState.LineWidth = AppState.Canvas.LineWidth(AppState.SelectedLine)
+            AppState.LineColor = AppState.Canvas.LineColor(AppState.SelectedLine)
+            AppState.ArrowSize = AppState.Canvas.LineArrowSize(AppState.SelectedLine)
 
             Me.TextBox_LineWidth.Text = AppState.LineWidth
             Me.TextBox_Linecolor.BackColor = AppState.LineColor
@@ -86,7 +86,7 @@ Public Class LineStyleForm
                 AppState.LineWidth = num
 
                 If AppState.IsEditingLine = True Then
-                    AppState.Canvas.LineWidths(AppState.SelectedLine) = AppState.LineWidth
+                    AppState.Canvas.LineWidth(AppState.SelectedLine) = AppState.LineWidth
                 End If
 
                 Me.RedrawPreview()
@@ -113,7 +113,7 @@ Public Class LineStyleForm
 
             Me.RedrawPreview()
             If AppState.IsEditingLine = True Then
-                AppState.Canvas.LineColors(AppState.SelectedLine) = AppState.LineColor
+                AppState.Canvas.LineColor(AppState.SelectedLine) = AppState.LineColor
             End If
         End If
     End Sub
@@ -182,7 +182,7 @@ Public Class LineStyleForm
 
         ' Runs even when the text does not parse, so the canvas gets the last valid arrow size.
         If AppState.IsEditingLine = True Then
-            AppState.Canvas.ArrowSizes(AppState.SelectedLine) = AppState.ArrowSize
+            AppState.Canvas.LineArrowSize(AppState.SelectedLine) = AppState.ArrowSize
         End If
 
     End Sub
@@ -201,7 +201,7 @@ Public Class LineStyleForm
             AppState.Canvas.LineVisible(AppState.SelectedLine) = False
             AppState.IsEditingLine = False
 
-            AppState.Canvas.DrawPictureBox.Invalidate()
+            AppState.Canvas.ViewBox.Invalidate()
         End If
         AppState.IsNewLineMode = False
         Me.Close()
@@ -214,17 +214,17 @@ Public Class LineStyleForm
             My.Settings.LineWidth = Me.TextBox_LineWidth.Text
             My.Settings.Linecolor = Me.TextBox_Linecolor.BackColor
             My.Settings.ArrowSize = Me.TextBox_ArrowSize.Text
-            AppState.DefaultLineColor = My.Settings.Linecolor
-            AppState.DefaultLineWidth = My.Settings.LineWidth
-            AppState.DefaultLineColor = TextBox_Linecolor.BackColor
-            AppState.IsLineMode = False
+            AppState.LineColor = My.Settings.Linecolor
+            AppState.LineWidth = My.Settings.LineWidth
+            AppState.LineColor = TextBox_Linecolor.BackColor
+            AppState.LineMode = False
             AppState.IsNewLineMode = False
             Me.Close()
         Else
             ' The canvas already holds each change, so only a redraw is needed.
-            AppState.Canvas.DrawPictureBox.Invalidate()
+            AppState.Canvas.ViewBox.Invalidate()
             AppState.IsEditingLine = False
-            AppState.IsLineMode = False
+            AppState.LineMode = False
             AppState.IsNewLineMode = False
             Me.Close()
         End If
@@ -233,7 +233,7 @@ Public Class LineStyleForm
 
     Private Sub Button_display_Click(sender As System.Object, e As System.EventArgs) Handles Button_display.Click
 
-        AppState.Canvas.DrawPictureBox.Invalidate()
+        AppState.Canvas.ViewBox.Invalidate()
     End Sub
 
     Private Sub Button_cancel_Click(sender As System.Object, e As System.EventArgs) Handles Button_cancel.Click
@@ -246,11 +246,11 @@ Public Class LineStyleForm
 
         Else
 
-            AppState.Canvas.LineWidths(AppState.SelectedLine) = AppState.SavedLineWidth
-            AppState.Canvas.LineColors(AppState.SelectedLine) = AppState.SavedLineColor
+            AppState.Canvas.LineWidth(AppState.SelectedLine) = AppState.SavedLineWidth
+            AppState.Canvas.LineColor(AppState.SelectedLine) = AppState.SavedLineColor
             AppState.Canvas.LineTypes(AppState.SelectedLine) = AppState.SavedLineType
-            AppState.Canvas.ArrowSizes(AppState.SelectedLine) = AppState.SavedArrowSize
-            AppState.Canvas.DrawPictureBox.Invalidate()
+            AppState.Canvas.LineArrowSize(AppState.SelectedLine) = AppState.SavedArrowSize
+            AppState.Canvas.ViewBox.Invalidate()
 
             AppState.IsEditingLine = False
 

@@ -27,7 +27,7 @@ Partial Public Class MainForm
         ' Anything no slot covers stays white, so a point outside every box reads back as white.
         imagegrph.FillRectangle(Brushes.White, 0, 0, Me.OuterWidth, Me.OuterHeight)
         '描画矩形対象の画像を指定
-        Select Case gsndcat
+        Select Case AppState.CurrentFrameTag
             Case "01"
                 iscount = 1
                 ' The RectangleF arguments are x, y, width, height, so bottom_x and bottom_y act
@@ -67,7 +67,7 @@ Partial Public Class MainForm
                 rect1 = New RectangleF(Me.Box2Layout.top_x, Me.Box2Layout.top_y, Me.Box2Layout.bottom_x, Me.Box2Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
                 imagegrph.DrawImage(Me.Box2Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box2Layout.v_color, Me.Box2Layout.v_thick)
+                penobject = New Pen(Me.Box2Layout.Pencolor, Me.Box2Layout.PenWidth)
                 ' Inset keeps a thick border inside the slot rectangle, so it does not spill onto
                 ' a neighbouring slot or past the bitmap edge.
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
@@ -76,14 +76,14 @@ Partial Public Class MainForm
                 rect1 = New RectangleF(Me.Box3Layout.top_x, Me.Box3Layout.top_y, Me.Box3Layout.bottom_x, Me.Box3Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
                 imagegrph.DrawImage(Me.Box3Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box3Layout.v_color, Me.Box3Layout.v_thick)
+                penobject = New Pen(Me.Box3Layout.Pencolor, Me.Box3Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
 
                 rect1 = New RectangleF(Me.Box4Layout.top_x, Me.Box4Layout.top_y, Me.Box4Layout.bottom_x, Me.Box4Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
                 imagegrph.DrawImage(Me.Box4Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box4Layout.v_color, Me.Box4Layout.v_thick)
+                penobject = New Pen(Me.Box4Layout.Pencolor, Me.Box4Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
 
@@ -94,7 +94,7 @@ Partial Public Class MainForm
                 rect1 = New RectangleF(Me.Box1Layout.top_x, Me.Box1Layout.top_y, Me.Box1Layout.bottom_x, Me.Box1Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
                 imagegrph.DrawImage(Me.Box1Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box1Layout.v_color, Me.Box1Layout.v_thick)
+                penobject = New Pen(Me.Box1Layout.Pencolor, Me.Box1Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
             ' Same stacking rule with a different order: Box1, Box3, the Box3 overlays, Box4, then
@@ -104,14 +104,14 @@ Partial Public Class MainForm
                 rect1 = New RectangleF(Me.Box1Layout.top_x, Me.Box1Layout.top_y, Me.Box1Layout.bottom_x, Me.Box1Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
                 imagegrph.DrawImage(Me.Box1Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box1Layout.v_color, Me.Box1Layout.v_thick)
+                penobject = New Pen(Me.Box1Layout.Pencolor, Me.Box1Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
 
                 rect1 = New RectangleF(Me.Box3Layout.top_x, Me.Box3Layout.top_y, Me.Box3Layout.bottom_x, Me.Box3Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
                 imagegrph.DrawImage(Me.Box3Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box3Layout.v_color, Me.Box3Layout.v_thick)
+                penobject = New Pen(Me.Box3Layout.Pencolor, Me.Box3Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
 
@@ -120,14 +120,14 @@ Partial Public Class MainForm
                 rect1 = New RectangleF(Me.Box4Layout.top_x, Me.Box4Layout.top_y, Me.Box4Layout.bottom_x, Me.Box4Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
                 imagegrph.DrawImage(Me.Box4Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box4Layout.v_color, Me.Box4Layout.v_thick)
+                penobject = New Pen(Me.Box4Layout.Pencolor, Me.Box4Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
 
                 rect1 = New RectangleF(Me.Box2Layout.top_x, Me.Box2Layout.top_y, Me.Box2Layout.bottom_x, Me.Box2Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
                 imagegrph.DrawImage(Me.Box2Layout.imgsrc, rect2, rect1, gunit)
-                penobject = New Pen(Me.Box2Layout.v_color, Me.Box2Layout.v_thick)
+                penobject = New Pen(Me.Box2Layout.Pencolor, Me.Box2Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
             Case "08", "09"
@@ -152,20 +152,20 @@ Partial Public Class MainForm
         ' Layouts "06" and "07" already drew each border right after its image. For every other
         ' code, including "01" with its single image, all four borders are drawn here after all
         ' images, so borders sit above the pictures.
-        Select Case gsndcat
+        Select Case AppState.CurrentFrameTag
             Case "06"
             Case "07"
             Case Else
-                penobject = New Pen(Me.Box1Layout.v_color, Me.Box1Layout.v_thick)
+                penobject = New Pen(Me.Box1Layout.Pencolor, Me.Box1Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
-                penobject = New Pen(Me.Box2Layout.v_color, Me.Box2Layout.v_thick)
+                penobject = New Pen(Me.Box2Layout.Pencolor, Me.Box2Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
-                penobject = New Pen(Me.Box3Layout.v_color, Me.Box3Layout.v_thick)
+                penobject = New Pen(Me.Box3Layout.Pencolor, Me.Box3Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
-                penobject = New Pen(Me.Box4Layout.v_color, Me.Box4Layout.v_thick)
+                penobject = New Pen(Me.Box4Layout.Pencolor, Me.Box4Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
         End Select
@@ -175,12 +175,12 @@ Partial Public Class MainForm
 
 
     ''' <summary>
-    ''' Resets indices 0 through G_imaxarray inclusive, so each of the three arrays needs at least
-    ''' G_imaxarray + 1 elements.
+    ''' Resets indices 0 through AppState.MaxItems inclusive, so each of the three arrays needs at least
+    ''' AppState.MaxItems + 1 elements.
     ''' </summary>
     Public Sub ClearSlotFlags(ByVal strgname As AnnotationState)
         Dim ivalue As Integer : ivalue = 0
-        For ivalue = 0 To G_imaxarray
+        For ivalue = 0 To AppState.MaxItems
             strgname.bgchange(ivalue) = False
             strgname.v_seled_color(ivalue) = False
             strgname.v_seled_nonbrush(ivalue) = False
@@ -209,7 +209,7 @@ Partial Public Class MainForm
         rect2 = New RectangleF(slot.top_x, slot.top_y, slot.bottom_x, slot.bottom_y)
         rect3 = New RectangleF(picbox.Location.X - gixevent, picbox.Location.Y - giyevent, picbox.Width, picbox.Height)
         usecontrol.FillRectangle(drawtool, rect3)
-        If slot.isselectimage = True Then
+        If slot.IsLoaded = True Then
             usecontrol.DrawImage(slot.imgsrc, rect3, rect2, gunit)
         End If
     End Sub
@@ -261,10 +261,10 @@ Partial Public Class MainForm
                 Me.PictureBox_view10.Image = Nothing
             End If
         Next i
-        ' The old highlight must be reset to LightGray before PPbgimgname is reassigned, or it
-        ' stays lit. PPbgimgname must already refer to a control when this runs.
-        Call SetPanelColor(PPbgimgname.Tag, Color.LightGray)
-        PPbgimgname = Me.PictureBox_view1
+        ' The old highlight must be reset to LightGray before AppState.SelectedPictureBox is reassigned, or it
+        ' stays lit. AppState.SelectedPictureBox must already refer to a control when this runs.
+        Call SetPanelColor(AppState.SelectedPictureBox.Tag, Color.LightGray)
+        AppState.SelectedPictureBox = Me.PictureBox_view1
         Call SetPanelColor("01", Color.Lime)
 
     End Sub
@@ -283,7 +283,7 @@ Partial Public Class MainForm
             ' Image.FromFile keeps the file locked until the image is disposed. Copying it into
             ' bmp lets img be disposed, so the JPEG can be replaced while its thumbnail stays on
             ' screen.
-            Dim img As Image = Image.FromFile(strgpath)
+            Dim img As Image = Image.FromFile(IO.Path.GetFullPath(strgpath))
             tscale = img.Height / img.Width
             picboxfile.Width = 90
             picboxfile.Height = 90
@@ -312,10 +312,10 @@ Partial Public Class MainForm
         If strgNAME0 <> "" Then
 
             ' An empty folder name makes the root itself the working directory.
-            G_dirpath = strgfullpath + "\" + strgNAME0
+            AppState.OutputFolder = strgfullpath + "\" + strgNAME0
             strgfullpath = strgfullpath + "\" + strgNAME0 + "\" + My.Settings.defaultFilename + "01.jpg"
         Else
-            G_dirpath = strgfullpath
+            AppState.OutputFolder = strgfullpath
             strgfullpath = strgfullpath + "\" + My.Settings.defaultFilename + "01.jpg"
         End If
 

@@ -19,9 +19,9 @@ Partial Public Class MainForm
             '-----------------------------------------------
             '   LOG 初期設定
             '-----------------------------------------------
-            Call LicenseCheck.CheckLogFileSize()
-
             LOGc = "Application Start" : LOGdetail = "" : Call LicenseCheck.WriteLog(LOGc, LOGdetail)
+
+            Call LicenseCheck.CheckLogFileSize()
 
             g_Logfile = My.Application.Log.DefaultFileLogWriter.FullLogFileName
 
@@ -36,27 +36,27 @@ Partial Public Class MainForm
             TextBox_OuterWidth.Text = OuterWidth.ToString
 
 
-            Tx = PictureBox1.Location.X     '20140521
-            Ty = PictureBox1.Location.Y     '20140521
+            gixevent = PictureBox1.Location.X     '20140521
+            giyevent = PictureBox1.Location.Y     '20140521
             'ver2.0　変数作成
 
-            Box1Layout.a_pctbox = PictureBox1
-            Box2Layout.a_pctbox = PictureBox2
-            Box3Layout.a_pctbox = PictureBox3
-            Box4Layout.a_pctbox = PictureBox4
+            Box1Layout.ViewBox = PictureBox1
+            Box2Layout.ViewBox = PictureBox2
+            Box3Layout.ViewBox = PictureBox3
+            Box4Layout.ViewBox = PictureBox4
             Slots(0) = Box1Layout
             Slots(1) = Box2Layout
             Slots(2) = Box3Layout
             Slots(3) = Box4Layout
 
-            Button1Statusold = "01"
+            AppState.CurrentFrameTag = "01"
 
             'Frame_Pictbox Position
             Call ApplyLayoutPreset(Button1)
 
             'ver2.0　初期値設定
-            Curframe = Box1Layout
-            Cur_PictureBox = BaseSlot
+            AppState.crr = Box1Layout
+            AppState.chr = BaseSlot
 
 
             ' Images load from the process working directory, not the executable's folder, so
@@ -86,42 +86,42 @@ Partial Public Class MainForm
 
             Call UpdateImageLabels()
 
-            Form3.TextBox_LRrate.Text = My.Settings.LRscale
+            SetupForm.TextBox_LRrate.Text = My.Settings.LRscale
             sss = My.Settings.LRscale
             ' A value that is not a whole number is replaced by 5 and written back to the
             ' settings. For example, "abc" or "2.5" both become 5, while "8" gives a step of 8.
             If Int32.TryParse(sss, ii) = False Then
-                Form3.TextBox_LRrate.Text = "5"
+                SetupForm.TextBox_LRrate.Text = "5"
                 My.Settings.LRscale = "5"
                 dScale = 5.0
             Else
                 dScale = ii
             End If
-            Form3.TextBox_UpDownrate.Text = My.Settings.UpDownscale
+            SetupForm.TextBox_UpDownrate.Text = My.Settings.UpDownscale
             sss = My.Settings.UpDownscale
             If Int32.TryParse(sss, ii) = False Then
-                Form3.TextBox_UpDownrate.Text = "5"
+                SetupForm.TextBox_UpDownrate.Text = "5"
                 My.Settings.UpDownscale = "5"
                 dScale2 = 5.0
             Else
                 dScale2 = ii
             End If
-            Form3.TextBox_wheel.Text = My.Settings.wheelscale
+            SetupForm.TextBox_wheel.Text = My.Settings.wheelscale
             sss = My.Settings.wheelscale
             If Int32.TryParse(sss, ii) = False Then
-                Form3.TextBox_wheel.Text = "5"
+                SetupForm.TextBox_wheel.Text = "5"
                 My.Settings.wheelscale = "5"
                 dScale3 = 5.0
             Else
                 dScale3 = ii
             End If
 
-            Form7_LineType = My.Settings.LineType
-            Form7_Linewidth = My.Settings.LineWidth
-            Form7_LineColor = My.Settings.Linecolor
-            Form7_Arrowsize = My.Settings.ArrowSize
+            AppState.LineType = My.Settings.LineType
+            AppState.LineWidth = My.Settings.LineWidth
+            AppState.LineColor = My.Settings.Linecolor
+            AppState.ArrowSize = My.Settings.ArrowSize
 
-            Form6_Linecolor = My.Settings.Linecolor
+            AppState.EllipseColor = My.Settings.Linecolor
 
             ' Arrow keys are handled in each picture box's PreviewKeyDown, not at form level.
             KeyPreview = False
@@ -142,7 +142,7 @@ Partial Public Class MainForm
             PictureBox3.AllowDrop = True
             PictureBox4.AllowDrop = True
 
-            pViewCur = PictureBox_view1
+            AppState.SelectedPictureBox = PictureBox_view1
             Panel_view1.BackColor = Color.Lime
 
             Me.ActiveControl = PictureBox1
@@ -179,9 +179,9 @@ Partial Public Class MainForm
 
         Try
             If LicenseCheck.IsLicenseValid() Then
-                Use_license = True
+                alreadyLi = True
             Else
-                Use_license = False
+                alreadyLi = False
                 ' The trial check runs only when no valid licence is found. FreeuseOK is never
                 ' reset here, so it keeps any earlier True value.
                 If LicenseCheck.RunTrialCheck() Then
@@ -226,9 +226,9 @@ Partial Public Class MainForm
             ' With no folder name, output goes straight into the root path with no trailing
             ' separator.
             If strFolder = "" Then
-                strExportPath = strDoc
+                AppState.OutputFolder = strDoc
             Else
-                strExportPath = strDoc & "\" & strFolder
+                AppState.OutputFolder = strDoc & "\" & strFolder
             End If
 
             If My.Settings.CopyrightOn Then
@@ -236,9 +236,9 @@ Partial Public Class MainForm
                     Dim i As Integer
                     i = My.Settings.CopyrightFrameNo
                     Dim gb_gboutv = CType(Slots(i - 1), AnnotationState)
-                    gb_gboutv.CR_dspOn = True
-                    gb_gboutv.PCR_bottomOfs = My.Settings.CopyrightBottomOffset
-                    gb_gboutv.PCR_leftOfs = My.Settings.CopyrightLeftOffset
+                    gb_gboutv.sigison = True
+                    gb_gboutv.sigFromBottom = My.Settings.CopyrightBottomOffset
+                    gb_gboutv.sigFromLeft = My.Settings.CopyrightLeftOffset
 
                 Catch ex As Exception
                     MessageBox.Show("CopyRight表示設定に誤りがあります。修正しておいて下さい", "警告", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -248,12 +248,12 @@ Partial Public Class MainForm
 
             ' Signature text, font and angle are applied to Box1Layout only.
             Box1Layout.Text = My.Settings.signature1Text
-            Box1Layout.LogFont = My.Settings.signature1Font
-            Box1Layout.a_atrangle = My.Settings.signature1A
+            Box1Layout.sigfont = My.Settings.signature1Font
+            Box1Layout.sigA = My.Settings.signature1A
 
             ' The label defaults to unlicensed. The licensed label wins over the trial label.
             Label_ProVer.Text = "未ライセンス"
-            If Use_license Then
+            If alreadyLi Then
                 Label_ProVer.Text = "ライセンス版"
             Else
                 If FreeuseOK Then
@@ -279,7 +279,7 @@ Partial Public Class MainForm
     Private Sub UpdateCursorCoordinates(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseHover, PictureBox3.MouseHover, PictureBox4.MouseHover, PictureBox1.MouseHover
         Dim WinPos As New Point(sender.Cursor.HotSpot.X, sender.Cursor.HotSpot.Y)
         Dim PosX, PosY As Integer
-        Dim Framenum As HitRegion = ScreenLayout.FindTarget(WinPos, Button1Statusold)
+        Dim Framenum As HitRegion = ScreenLayout.FindTarget(WinPos, AppState.CurrentFrameTag)
 
         PosX = sender.Cursor.Position.X
         PosY = sender.Cursor.Position.Y
@@ -312,16 +312,16 @@ Partial Public Class MainForm
                     dY = dScale2 * (-1.0F)
                 End If
             Case Keys.Escape
-                bLineHitOn = False
-                bLineMoveOn = False
+                AppState.LineMode = False
+                AppState.LineDrawing = False
                 ' line.bmp must exist under the image folder. Image.FromFile throws if it is
                 ' missing, and this handler has no Try.
-                Button_MakeLine.Image = System.Drawing.Image.FromFile(s_Imagedir & "\line.bmp")
+                Button_MakeLine.Image = System.Drawing.Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\line.bmp"))
 
                 'フォーム表示の場合
-                If Form4.Visible = True Then         '線加工用
-                    Form4.Close()
-                    bLineMoveOn = False : bLineHitOn = False
+                If LineStyleForm.Visible = True Then         '線加工用
+                    LineStyleForm.Close()
+                    AppState.LineDrawing = False : AppState.LineMode = False
 
                     ' Only index 0 of each box's click flags is cleared.
                     Box1Layout.a_lineClickOn(0) = False
@@ -330,25 +330,25 @@ Partial Public Class MainForm
                     Box4Layout.a_lineClickOn(0) = False
                 End If
 
-                bCharHitOn = False
-                Button_A.Image = System.Drawing.Image.FromFile(s_Imagedir & "\character.bmp")
+                AppState.ReChrWrite = False
+                Button_A.Image = System.Drawing.Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
 
                 'フォーム表示の場合
-                If Form2.Visible = True Then         '文字加工用フォーム
-                    Form2.Close()
+                If CharacterEditForm.Visible = True Then         '文字加工用フォーム
+                    CharacterEditForm.Close()
                     CharacterAShown = False
-                    bCharHitOn = False
+                    AppState.ReChrWrite = False
                     Box1Layout.a_txtClickOn(0) = False
                     Box2Layout.a_txtClickOn(0) = False
                     Box3Layout.a_txtClickOn(0) = False
                     Box4Layout.a_txtClickOn(0) = False
                 End If
 
-                If Form7.Visible = True Then
-                    Form7.Close()
+                If LineEditDialog.Visible = True Then
+                    LineEditDialog.Close()
 
-                    bTrimMode = False
-                    bTrimHitOn = False
+                    AppState.EllipseMode = False
+                    AppState.EllipseDrawing = False
                     Box1Layout.a_trimClickOn(0) = False
                     Box2Layout.a_trimClickOn(0) = False
                     Box3Layout.a_trimClickOn(0) = False
@@ -358,23 +358,23 @@ Partial Public Class MainForm
 
         '***************************************************************************************************************************************20141223
         If e.KeyCode = Keys.Left = True Or e.KeyCode = Keys.Right = True Then
-            Curframe.afx_move += dX
-            If Curframe.afx_move < 0 Then
-                Curframe.afx_move = 0
+            AppState.crr.top_x += dX
+            If AppState.crr.top_x < 0 Then
+                AppState.crr.top_x = 0
             End If
-            If Curframe.afx_move + Curframe.pctbx_w > Curframe.frame_w Then
-                Curframe.afx_move = Curframe.frame_w - Curframe.pctbx_w
+            If AppState.crr.top_x + AppState.crr.bottom_x > AppState.crr.pb_width Then
+                AppState.crr.top_x = AppState.crr.pb_width - AppState.crr.bottom_x
             End If
         End If
         '***************************************************************************************************************************************20141223
         If e.KeyCode = Keys.Up = True Or e.KeyCode = Keys.Down = True Then
-            Curframe.afy_move += dY
-            If Curframe.afy_move < 0 Then
-                Curframe.afy_move = 0
+            AppState.crr.top_y += dY
+            If AppState.crr.top_y < 0 Then
+                AppState.crr.top_y = 0
             End If
             ' Same clamp vertically: the offset stays within 0 to frame_h - pctbx_h.
-            If Curframe.afy_move + Curframe.pctbx_h > Curframe.frame_h Then
-                Curframe.afy_move = Curframe.frame_h - Curframe.pctbx_h
+            If AppState.crr.top_y + AppState.crr.bottom_y > AppState.crr.pb_height Then
+                AppState.crr.top_y = AppState.crr.pb_height - AppState.crr.bottom_y
             End If
         End If
 
@@ -397,16 +397,16 @@ Partial Public Class MainForm
         PictureBox2.BorderStyle = BorderStyle.None
         PictureBox3.BorderStyle = BorderStyle.None
         PictureBox4.BorderStyle = BorderStyle.None
-        ' The current frame is tested before Curframe is reassigned. Clicking the already-selected
+        ' The current frame is tested before AppState.crr is reassigned. Clicking the already-selected
         ' frame leaves the track bars as they are. Switching restores that box's saved brightness
         ' and contrast. A saved value outside the track bar's range throws.
-        If Curframe.afx_Catename = "ID1" Then
+        If AppState.crr.afx_Catename = "ID1" Then
         Else
             TrackBar_brightness.Value = Box1Layout.a_brtns_BackUp
             TrackBar_contrast.Value = Box1Layout.a_cntrst_BackUp
         End If
-        ' Curframe is set last so the test above still sees the previous frame.
-        Curframe = Box1Layout
+        ' AppState.crr is set last so the test above still sees the previous frame.
+        AppState.crr = Box1Layout
     End Sub
     Private Sub SelectPicture2(sender As Object, e As EventArgs) Handles PictureBox2.Click
         If bMenueClickOn = False Then
@@ -418,12 +418,12 @@ Partial Public Class MainForm
         PictureBox1.BorderStyle = BorderStyle.None
         PictureBox3.BorderStyle = BorderStyle.None
         PictureBox4.BorderStyle = BorderStyle.None
-        If Curframe.afx_Catename = "ID2" Then
+        If AppState.crr.afx_Catename = "ID2" Then
         Else
             TrackBar_brightness.Value = Box2Layout.a_brtns_BackUp
             TrackBar_contrast.Value = Box2Layout.a_cntrst_BackUp
         End If
-        Curframe = Box2Layout
+        AppState.crr = Box2Layout
     End Sub
     Private Sub SelectPicture3(sender As Object, e As EventArgs) Handles PictureBox3.Click
         If bMenueClickOn = False Then
@@ -435,12 +435,12 @@ Partial Public Class MainForm
         PictureBox1.BorderStyle = BorderStyle.None
         PictureBox2.BorderStyle = BorderStyle.None
         PictureBox4.BorderStyle = BorderStyle.None
-        If Curframe.afx_Catename = "ID3" Then
+        If AppState.crr.afx_Catename = "ID3" Then
         Else
             TrackBar_brightness.Value = Box3Layout.a_brtns_BackUp
             TrackBar_contrast.Value = Box3Layout.a_cntrst_BackUp
         End If
-        Curframe = Box3Layout
+        AppState.crr = Box3Layout
     End Sub
     Private Sub SelectPicture4(sender As Object, e As EventArgs) Handles PictureBox4.Click
         If bMenueClickOn = False Then
@@ -452,12 +452,12 @@ Partial Public Class MainForm
         PictureBox1.BorderStyle = BorderStyle.None
         PictureBox2.BorderStyle = BorderStyle.None
         PictureBox3.BorderStyle = BorderStyle.None
-        If Curframe.afx_Catename = "ID4" Then
+        If AppState.crr.afx_Catename = "ID4" Then
         Else
             TrackBar_brightness.Value = Box4Layout.a_brtns_BackUp
             TrackBar_contrast.Value = Box4Layout.a_cntrst_BackUp
         End If
-        Curframe = Box4Layout
+        AppState.crr = Box4Layout
     End Sub
 
 End Class

@@ -28,7 +28,7 @@ Namespace ImageEditor
             Dim revise As Single
             ' Xzoom 0 is a marker for automatic scaling: revise 0 sends LoadScaledBitmap to the
             ' square-root branch. Xzoom 3 and any unlisted value fall to 1.0.
-            Select Case AppState.Xzoom
+            Select Case whatPicSize
                 Case 0
                     revise = 0
                 Case 1
@@ -56,8 +56,8 @@ Namespace ImageEditor
             End Select
 
             'フォーム座標の設定
-            AppState.crr.pb_height = AppState.crr.pb.Height
-            AppState.crr.pb_width = AppState.crr.pb.Width
+            AppState.crr.pb_height = AppState.crr.imgsrc.Height
+            AppState.crr.pb_width = AppState.crr.imgsrc.Width
             Call ClearSelection(AppState.crr)
             Call FitImageToView(AppState.crr, True)
 
@@ -66,14 +66,14 @@ Namespace ImageEditor
         '
         ' サブ関数
         '
-        Public Sub LoadDroppedImage(ByRef gp As AnnotationState, ByRef revise As Integer, ByVal e As System.Windows.Forms.DragEventArgs)
+        Public Sub LoadDroppedImage(ByRef gp As AnnotationState, ByRef revise As Single, ByVal e As System.Windows.Forms.DragEventArgs)
             '' 調べた結果，ここで古いpbをすべて削除しておかないと
             '' メモリーが不足するらしく，一定量を超えると画像の描画が止まる。
             ' メモリリーク対策
-            If gp.pic_instanced Then
+            If gp.IsLoaded Then
                 ' The previous bitmap is released only when one was loaded, before the slot gets a
                 ' new one.
-                gp.pb.Dispose()
+                gp.imgsrc.Dispose()
             End If
 
             ' 現在操作を受けているcrrに画像を保存する
@@ -81,13 +81,13 @@ Namespace ImageEditor
             ' FileDrop yields an array of paths, and only the first dropped file is used.
             AppState.crr.pic_path = (e.Data.GetData(DataFormats.FileDrop))(0)
             ' Level 5 is the slider midpoint, matching the TrackBar reset in FitImageToView.
-            gp.brightnessLevel = 5
-            gp.contrastLevel = 5
+            gp.a_brtns_BackUp = 5
+            gp.a_cntrst_BackUp = 5
 
-            AppState.crr.pb = LoadScaledBitmap(revise)
+            AppState.crr.imgsrc = LoadScaledBitmap(revise)
 
             ' 画像を格納されると，instance状態とする
-            gp.pic_instanced = True
+            gp.IsLoaded = True
 
             ' 明るさの補正
             If My.Settings.BrightnessAdjust <> 0 Then
@@ -108,7 +108,7 @@ Namespace ImageEditor
             ' Image.FromFile keeps the file open until the image is disposed. The scaled branch
             ' releases it after copying, but the small-image branch returns the opened image
             ' itself.
-            Dim readed As Image = System.Drawing.Bitmap.FromFile(imageFile)
+            Dim readed As Image = System.Drawing.Bitmap.FromFile(IO.Path.GetFullPath(imageFile))
 
             ' 小さい画像はそのまま読みこんでしまう
             If readed.Width < 1000 Or readed.Height < 1000 Then
@@ -231,27 +231,27 @@ Namespace ImageEditor
             delta = i
             ' One standard wheel notch (delta 120) at SensitivityZoom 5 gives 1.06, and the
             ' opposite notch gives 0.94. A larger SensitivityZoom makes each notch stronger.
-            scale = 1 + (delta / 2000.0F) * (AppState.SensitivityZoom / 5.0F)
+            scale = 1 + (delta / 2000.0F) * (dScale3 / 5.0F)
 
             If scale > 1 Then
 
                 ' 拡大を行う
-                AppState.crr.columnFrom = AppState.crr.columnFrom + AppState.crr.dstWidth * (1 - scale) / 2
-                AppState.crr.dstWidth = AppState.crr.dstWidth * scale
-                AppState.crr.rowFrom = AppState.crr.rowFrom + AppState.crr.dstHeight * (1 - scale) / 2
-                AppState.crr.dstHeight = AppState.crr.dstHeight * scale
+                AppState.crr.top_x = AppState.crr.top_x + AppState.crr.bottom_x * (1 - scale) / 2
+                AppState.crr.bottom_x = AppState.crr.bottom_x * scale
+                AppState.crr.top_y = AppState.crr.top_y + AppState.crr.bottom_y * (1 - scale) / 2
+                AppState.crr.bottom_y = AppState.crr.bottom_y * scale
 
             Else
 
                 ' 縮小を行う
-                AppState.crr.columnFrom = AppState.crr.columnFrom + AppState.crr.dstWidth * (1 - scale) / 2
-                AppState.crr.dstWidth = AppState.crr.dstWidth * scale
-                AppState.crr.rowFrom = AppState.crr.rowFrom + AppState.crr.dstHeight * (1 - scale) / 2
-                AppState.crr.dstHeight = AppState.crr.dstHeight * scale
+                AppState.crr.top_x = AppState.crr.top_x + AppState.crr.bottom_x * (1 - scale) / 2
+                AppState.crr.bottom_x = AppState.crr.bottom_x * scale
+                AppState.crr.top_y = AppState.crr.top_y + AppState.crr.bottom_y * (1 - scale) / 2
+                AppState.crr.bottom_y = AppState.crr.bottom_y * scale
 
             End If
 
-            AppState.crr.pictureBox.Invalidate()
+            AppState.crr.ViewBox.Invalidate()
 
         End Sub
 
@@ -263,7 +263,7 @@ Namespace ImageEditor
             Dim ratio_width As Single
             ' ratio_height holds the view's height/width, and ratio_width holds the bitmap's
             ' height/width.
-            ratio_height = s.pictureBox.Height / s.pictureBox.Width
+            ratio_height = s.ViewBox.Height / s.ViewBox.Width
             ratio_width = AppState.crr.pb_height / AppState.crr.pb_width
 
             ' When needFit is False, as after a rotation, the current region is kept and only the
@@ -274,25 +274,25 @@ Namespace ImageEditor
                 ' view over a 2000x1000 bitmap gives the full height 1000, width 1333 and
                 ' columnFrom 333.
                 If ratio_height > ratio_width Then
-                    AppState.crr.dstHeight = AppState.crr.pb_height
-                    AppState.crr.dstWidth = AppState.crr.pb_height / ratio_height
-                    AppState.crr.rowFrom = 0
-                    AppState.crr.columnFrom = (AppState.crr.pb_width - AppState.crr.dstWidth) / 2
+                    AppState.crr.bottom_y = AppState.crr.pb_height
+                    AppState.crr.bottom_x = AppState.crr.pb_height / ratio_height
+                    AppState.crr.top_y = 0
+                    AppState.crr.top_x = (AppState.crr.pb_width - AppState.crr.bottom_x) / 2
                 Else
-                    AppState.crr.dstHeight = AppState.crr.pb_width * ratio_height
-                    AppState.crr.dstWidth = AppState.crr.pb_width
-                    AppState.crr.rowFrom = (AppState.crr.pb_height - AppState.crr.dstHeight) / 2
-                    AppState.crr.columnFrom = 0
+                    AppState.crr.bottom_y = AppState.crr.pb_width * ratio_height
+                    AppState.crr.bottom_x = AppState.crr.pb_width
+                    AppState.crr.top_y = (AppState.crr.pb_height - AppState.crr.bottom_y) / 2
+                    AppState.crr.top_x = 0
                 End If
 
                 ' 現在のズームインを計算して求める
-                AppState.crr.zoomIn = AppState.crr.pictureBox.Width / AppState.crr.dstWidth
+                AppState.crr.zoomIn = AppState.crr.ViewBox.Width / AppState.crr.bottom_x
 
                 ' 基準となる表示領域をおぼえておく
-                AppState.crr.baseHeight = AppState.crr.dstHeight
-                AppState.crr.baseWidth = AppState.crr.dstWidth
-                AppState.crr.baseRow = AppState.crr.rowFrom
-                AppState.crr.baseColumn = AppState.crr.columnFrom
+                AppState.crr.baseHeight = AppState.crr.bottom_y
+                AppState.crr.baseWidth = AppState.crr.bottom_x
+                AppState.crr.baseRow = AppState.crr.top_y
+                AppState.crr.baseColumn = AppState.crr.top_x
             End If
 
             '最後に，スライダーのデフォルトに戻しておく
@@ -300,7 +300,7 @@ Namespace ImageEditor
             TrackBar_contrast.Value = 5
 
             ' フォーム上の画像を制御
-            s.pictureBox.Invalidate()
+            s.ViewBox.Invalidate()
 
         End Sub
 
@@ -309,12 +309,12 @@ Namespace ImageEditor
         Public Sub ClampImagePosition()
 
             ' Only the right and bottom edges are pulled back inside the bitmap.
-            If AppState.crr.columnFrom + AppState.crr.dstWidth > AppState.crr.pb_width Then
-                AppState.crr.columnFrom = AppState.crr.pb_width - AppState.crr.dstWidth
+            If AppState.crr.top_x + AppState.crr.bottom_x > AppState.crr.pb_width Then
+                AppState.crr.top_x = AppState.crr.pb_width - AppState.crr.bottom_x
             End If
 
-            If AppState.crr.rowFrom + AppState.crr.dstHeight > AppState.crr.pb_height Then
-                AppState.crr.rowFrom = AppState.crr.pb_height - AppState.crr.dstHeight
+            If AppState.crr.top_y + AppState.crr.bottom_y > AppState.crr.pb_height Then
+                AppState.crr.top_y = AppState.crr.pb_height - AppState.crr.bottom_y
             End If
 
         End Sub
@@ -326,9 +326,9 @@ Namespace ImageEditor
             If keyword = "Right" Then
                 ' Rotate90FlipNone turns clockwise. Any keyword other than "Right" turns
                 ' counter-clockwise.
-                s.pb.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                s.imgsrc.RotateFlip(RotateFlipType.Rotate90FlipNone)
             Else
-                s.pb.RotateFlip(RotateFlipType.Rotate270FlipNone)
+                s.imgsrc.RotateFlip(RotateFlipType.Rotate270FlipNone)
 
             End If
 
@@ -340,7 +340,7 @@ Namespace ImageEditor
         Private Sub RotateBitmap(ByRef graph As Bitmap, degree As Single)
 
             ' 回転後の画像
-            Dim rotated As New Bitmap(AppState.crr.pb.Width, AppState.crr.pb.Height)
+            Dim rotated As New Bitmap(AppState.crr.imgsrc.Width, AppState.crr.imgsrc.Height)
             Dim g As System.Drawing.Graphics
             g = System.Drawing.Graphics.FromImage(rotated)
 
@@ -360,15 +360,15 @@ Namespace ImageEditor
             Dim rec As PointF() = {New PointF(X1, Y1), New PointF(X2, Y2), New PointF(X3, Y3)}
 
             ' 元画像をコピー
-            g.DrawImage(AppState.crr.pb, rec)
+            g.DrawImage(AppState.crr.imgsrc, rec)
 
             ' 既存の画像は消去する
-            If Not AppState.crr.pb Is Nothing Then
-                AppState.crr.pb.Dispose()
+            If Not AppState.crr.imgsrc Is Nothing Then
+                AppState.crr.imgsrc.Dispose()
             End If
 
             ' 回転後の画像で上書き
-            AppState.crr.pb = rotated
+            AppState.crr.imgsrc = rotated
 
             g.Dispose()
 
@@ -408,16 +408,16 @@ Namespace ImageEditor
                 Exit Sub
             End If
 
-            Call RotateBitmap(AppState.crr.pb, degree)
-            AppState.crr.pictureBox.Invalidate()
+            Call RotateBitmap(AppState.crr.imgsrc, degree)
+            AppState.crr.ViewBox.Invalidate()
 
         End Sub
 
         Private Sub ShowCharacterA(sender As Object, e As System.EventArgs) Handles Button_A.Click
 
             ' CharacterAShown is never cleared here, so the image loads at most once and only
-            ' while Form4 is hidden.
-            If Not Form4.Visible Then
+            ' while LineStyleForm is hidden.
+            If Not LineStyleForm.Visible Then
 
                 If Not CharacterAShown Then
 
@@ -426,7 +426,7 @@ Namespace ImageEditor
                     ' マウスの範囲解除機能を無効にする
                     AppState.mouseEnter = False
 
-                    Button_A.Image = System.Drawing.Image.FromFile(AppState.codePath & "\characterA.bmp")
+                    Button_A.Image = System.Drawing.Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\characterA.bmp"))
 
                 Else
                     Exit Sub
@@ -459,7 +459,7 @@ Namespace ImageEditor
 
             ' Layout 01 draws one slot, 02 and 03 draw two, 04 and 05 draw three, and 06 to 09
             ' draw four. Slots drawn later cover earlier ones.
-            Select Case AppState.layoutNo
+            Select Case AppState.CurrentFrameTag
 
                 Case "01"
                     index = 1
@@ -481,57 +481,57 @@ Namespace ImageEditor
                 Case "06"
                     index = 4
                     Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
-                    framePen = New Pen(Box2Layout.lineColor, Box2Layout.lineWidth)
+                    framePen = New Pen(Box2Layout.Pencolor, Box2Layout.PenWidth)
                     ' Inset keeps the frame line inside the slot rectangle.
                     framePen.Alignment = PenAlignment.Inset
                     ' Subtracting offsetX and offsetY converts form coordinates into canvas
                     ' coordinates.
-                    g.DrawRectangle(framePen, PictureBox2.Location.X - AppState.offsetX, PictureBox2.Location.Y - AppState.offsetY, PictureBox2.Width, PictureBox2.Height)
+                    g.DrawRectangle(framePen, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
 
                     Call DrawPictureSlot(g, Box3Layout, PictureBox3, B_pictureBox_editinfo)
-                    framePen = New Pen(Box3Layout.lineColor, Box3Layout.lineWidth)
+                    framePen = New Pen(Box3Layout.Pencolor, Box3Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox3.Location.X - AppState.offsetX, PictureBox3.Location.Y - AppState.offsetY, PictureBox3.Width, PictureBox3.Height)
+                    g.DrawRectangle(framePen, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
 
                     Call DrawPictureSlot(g, Box4Layout, PictureBox4, B_frameupper)
-                    framePen = New Pen(Box4Layout.lineColor, Box4Layout.lineWidth)
+                    framePen = New Pen(Box4Layout.Pencolor, Box4Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox4.Location.X - AppState.offsetX, PictureBox4.Location.Y - AppState.offsetY, PictureBox4.Width, PictureBox4.Height)
+                    g.DrawRectangle(framePen, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
 
                     ' Box4's overlays sit under Box1 here. The check below skips them for 06 so
                     ' they are not drawn twice.
                     Call DrawOverlays(Box4Layout, g)
 
                     Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
-                    framePen = New Pen(Box1Layout.lineColor, Box1Layout.lineWidth)
+                    framePen = New Pen(Box1Layout.Pencolor, Box1Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox1.Location.X - AppState.offsetX, PictureBox1.Location.Y - AppState.offsetY, PictureBox1.Width, PictureBox1.Height)
+                    g.DrawRectangle(framePen, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
 
                 Case "07"
                     index = 4
                     Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
-                    framePen = New Pen(Box1Layout.lineColor, Box1Layout.lineWidth)
+                    framePen = New Pen(Box1Layout.Pencolor, Box1Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox1.Location.X - AppState.offsetX, PictureBox1.Location.Y - AppState.offsetY, PictureBox1.Width, PictureBox1.Height)
+                    g.DrawRectangle(framePen, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
 
                     Call DrawPictureSlot(g, Box3Layout, PictureBox3, B_pictureBox_editinfo)
-                    framePen = New Pen(Box3Layout.lineColor, Box3Layout.lineWidth)
+                    framePen = New Pen(Box3Layout.Pencolor, Box3Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox3.Location.X - AppState.offsetX, PictureBox3.Location.Y - AppState.offsetY, PictureBox3.Width, PictureBox3.Height)
+                    g.DrawRectangle(framePen, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
 
                     ' Box3's overlays sit under Box4 and Box2 here. The check below skips them for
                     ' 07.
                     Call DrawOverlays(Box3Layout, g)
 
                     Call DrawPictureSlot(g, Box4Layout, PictureBox4, B_frameupper)
-                    framePen = New Pen(Box4Layout.lineColor, Box4Layout.lineWidth)
+                    framePen = New Pen(Box4Layout.Pencolor, Box4Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox4.Location.X - AppState.offsetX, PictureBox4.Location.Y - AppState.offsetY, PictureBox4.Width, PictureBox4.Height)
+                    g.DrawRectangle(framePen, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
 
                     Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
-                    framePen = New Pen(Box2Layout.lineColor, Box2Layout.lineWidth)
+                    framePen = New Pen(Box2Layout.Pencolor, Box2Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox2.Location.X - AppState.offsetX, PictureBox2.Location.Y - AppState.offsetY, PictureBox2.Width, PictureBox2.Height)
+                    g.DrawRectangle(framePen, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
 
                 Case "08", "09"
                     index = 4
@@ -543,26 +543,26 @@ Namespace ImageEditor
             End Select
 
             ' 写真枠の描画
-            Select Case AppState.layoutNo
+            Select Case AppState.CurrentFrameTag
                 Case "06", "07"
                     ' 枠は描画済み
 
                 Case Else
-                    framePen = New Pen(Box1Layout.lineColor, Box1Layout.lineWidth)
+                    framePen = New Pen(Box1Layout.Pencolor, Box1Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox1.Location.X - AppState.offsetX, PictureBox1.Location.Y - AppState.offsetY, PictureBox1.Width, PictureBox1.Height)
+                    g.DrawRectangle(framePen, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
 
-                    framePen = New Pen(Box2Layout.lineColor, Box2Layout.lineWidth)
+                    framePen = New Pen(Box2Layout.Pencolor, Box2Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox2.Location.X - AppState.offsetX, PictureBox2.Location.Y - AppState.offsetY, PictureBox2.Width, PictureBox2.Height)
+                    g.DrawRectangle(framePen, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
 
-                    framePen = New Pen(Box3Layout.lineColor, Box3Layout.lineWidth)
+                    framePen = New Pen(Box3Layout.Pencolor, Box3Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox3.Location.X - AppState.offsetX, PictureBox3.Location.Y - AppState.offsetY, PictureBox3.Width, PictureBox3.Height)
+                    g.DrawRectangle(framePen, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
 
-                    framePen = New Pen(Box4Layout.lineColor, Box4Layout.lineWidth)
+                    framePen = New Pen(Box4Layout.Pencolor, Box4Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
-                    g.DrawRectangle(framePen, PictureBox4.Location.X - AppState.offsetX, PictureBox4.Location.Y - AppState.offsetY, PictureBox4.Width, PictureBox4.Height)
+                    g.DrawRectangle(framePen, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
             End Select
 
             ' =============
@@ -574,10 +574,10 @@ Namespace ImageEditor
 
             Call DrawOverlays(Box1Layout, g)
             Call DrawOverlays(Box2Layout, g)
-            If AppState.layoutNo <> "07" Then
+            If AppState.CurrentFrameTag <> "07" Then
                 Call DrawOverlays(Box3Layout, g)
             End If
-            If AppState.layoutNo <> "06" Then
+            If AppState.CurrentFrameTag <> "06" Then
                 Call DrawOverlays(Box4Layout, g)
             End If
 
@@ -588,7 +588,7 @@ Namespace ImageEditor
             Call DrawAnnotations(Box4Layout, g)
 
             ' SAMPLEの文字を挿入
-            If Not AppState.MsoError And Not AppState.F_sample_text Then
+            If Not alreadyLi And Not FreeuseOK Then
                 Dim sampleText As String
                 Dim sampleBmp As Bitmap
                 Dim sampleFont As Font
@@ -647,12 +647,12 @@ Namespace ImageEditor
                 Dim fileName As String
                 ' The file name is defaultFilename, then the current image's Tag, then ".jpg". For
                 ' example, "item_" and "2" give item_2.jpg.
-                fileName = AppState.currentImage.Tag
+                fileName = AppState.SelectedPictureBox.Tag
 
 
                 ' フォルダ名が空白ならrootを，フォルダ名があればそれを作成して追加する
                 If Folder_CN = "" Then
-                    AppState.keyPath = imagePath
+                    AppState.OutputFolder = imagePath
 
                     imagePath = imagePath & "\" & My.Settings.defaultFilename & fileName & ".jpg"
 
@@ -665,7 +665,7 @@ Namespace ImageEditor
 
                     End If
 
-                    AppState.keyPath = imagePath & "\" & Folder_CN
+                    AppState.OutputFolder = imagePath & "\" & Folder_CN
 
                     imagePath = imagePath & "\" & Folder_CN & "\" & My.Settings.defaultFilename & fileName & ".jpg"
 
@@ -689,19 +689,19 @@ Namespace ImageEditor
                     End If
                 End If
 
-                imageFile.Save(imagePath, ImageFormat.Jpeg)
+                imageFile.Save(IO.Path.GetFullPath(imagePath), ImageFormat.Jpeg)
 
                 ' The thumbnail reloads from the saved file before the bitmap is released.
-                Call LoadThumbnail(imagePath, AppState.currentImage)
+                Call LoadThumbnail(imagePath, AppState.SelectedPictureBox)
                 imageFile.Dispose()
 
                 ' 現状の初期化
-                Call SetPanelColor(AppState.currentImage.Tag, Color.LightGray)
+                Call SetPanelColor(AppState.SelectedPictureBox.Tag, Color.LightGray)
 
                 ' 選択中の画像を次の状態にする
                 Dim nextImage As PictureBox
-                nextImage = Me.GetViewPictureBox(AppState.currentImage.Tag)
-                AppState.currentImage = nextImage
+                nextImage = Me.GetViewPictureBox(AppState.SelectedPictureBox.Tag)
+                AppState.SelectedPictureBox = nextImage
 
                 Dim pb_tag_id As String
                 pb_tag_id = nextImage.Tag

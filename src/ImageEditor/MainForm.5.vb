@@ -10,77 +10,77 @@ Partial Public Class MainForm
         '塗りつぶしと指定幅関係は、表示座標にオフセットをかけないと無意味なので注意
 
         '1)指定幅(対象パーツの範囲指定)グラフィック描画
-        For i = 1 To AppState.ItemCount
-            If annotation.ShapeVisible(i) = True Then
-                If annotation.ShapeFilled(i) = False Then
-                    Dim myPen1 As Pen = New Pen(annotation.ShapeColor(i), annotation.ShapeWidth(i))
+        For i = 1 To AppState.MaxItems
+            If annotation.EllipseVisible(i) = True Then
+                If annotation.EllipseFilled(i) = False Then
+                    Dim myPen1 As Pen = New Pen(annotation.EllipseColor(i), annotation.EllipseWidth(i))
                     ' Shape coordinates are relative to the image. Adding the view box location
                     ' and subtracting the scroll offset gives the drawing position, and the hit
                     ' tests below apply the inverse.
                     sender.DrawEllipse(myPen1, _
-                        annotation.ViewBox.Location.X - AppState.ScrollX + annotation.ShapeLeft(i), _
-                        annotation.ViewBox.Location.Y - AppState.ScrollY + annotation.ShapeTop(i), _
-                        annotation.ShapeRight(i) - annotation.ShapeLeft(i), _
-                        annotation.ShapeBottom(i) - annotation.ShapeTop(i))
+                        annotation.ViewBox.Location.X - gixevent + annotation.EllipseLeft(i), _
+                        annotation.ViewBox.Location.Y - giyevent + annotation.EllipseTop(i), _
+                        annotation.EllipseRight(i) - annotation.EllipseLeft(i), _
+                        annotation.EllipseBottom(i) - annotation.EllipseTop(i))
                 Else
                     ' Alpha is forced to 255, so filled shapes stay opaque whatever the alpha in
                     ' ShapeColor.
-                    Dim myBrush As New SolidBrush(Color.FromArgb(255, annotation.ShapeColor(i)))
+                    Dim myBrush As New SolidBrush(Color.FromArgb(255, annotation.EllipseColor(i)))
                     sender.FillEllipse(myBrush, _
-                        annotation.ViewBox.Location.X - AppState.ScrollX + annotation.ShapeLeft(i), _
-                        annotation.ViewBox.Location.Y - AppState.ScrollY + annotation.ShapeTop(i), _
-                        annotation.ShapeRight(i) - annotation.ShapeLeft(i), _
-                        annotation.ShapeBottom(i) - annotation.ShapeTop(i))
+                        annotation.ViewBox.Location.X - gixevent + annotation.EllipseLeft(i), _
+                        annotation.ViewBox.Location.Y - giyevent + annotation.EllipseTop(i), _
+                        annotation.EllipseRight(i) - annotation.EllipseLeft(i), _
+                        annotation.EllipseBottom(i) - annotation.EllipseTop(i))
                 End If
             End If
         Next i
 
         '2)テキスト描画
-        For i = 1 To AppState.ItemCount
-            If (annotation.TextVisible(i) = True) Then
+        For i = 1 To AppState.MaxItems
+            If (annotation.Drawn(i) = True) Then
                 Dim v1 As String
                 Dim myFont As Font
                 Dim myBrush As SolidBrush
                 Dim myAngle As Single
 
-                myFont = annotation.TextFont(i)
-                myBrush = New SolidBrush(annotation.TextColor(i))
-                v1 = annotation.TextString(i)
+                myFont = annotation.Fonts(i)
+                myBrush = New SolidBrush(annotation.Colors(i))
+                v1 = annotation.Texts(i)
                 myAngle = annotation.TextX(i)
 
                 sender.DrawString( _
                     v1, myFont, myBrush, _
-                    CType(annotation.ViewBox.Location.X - AppState.ScrollX + annotation.TextX(i), Single), _
-                    CType(annotation.ViewBox.Location.Y - AppState.ScrollY + annotation.TextY(i), Single))
+                    CType(annotation.ViewBox.Location.X - gixevent + annotation.TextX(i), Single), _
+                    CType(annotation.ViewBox.Location.Y - giyevent + annotation.TextY(i), Single))
             End If
         Next i
 
         '3)署名またはキャプションを文字列で描画
 
-        If annotation.SignatureVisible = True Then
+        If annotation.sigison = True Then
             Dim myBrush As New SolidBrush(Color.FromArgb(annotation.CaptionAlpha, annotation.CaptionColor))
             Dim myFont As Font = annotation.CaptionFont
             Dim v1 As String
             v1 = annotation.CaptionText 'テキスト
 
-            v1 = AppHost.SettingsModule.Settings.signature1Text
-            myFont = AppHost.SettingsModule.Settings.signature1Font
+            v1 = My.Settings.signature1Text
+            myFont = My.Settings.signature1Font
 
-            myBrush = New SolidBrush(Color.FromArgb(AppHost.SettingsModule.Settings.signature1A, AppHost.SettingsModule.Settings.signature1Color))
+            myBrush = New SolidBrush(Color.FromArgb(My.Settings.signature1A, My.Settings.signature1Color))
             ' The vertical position counts up from the bottom edge. Example: a view box 480 high
             ' with offset 30 places the text 450 below its top.
             sender.DrawString(v1, myFont, myBrush, _
-                annotation.ViewBox.Location.X - AppState.ScrollX + AppHost.SettingsModule.Settings.CopyrightLeftOffset, _
-                annotation.ViewBox.Location.Y - AppState.ScrollY + annotation.ViewBox.Height - AppHost.SettingsModule.Settings.CopyrightBottomOffset)
+                annotation.ViewBox.Location.X - gixevent + My.Settings.CopyrightLeftOffset, _
+                annotation.ViewBox.Location.Y - giyevent + annotation.ViewBox.Height - My.Settings.CopyrightBottomOffset)
 
-        ElseIf annotation.CaptionVisible = True Then
+        ElseIf annotation.SignatureVisible = True Then
             Dim myBrush As New SolidBrush(Color.FromArgb(annotation.CaptionAlpha, annotation.CaptionColor))
             Dim myFont As Font = annotation.CaptionFont
             Dim v1 As String
             v1 = annotation.CaptionText 'テキスト
             sender.DrawString(v1, myFont, myBrush, _
-                annotation.ViewBox.Location.X - AppState.ScrollX + annotation.CaptionX, _
-                annotation.ViewBox.Location.Y - AppState.ScrollY + annotation.CaptionY)
+                annotation.ViewBox.Location.X - gixevent + annotation.SignatureX, _
+                annotation.ViewBox.Location.Y - giyevent + annotation.SignatureY)
             myBrush.Dispose()
         End If
 
@@ -90,12 +90,12 @@ Partial Public Class MainForm
         Dim cur As Single = TrackBar_brightness.Value
         ' Only the change since the last scroll is passed on, because ApplyBrightness rebakes
         ' WorkImage each time. Passing the full slider value would add the earlier steps again.
-        Dim diff As Integer = CType(cur - AppState.CurrentAnnotation.Brightness, Integer)
+        Dim diff As Integer = CType(cur - AppState.crr.a_brtns_BackUp, Integer)
 
-        AppState.CurrentAnnotation.Brightness = TrackBar_brightness.Value
-        ApplyBrightness(AppState.CurrentAnnotation, diff)
+        AppState.crr.a_brtns_BackUp = TrackBar_brightness.Value
+        ApplyBrightness(AppState.crr, diff)
 
-        AppState.CurrentAnnotation.ViewBox.Invalidate()
+        AppState.crr.ViewBox.Invalidate()
     End Sub
     ''' <summary>
     ''' Rebakes WorkImage, so effects stack: amount is a step relative to the previous call, not an
@@ -104,7 +104,7 @@ Partial Public Class MainForm
     ''' </summary>
     Public Sub ApplyBrightness(ByRef annotation As AnnotationState, ByRef amount As Single)
         Dim db As Single = amount * 10  '10倍
-        Dim newBmp As New System.Drawing.Bitmap(annotation.WorkImage.Width, annotation.WorkImage.Height)
+        Dim newBmp As New System.Drawing.Bitmap(annotation.imgsrc.Width, annotation.imgsrc.Height)
 
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(newBmp)
         Dim x As Single = CType(db, Single) / 255
@@ -121,17 +121,17 @@ Partial Public Class MainForm
 
         ' The source must still be alive here, so it is disposed only after this draw. Anything
         ' else holding the old WorkImage reference ends up with a disposed bitmap.
-        g.DrawImage(annotation.WorkImage, _
-            New System.Drawing.Rectangle(0, 0, annotation.WorkImage.Width, annotation.WorkImage.Height), _
-            0, 0, annotation.WorkImage.Width, annotation.WorkImage.Height, _
+        g.DrawImage(annotation.imgsrc, _
+            New System.Drawing.Rectangle(0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height), _
+            0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height, _
             System.Drawing.GraphicsUnit.Pixel, ia)
         g.Dispose()
 
         '元の画像を削除
-        annotation.WorkImage.Dispose()
+        annotation.imgsrc.Dispose()
 
 
-        annotation.WorkImage = newBmp
+        annotation.imgsrc = newBmp
 
     End Sub
     Private Sub OnUnusedClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_brightness.ValueChanged
@@ -142,15 +142,15 @@ Partial Public Class MainForm
         Dim cur As Single = CType(TrackBar_contrast.Value, Single)
         ' A delta, for the same reason as brightness: every call compounds on the already adjusted
         ' WorkImage.
-        Dim diff As Single = cur - AppState.CurrentAnnotation.Contrast
+        Dim diff As Single = cur - AppState.crr.a_cntrst_BackUp
 
-        AppState.CurrentAnnotation.Contrast = CType(cur, Integer)
-        ApplyContrast(AppState.CurrentAnnotation, diff)
-        AppState.CurrentAnnotation.ViewBox.Invalidate()
+        AppState.crr.a_cntrst_BackUp = CType(cur, Integer)
+        ApplyContrast(AppState.crr, diff)
+        AppState.crr.ViewBox.Invalidate()
     End Sub
     Public Sub ApplyContrast(ByRef annotation As AnnotationState, ByRef amount As Single)
         '画像コントラスト加減
-        Dim newBmp As New System.Drawing.Bitmap(annotation.WorkImage.Width, annotation.WorkImage.Height)
+        Dim newBmp As New System.Drawing.Bitmap(annotation.imgsrc.Width, annotation.imgsrc.Height)
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(newBmp)
         ' Example: amount 5 gives v = 1.3, squared 1.69, and t = -0.345. Mid-grey stays fixed (0.5
         ' * 1.69 - 0.345 = 0.5) while other levels spread away from it. Squaring keeps the factor
@@ -169,24 +169,24 @@ Partial Public Class MainForm
                     New System.Drawing.Imaging.ImageAttributes()
         ia.SetColorMatrix(cm)
 
-        g.DrawImage(annotation.WorkImage, _
-            New System.Drawing.Rectangle(0, 0, annotation.WorkImage.Width, annotation.WorkImage.Height), _
-            0, 0, annotation.WorkImage.Width, annotation.WorkImage.Height, _
+        g.DrawImage(annotation.imgsrc, _
+            New System.Drawing.Rectangle(0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height), _
+            0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height, _
             System.Drawing.GraphicsUnit.Pixel, ia)
         g.Dispose()
         '元の画像を削除
-        annotation.WorkImage.Dispose()
+        annotation.imgsrc.Dispose()
 
-        annotation.WorkImage = newBmp
+        annotation.imgsrc = newBmp
 
     End Sub
     Public Sub OpenPreviewWindow()
-        SavedPointX = AppState.LastClickPoint.X
-        SavedPointY = AppState.LastClickPoint.Y
+        SavedPointX = AppState.ClickPoint.X
+        SavedPointY = AppState.ClickPoint.Y
         ' Without Manual, the Location set next would be ignored when the form is shown.
-        AppHost.MyServices.Forms.Form2.StartPosition = FormStartPosition.Manual
-        AppHost.MyServices.Forms.Form2.Location = New Point(PictureBox1.Location.X + 600, PictureBox1.Location.Y + 50)
-        AppState.IsEditFormOpen = True
+        My.Forms.CharacterEditForm.StartPosition = FormStartPosition.Manual
+        My.Forms.CharacterEditForm.Location = New Point(PictureBox1.Location.X + 600, PictureBox1.Location.Y + 50)
+        AppState.CharFormShown = True
 
         Dim form As New CharacterEditForm
         form.ShowDialog(Me)
@@ -195,12 +195,12 @@ Partial Public Class MainForm
     End Sub
     Public Function HitTestEllipse(ByVal location As Object) As Integer
         'テキスト指定矩形内のヒットテスト
-        Dim localPoint As New Point(location.x - (AppState.CurrentAnnotation.ViewBox.Location.X - AppState.ScrollX), location.Y - (AppState.CurrentAnnotation.ViewBox.Location.Y - AppState.ScrollY))
+        Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
         Dim j As Integer
         ' The first match in 1..ItemCount wins, and 0 means no hit, so index 0 can never be
         ' returned. TextVisible is not checked here.
-        For j = 1 To AppState.ItemCount
-            Dim rect As New RectangleF(CType(AppState.CurrentAnnotation.TextX(j), Single), CType(AppState.CurrentAnnotation.TextY(j), Single), CType(AppState.CurrentAnnotation.TextWidth(j), Single), CType(AppState.CurrentAnnotation.TextHeight(j), Single))
+        For j = 1 To AppState.MaxItems
+            Dim rect As New RectangleF(CType(AppState.crr.TextX(j), Single), CType(AppState.crr.TextY(j), Single), CType(AppState.crr.TextWidth(j), Single), CType(AppState.crr.TextHeight(j), Single))
             If rect.Contains(localPoint) = True Then
                 Return j
             End If
@@ -209,12 +209,12 @@ Partial Public Class MainForm
     End Function
     Public Function HitTestRectangle(ByVal location As Object) As Integer
         '選択範囲矩形内のヒットテスト
-        Dim localPoint As New Point(location.x - (AppState.CurrentAnnotation.ViewBox.Location.X - AppState.ScrollX), location.Y - (AppState.CurrentAnnotation.ViewBox.Location.Y - AppState.ScrollY))
+        Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
         Dim j As Integer
         ' Only visible shapes can match. Overlapping shapes resolve to the lowest index.
-        For j = 1 To AppState.ItemCount
-            If AppState.CurrentAnnotation.ShapeVisible(j) = True Then
-                Dim rect As New RectangleF(CType(AppState.CurrentAnnotation.ShapeLeft(j), Single), CType(AppState.CurrentAnnotation.ShapeTop(j), Single), CType(AppState.CurrentAnnotation.ShapeRight(j) - AppState.CurrentAnnotation.ShapeLeft(j), Single), CType(AppState.CurrentAnnotation.ShapeBottom(j) - AppState.CurrentAnnotation.ShapeTop(j), Single))
+        For j = 1 To AppState.MaxItems
+            If AppState.crr.EllipseVisible(j) = True Then
+                Dim rect As New RectangleF(CType(AppState.crr.EllipseLeft(j), Single), CType(AppState.crr.EllipseTop(j), Single), CType(AppState.crr.EllipseRight(j) - AppState.crr.EllipseLeft(j), Single), CType(AppState.crr.EllipseBottom(j) - AppState.crr.EllipseTop(j), Single))
                 If rect.Contains(localPoint) = True Then
                     Return j
                 End If
@@ -224,8 +224,8 @@ Partial Public Class MainForm
     End Function
     Public Function IsOverCopyright(ByVal location As Object) As Boolean
         'キャプション矩形内のヒットテスト
-        Dim localPoint As New Point(location.x - (AppState.CurrentAnnotation.ViewBox.Location.X - AppState.ScrollX), location.Y - (AppState.CurrentAnnotation.ViewBox.Location.Y - AppState.ScrollY))
-        Dim captionRect As New RectangleF(CType(AppState.CurrentAnnotation.CaptionX, Single), CType(AppState.CurrentAnnotation.CaptionY, Single), CType(AppState.CurrentAnnotation.CaptionWidth, Single), CType(AppState.CurrentAnnotation.CaptionHeight, Single))
+        Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
+        Dim captionRect As New RectangleF(CType(AppState.crr.SignatureX, Single), CType(AppState.crr.SignatureY, Single), CType(AppState.crr.SignatureWidth, Single), CType(AppState.crr.SignatureHeight, Single))
         Return captionRect.Contains(localPoint)
     End Function
     ''' <summary>
@@ -233,8 +233,8 @@ Partial Public Class MainForm
     ''' </summary>
     Public Sub MoveAnnotation(ByVal i As Integer, ByVal dx As Single, ByVal dy As Single)
         '描画物体の移動
-        AppState.CurrentAnnotation.TextX(i) = AppState.CurrentAnnotation.TextX(i) + dx
-        AppState.CurrentAnnotation.TextY(i) = AppState.CurrentAnnotation.TextY(i) + dy
+        AppState.crr.TextX(i) = AppState.crr.TextX(i) + dx
+        AppState.crr.TextY(i) = AppState.crr.TextY(i) + dy
     End Sub
     Private Sub ShowTextCursor(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseEnter
         ' Keeps the cursor that was in effect before switching to the I-beam, so it can be
@@ -266,15 +266,15 @@ Partial Public Class MainForm
         If cd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             'OKボタンがクリックされたとき、選択されたディレクトリを取得
             TextBox_rootpath.Text = cd.SelectedPath
-            AppHost.SettingsModule.Settings.Rootpath = cd.SelectedPath
+            My.Settings.Rootpath = cd.SelectedPath
             LoadPictures()
-            Dim str As String = AppHost.SettingsModule.Settings.Rootpath
-            If AppHost.SettingsModule.Settings.Foldername <> "" Then
+            Dim str As String = My.Settings.Rootpath
+            If My.Settings.Foldername <> "" Then
                 ' Shows the first file name expected in the chosen folder. Example: root,
                 ' subfolder "day1" and defaultFilename "img" give root\day1\img01.jpg.
-                str = str + "\" + AppHost.SettingsModule.Settings.Foldername + "\" + AppHost.SettingsModule.Settings.defaultFilename + "01.jpg"
+                str = str + "\" + My.Settings.Foldername + "\" + My.Settings.defaultFilename + "01.jpg"
             Else
-                str = str + "\" + AppHost.SettingsModule.Settings.defaultFilename + "01.jpg"
+                str = str + "\" + My.Settings.defaultFilename + "01.jpg"
             End If
             Label_filename.Text = str
         End If
@@ -291,20 +291,20 @@ Partial Public Class MainForm
     End Sub
     Public Sub RenderThumbnails(ByVal channelNumber As Integer)
         'キャプチャフォルダ内の画像を取得して表示
-        If AppState.CaptureFolder <> "" Then
+        If AppState.OutputFolder <> "" Then
             Dim b1 As New Bitmap(PictureBox1.Width, PictureBox1.Height)
             Dim g As Graphics = Graphics.FromImage(b1)
 
             For i As Integer = 1 To 10
-                Dim dir As String = AppState.CaptureFolder
+                Dim dir As String = AppState.OutputFolder
                 Dim num As String = i.ToString()
                 ' Two digits to match the thumbnail Tags and the file names: 3 becomes "03", while
                 ' 10 stays "10".
                 num = num.PadLeft(2, "0"c)
-                dir = dir + "\" + AppHost.SettingsModule.Settings.defaultFilename + num + ".jpg"
+                dir = dir + "\" + My.Settings.defaultFilename + num + ".jpg"
 
                 If File.Exists(dir) = True Then
-                    Dim image1 As Image = System.Drawing.Bitmap.FromFile(dir)
+                    Dim image1 As Image = System.Drawing.Bitmap.FromFile(IO.Path.GetFullPath(dir))
                     g.DrawImage(image1, 0, 0, PictureBox_view1.Width, PictureBox_view1.Height)
                     AppState.SelectedPictureBox.Image = b1
                     ' Image.FromFile keeps the file locked until the image is disposed.
@@ -333,12 +333,12 @@ Partial Public Class MainForm
         Dim num As String = sender.Tag
         SetPanelColor(num, Color.Lime)
 
-        TextBox_rootpath.Text = AppHost.SettingsModule.Settings.Rootpath
+        TextBox_rootpath.Text = My.Settings.Rootpath
         Dim str As String = TextBox_rootpath.Text
         If TextBox_foldername.Text <> "" Then
-            str = str + "\" + TextBox_foldername.Text + "\" + AppHost.SettingsModule.Settings.defaultFilename + sender.Tag + ".jpg"
+            str = str + "\" + TextBox_foldername.Text + "\" + My.Settings.defaultFilename + sender.Tag + ".jpg"
         Else
-            str = str + "\" + AppHost.SettingsModule.Settings.defaultFilename + sender.Tag + ".jpg"
+            str = str + "\" + My.Settings.defaultFilename + sender.Tag + ".jpg"
         End If
         Label_filename.Text = str
 
@@ -354,27 +354,27 @@ Partial Public Class MainForm
 
         Dim str1 As String = TextBox_rootpath.Text
         If TextBox_foldername.Text <> "" Then
-            str1 = str1 + "\" + TextBox_foldername.Text + "\" + AppHost.SettingsModule.Settings.defaultFilename + sender.Tag + ".jpg"
+            str1 = str1 + "\" + TextBox_foldername.Text + "\" + My.Settings.defaultFilename + sender.Tag + ".jpg"
         Else
-            str1 = str1 + "\" + AppHost.SettingsModule.Settings.defaultFilename + sender.Tag + ".jpg"
+            str1 = str1 + "\" + My.Settings.defaultFilename + sender.Tag + ".jpg"
         End If
         Label_filename.Text = str1
 
-        ' When the file does not exist, Form5 is left untouched.
+        ' When the file does not exist, ImageViewerForm is left untouched.
         If File.Exists(str1) = False Then
             Exit Sub
         End If
 
-        ' An already visible Form5 is updated and focused rather than shown again.
-        If AppHost.MyServices.Forms.Form5.Visible = True Then
-            AppHost.MyServices.Forms.Form5.TextBox_filename.Text = str1
-            AppHost.MyServices.Forms.Form5.Label_Filename.Text = Path.GetFileName(str1)
-            AppState.SelectedFilePath = str1
-            AppHost.MyServices.Forms.Form5.Refresh()
-            AppHost.MyServices.Forms.Form5.Focus()
+        ' An already visible ImageViewerForm is updated and focused rather than shown again.
+        If My.Forms.ImageViewerForm.Visible = True Then
+            My.Forms.ImageViewerForm.TextBox_filename.Text = str1
+            My.Forms.ImageViewerForm.Label_Filename.Text = Path.GetFileName(str1)
+            AppState.alt = str1
+            My.Forms.ImageViewerForm.Refresh()
+            My.Forms.ImageViewerForm.Focus()
         Else
-            AppState.SelectedFilePath = str1
-            AppHost.MyServices.Forms.Form5.Show()
+            AppState.alt = str1
+            My.Forms.ImageViewerForm.Show()
         End If
 
     End Sub
@@ -405,14 +405,14 @@ Partial Public Class MainForm
     End Sub
     Public Sub ClearSelection(ByRef annotation As AnnotationState)
         ' Starts at 0, while drawing and hit testing begin at 1, so slot 0 is cleared too.
-        For i As Integer = 0 To AppState.ItemCount
+        For i As Integer = 0 To AppState.MaxItems
 
-            annotation.TextVisible(i) = False
+            annotation.Drawn(i) = False
             annotation.TextSelected(i) = False
-            annotation.ShapeVisible(i) = False
+            annotation.EllipseVisible(i) = False
         Next
 
-        annotation.CaptionVisible = False
+        annotation.SignatureVisible = False
     End Sub
     Public Function GetViewPictureBox(ByVal capNum As String) As Object
         ' Returns the box after the given number: "01" gives view2. "09" and any other value give

@@ -9,7 +9,7 @@ Partial Public Class MainForm
     ''' image is disposed.
     ''' </summary>
     Public Sub ApplyImageFromFile(ByRef target As Object, ByVal imagePath As String)
-        Dim img As Image = Image.FromFile(imagePath)
+        Dim img As Image = Image.FromFile(IO.Path.GetFullPath(imagePath))
         target.BackgroundImage = img
         target.Width = img.Width
         target.Height = img.Height
@@ -30,7 +30,7 @@ Partial Public Class MainForm
 
         ' Asks only when a layout is already chosen and the warning setting is on. Button2 makes
         ' "No" the default, so pressing Enter keeps the edits.
-        If AppState.CurrentFrameTag <> "" And AppHost.SettingsModule.Settings.FramechangeWarning Then
+        If AppState.CurrentFrameTag <> "" And My.Settings.FramechangeWarning Then
             Dim result As DialogResult = MessageBox.Show("現在、編集している画面はリセットされますが、いいですか？",
                                                          "注意",
                                                          MessageBoxButtons.YesNo,
@@ -50,10 +50,10 @@ Partial Public Class MainForm
         ' The plain image restores the old button; the "s" suffix marks the selected one.
         rb = ScreenLayout.GetButtonByCode(AppState.CurrentFrameTag)
         '前の選択があればはずす
-        rb.Image = Image.FromFile(AppState.ImageFolder + "\img" + rb.Tag + ".jpg")
+        rb.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir + "\img" + rb.Tag + ".jpg"))
 
         '今回の選択を行う
-        sender.image = Image.FromFile(AppState.ImageFolder + "\img" + sender.tag + "s.jpg")
+        sender.image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir + "\img" + sender.tag + "s.jpg"))
 
         TrackBar_brightness.Value = 5
         TrackBar_contrast.Value = 5
@@ -123,70 +123,70 @@ Partial Public Class MainForm
                 h = {0, 0, 0, 0}
                 ' Divider grips are 20 pixels wide and centred on the seam: 290 to 310 for a seam
                 ' at 300.
-                AppState.Frame2Divider = New HitRegion(290, 0, 20, 600, 5, "SizeWE")
+                AppState.Shape02 = New HitRegion(290, 0, 20, 600, 5, "SizeWE")
             Case "03"
                 l = {0, 0, 600, 300}
                 t = {0, 300, 600, 300}
                 w = {0, 0, 0, 0}
                 h = {0, 0, 0, 0}
-                AppState.Frame3Divider = New HitRegion(0, 290, 600, 20, 6, "SizeNS")
+                AppState.Shape03 = New HitRegion(0, 290, 600, 20, 6, "SizeNS")
             ' PictureBox4 stays zero-sized in "04" and "05".
             Case "04"
                 l = {0, 0, 600, 300}
                 t = {0, 300, 300, 300}
                 w = {300, 300, 300, 300}
-                AppState.Frame4HDivider = New HitRegion(0, 290, 600, 20, 7, "SizeNS")
-                AppState.Frame4VDivider = New HitRegion(290, 300, 20, 600, 8, "SizeWE")
+                AppState.Shape04 = New HitRegion(0, 290, 600, 20, 7, "SizeNS")
+                AppState.Shape05 = New HitRegion(290, 300, 20, 600, 8, "SizeWE")
             Case "05"
                 l = {0, 0, 300, 300}
                 t = {300, 0, 300, 300}
                 w = {0, 300, 600, 300}
-                AppState.Frame5HDivider = New HitRegion(0, 290, 600, 20, 9, "SizeNS")
-                AppState.Frame5VDivider = New HitRegion(290, 0, 20, 300, 10, "SizeWE")
+                AppState.Shape06 = New HitRegion(0, 290, 600, 20, 9, "SizeNS")
+                AppState.Shape07 = New HitRegion(290, 0, 20, 300, 10, "SizeWE")
             Case "06"
                 l = {0, 0, 350, 350}
                 t = {350, 0, 250, 250}
                 w = {0, 350, 250, 250}
                 h = {250, 250, 350, 350}
-                AppState.Frame6Corner = New HitRegion(330, 330, 20, 20, 11, "SizeNWSE")
-                AppState.Frame6VDivider = New HitRegion(240, 350, 20, 250, 13, "SizeWE")
-                AppState.Frame6HDivider = New HitRegion(350, 240, 250, 20, 12, "SizeNS")
+                AppState.Shape08 = New HitRegion(330, 330, 20, 20, 11, "SizeNWSE")
+                AppState.Shape10 = New HitRegion(240, 350, 20, 250, 13, "SizeWE")
+                AppState.Shape09 = New HitRegion(350, 240, 250, 20, 12, "SizeNS")
             Case "07"
                 t = {250, 0, 350, 350}
                 w = {0, 250, 350, 350}
                 h = {350, 350, 250, 250}
                 l = {0, 0, 250, 250}
-                AppState.Frame7Corner = New HitRegion(250, 330, 20, 20, 14, "SizeNESW") 'こっちは逆斜めに
-                AppState.Frame7HDivider = New HitRegion(0, 240, 250, 20, 15, "SizeNS")
-                AppState.Frame7VDivider = New HitRegion(340, 350, 20, 250, 16, "SizeWE")
+                AppState.Shape11 = New HitRegion(250, 330, 20, 20, 14, "SizeNESW") 'こっちは逆斜めに
+                AppState.Shape12 = New HitRegion(0, 240, 250, 20, 15, "SizeNS")
+                AppState.Shape13 = New HitRegion(340, 350, 20, 250, 16, "SizeWE")
             Case "08"
                 l = {0, 0, 350, 300}
                 t = {350, 0, 250, 300}
                 w = {0, 300, 250, 300}
                 h = {250, 300, 350, 300}
-                AppState.Frame8VDivider1 = New HitRegion(340, 0, 20, 300, 17, "SizeWE")
-                AppState.Frame8VDivider2 = New HitRegion(240, 300, 20, 300, 18, "SizeWE")
-                AppState.Frame8HDivider = New HitRegion(0, 290, 600, 20, 19, "SizeNS")
+                AppState.Shape14 = New HitRegion(340, 0, 20, 300, 17, "SizeWE")
+                AppState.Shape15 = New HitRegion(240, 300, 20, 300, 18, "SizeWE")
+                AppState.Shape16 = New HitRegion(0, 290, 600, 20, 19, "SizeNS")
             Case "09"
                 l = {0, 0, 300, 250}
                 t = {300, 0, 300, 350}
                 w = {0, 250, 300, 350}
                 h = {300, 350, 300, 250}
-                AppState.Frame9VDivider = New HitRegion(290, 0, 20, 600, 20, "SizeWE")
-                AppState.Frame9HDivider1 = New HitRegion(0, 240, 300, 20, 21, "SizeNS")
-                AppState.Frame9HDivider2 = New HitRegion(300, 340, 300, 20, 22, "SizeNS")
+                AppState.Shape17 = New HitRegion(290, 0, 20, 600, 20, "SizeWE")
+                AppState.Shape18 = New HitRegion(0, 240, 300, 20, 21, "SizeNS")
+                AppState.Shape19 = New HitRegion(300, 340, 300, 20, 22, "SizeNS")
         End Select
-        PictureBox1.Location = New Point(AppState.OriginX + l(0), AppState.OriginY + l(1))
+        PictureBox1.Location = New Point(gixevent + l(0), giyevent + l(1))
         PictureBox1.Width = l(2)
         PictureBox1.Height = l(3)
         PictureBox1.BorderStyle = BorderStyle.FixedSingle
-        PictureBox2.Location = New Point(AppState.OriginX + t(0), AppState.OriginY + t(1))
+        PictureBox2.Location = New Point(gixevent + t(0), giyevent + t(1))
         PictureBox2.Width = t(2)
         PictureBox2.Height = t(3)
-        PictureBox3.Location = New Point(AppState.OriginX + w(0), AppState.OriginY + w(1))
+        PictureBox3.Location = New Point(gixevent + w(0), giyevent + w(1))
         PictureBox3.Width = w(2)
         PictureBox3.Height = w(3)
-        PictureBox4.Location = New Point(AppState.OriginX + h(0), AppState.OriginY + h(1))
+        PictureBox4.Location = New Point(gixevent + h(0), giyevent + h(1))
         PictureBox4.Width = h(2)
         PictureBox4.Height = h(3)
         ' Set only after the old tag has served ClearSelection and the button reset.

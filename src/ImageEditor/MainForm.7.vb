@@ -3,7 +3,7 @@ Partial Public Class MainForm
     Inherits Form
 
     ''' <summary>
-    ''' Recomputes pane sizes and positions for the layout in AppState.Div, then rescales and refits
+    ''' Recomputes pane sizes and positions for the layout in AppState.CurrentFrameTag, then rescales and refits
     ''' every pane that layout uses. deltaX and deltaY are divider drag amounts in pixels and are
     ''' only applied in the drag branches. If Div matches no case (the match is on the exact text,
     ''' so "1" is not "01"), nothing changes.
@@ -26,7 +26,7 @@ Partial Public Class MainForm
         '                               pic1 width = pic2 width
         '                               commonheight = pic1 height = pic2 height =>pic1 width/pic2 width ration = common width /pic2 width
         '                               so if I drag Picture box size, I should compute  value that common width to get  all picturebox size. 
-        Select Case AppState.Div
+        Select Case AppState.CurrentFrameTag
             Case "01"
                 ' With a single pane, the pane fills the whole outer area and tabEnstateD is not
                 ' consulted.
@@ -51,7 +51,7 @@ Partial Public Class MainForm
                     PictureBox2.Width = PictureBox2.Width - deltaX
                     PictureBox2.Location = New Point(PictureBox2.Location.X + deltaX, PictureBox2.Location.Y)
                     ' The divider offset is the running total of all drags, not the latest delta.
-                    AppState.Divider05.OffsetX += deltaX
+                    AppState.Shape02.OffsetX += deltaX
                 End If
                 ScalePage(Box1Layout, PictureBox1.Width / Pic1WT, PictureBox1.Height / Pic1HT)
                 ScalePage(Box2Layout, PictureBox2.Width / Pic2WT, PictureBox2.Height / Pic2HT)
@@ -78,9 +78,9 @@ Partial Public Class MainForm
                     PictureBox1.Height = PictureBox1.Height + deltaY
                     PictureBox2.Location = New Point(PictureBox2.Location.X, PictureBox2.Location.Y + deltaY)
                     PictureBox2.Height = PictureBox2.Height - deltaY
-                    AppState.Divider06.OffsetY += deltaY
+                    AppState.Shape03.OffsetY += deltaY
                     ' Only this drag branch resets checkarea after the drag is applied.
-                    AppState.checkarea = AppState.blankArea
+                    AppState.checkarea = AppState.NoRegion
                 End If
 
                 ScalePage(Box1Layout, PictureBox1.Width / Pic1WT, PictureBox1.Height / Pic1HT)
@@ -104,7 +104,7 @@ Partial Public Class MainForm
                         PictureBox2.Width = PictureBox2.Width + deltaX
                         PictureBox3.Width = PictureBox3.Width - deltaX
                         PictureBox3.Location = New Point(PictureBox3.Location.X + deltaX, PictureBox3.Location.Y)
-                        AppState.Divider08.OffsetX += deltaX
+                        AppState.Shape05.OffsetX += deltaX
                     Case 7
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' Both lower panes move down and shrink together because they share the
@@ -114,7 +114,7 @@ Partial Public Class MainForm
                         PictureBox2.Location = New Point(PictureBox2.Location.X, PictureBox2.Location.Y + deltaY)
                         PictureBox3.Height = PictureBox3.Height - deltaY
                         PictureBox3.Location = New Point(PictureBox3.Location.X, PictureBox3.Location.Y + deltaY)
-                        AppState.Divider07.OffsetY += deltaY
+                        AppState.Shape04.OffsetY += deltaY
                 End Select
 
                 ' Scaling runs for all panes even when only one divider moved. Panes whose size
@@ -139,7 +139,7 @@ Partial Public Class MainForm
                         PictureBox1.Width = PictureBox1.Width + deltaX
                         PictureBox2.Width = PictureBox2.Width - deltaX
                         PictureBox2.Location = New Point(PictureBox2.Location.X + deltaX, PictureBox2.Location.Y)
-                        AppState.Divider10.OffsetX += deltaX
+                        AppState.Shape07.OffsetX += deltaX
                     Case 9
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' Both upper panes grow by deltaY because the divider above pane 3 spans
@@ -148,7 +148,7 @@ Partial Public Class MainForm
                         PictureBox2.Height = PictureBox2.Height + deltaY
                         PictureBox3.Height = PictureBox3.Height - deltaY
                         PictureBox3.Location = New Point(PictureBox3.Location.X, PictureBox3.Location.Y + deltaY)
-                        AppState.Divider09.OffsetY += deltaY
+                        AppState.Shape06.OffsetY += deltaY
                 End Select
 
                 ScalePage(Box1Layout, PictureBox1.Width / Pic1WT, PictureBox1.Height / Pic1HT)
@@ -180,8 +180,8 @@ Partial Public Class MainForm
                         PictureBox2.Location = New Point(PictureBox2.Location.X + deltaX, PictureBox2.Location.Y)
 
                         ' Both axes of the corner drag are recorded on the same divider.
-                        AppState.Divider11.OffsetX += deltaX
-                        AppState.Divider11.OffsetY += deltaY
+                        AppState.Shape08.OffsetX += deltaX
+                        AppState.Shape08.OffsetY += deltaY
                     Case 12
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the right column's horizontal divider. Only panes 2 and 4
@@ -189,7 +189,7 @@ Partial Public Class MainForm
                         PictureBox2.Height = PictureBox2.Height + deltaY
                         PictureBox4.Location = New Point(PictureBox4.Location.X, PictureBox4.Location.Y + deltaY)
                         PictureBox4.Height = PictureBox4.Height - deltaY
-                        AppState.Divider12.OffsetY += deltaY
+                        AppState.Shape09.OffsetY += deltaY
                     Case 13
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the bottom row's vertical divider, independent of the top row's
@@ -197,7 +197,7 @@ Partial Public Class MainForm
                         PictureBox3.Width = PictureBox3.Width + deltaX
                         PictureBox4.Width = PictureBox4.Width - deltaX
                         PictureBox4.Location = New Point(PictureBox4.Location.X + deltaX, PictureBox4.Location.Y)
-                        AppState.Divider13.OffsetX += deltaX
+                        AppState.Shape10.OffsetX += deltaX
                 End Select
 
                 ScalePage(Box1Layout, PictureBox1.Width / Pic1WT, PictureBox1.Height / Pic1HT)
@@ -227,22 +227,22 @@ Partial Public Class MainForm
                         PictureBox1.Width = PictureBox1.Width + deltaX
                         PictureBox4.Location = New Point(PictureBox4.Location.X, PictureBox4.Location.Y + deltaY)
                         PictureBox4.Height = PictureBox4.Height - deltaY
-                        AppState.Divider14.OffsetX += deltaX
-                        AppState.Divider14.OffsetY += deltaY
+                        AppState.Shape11.OffsetX += deltaX
+                        AppState.Shape11.OffsetY += deltaY
                     Case 16
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the bottom row's vertical divider. Only panes 3 and 4 change.
                         PictureBox3.Width = PictureBox3.Width + deltaX
                         PictureBox4.Width = PictureBox4.Width - deltaX
                         PictureBox4.Location = New Point(PictureBox4.Location.X + deltaX, PictureBox4.Location.Y)
-                        AppState.Divider16.OffsetX += deltaX
+                        AppState.Shape13.OffsetX += deltaX
                     Case 15
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the left column's horizontal divider. Only panes 1 and 3 change.
                         PictureBox1.Height = PictureBox1.Height + deltaY
                         PictureBox3.Location = New Point(PictureBox3.Location.X, PictureBox3.Location.Y + deltaY)
                         PictureBox3.Height = PictureBox3.Height - deltaY
-                        AppState.Divider15.OffsetY += deltaY
+                        AppState.Shape12.OffsetY += deltaY
                 End Select
 
                 ScalePage(Box1Layout, PictureBox1.Width / Pic1WT, PictureBox1.Height / Pic1HT)
@@ -272,7 +272,7 @@ Partial Public Class MainForm
                         PictureBox3.Location = New Point(PictureBox3.Location.X, PictureBox4.Location.Y + deltaY)
                         PictureBox4.Height = PictureBox4.Height - deltaY
                         PictureBox4.Location = New Point(PictureBox4.Location.X, PictureBox4.Location.Y + deltaY)
-                        AppState.Divider19.OffsetY += deltaY
+                        AppState.Shape16.OffsetY += deltaY
                     Case 17
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the top row's vertical divider. Only panes 1 and 2 change.
@@ -280,7 +280,7 @@ Partial Public Class MainForm
                         PictureBox2.Width = PictureBox2.Width - deltaX
                         PictureBox2.Location = New Point(PictureBox2.Location.X + deltaX, PictureBox2.Location.Y)
 
-                        AppState.Divider17.OffsetX += deltaX
+                        AppState.Shape14.OffsetX += deltaX
 
                     Case 18
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
@@ -288,7 +288,7 @@ Partial Public Class MainForm
                         PictureBox3.Width = PictureBox3.Width + deltaX
                         PictureBox4.Width = PictureBox4.Width - deltaX
                         PictureBox4.Location = New Point(PictureBox4.Location.X + deltaX, PictureBox4.Location.Y)
-                        AppState.Divider18.OffsetX += deltaX
+                        AppState.Shape15.OffsetX += deltaX
 
 
                 End Select
@@ -320,14 +320,14 @@ Partial Public Class MainForm
                         PictureBox2.Location = New Point(PictureBox2.Location.X + deltaX, PictureBox2.Location.Y)
                         PictureBox4.Width = PictureBox4.Width - deltaX
                         PictureBox4.Location = New Point(PictureBox4.Location.X + deltaX, PictureBox4.Location.Y)
-                        AppState.Divider20.OffsetX += deltaX
+                        AppState.Shape17.OffsetX += deltaX
                     Case 21
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the left column's horizontal divider. Only panes 1 and 3 change.
                         PictureBox1.Height = PictureBox1.Height + deltaY
                         PictureBox3.Height = PictureBox3.Height - deltaY
                         PictureBox3.Location = New Point(PictureBox3.Location.X, PictureBox3.Location.Y + deltaY)
-                        AppState.Divider21.OffsetY += deltaY
+                        AppState.Shape18.OffsetY += deltaY
                     Case 22
                         ScreenLayout.ClampByCategory(AppState.checkarea, deltaX, deltaY)
                         ' This is the right column's horizontal divider. Only panes 2 and 4
@@ -335,7 +335,7 @@ Partial Public Class MainForm
                         PictureBox2.Height = PictureBox2.Height + deltaY
                         PictureBox4.Height = PictureBox4.Height - deltaY
                         PictureBox4.Location = New Point(PictureBox4.Location.X, PictureBox4.Location.Y + deltaY)
-                        AppState.Divider22.OffsetY += deltaY
+                        AppState.Shape19.OffsetY += deltaY
                 End Select
 
                 ScalePage(Box1Layout, PictureBox1.Width / Pic1WT, PictureBox1.Height / Pic1HT)

@@ -17,12 +17,12 @@ Partial Public Class MainForm
         Dim PictureBoxRectangle As RectangleF
         ' The source rectangle is stretched over the whole canvas. Shrinking SourceWidth through
         ' ScalePage therefore zooms in: 800 wide scaled by 0.5 gives 400, drawn twice as wide.
-        PictureBoxRectangle = New RectangleF(Slots(asd).SourceX, Slots(asd).SourceY, Slots(asd).SourceWidth, Slots(asd).SourceHeight)
+        PictureBoxRectangle = New RectangleF(Slots(asd).top_x, Slots(asd).top_y, Slots(asd).bottom_x, Slots(asd).bottom_y)
         Dim DestRectangle As RectangleF
-        DestRectangle = New RectangleF(0, 0, Slots(asd).Canvas.Width, Slots(asd).Canvas.Height)
+        DestRectangle = New RectangleF(0, 0, Slots(asd).ViewBox.Width, Slots(asd).ViewBox.Height)
 
         '--------通常MODE------------
-        If IsNothing(Slots(asd).SourceImage) = False AndAlso Slots(asd).ImageVisible Then
+        If IsNothing(Slots(asd).imgsrc) = False AndAlso Slots(asd).IsLoaded Then
 
             Dim backBrush As SolidBrush
             Dim myBrush As Color
@@ -44,11 +44,11 @@ Partial Public Class MainForm
 
             '画像を描く
             Dim gu As GraphicsUnit = GraphicsUnit.Pixel 'グラフィックス単位の設定
-            e.Graphics.DrawImage(Slots(asd).SourceImage, DestRectangle, _
+            e.Graphics.DrawImage(Slots(asd).imgsrc, DestRectangle, _
                                 PictureBoxRectangle, gu)
 
             '枠を描く
-            Dim pen As New Pen(Slots(asd).BorderColor, Slots(asd).BorderWidth)
+            Dim pen As New Pen(Slots(asd).Pencolor, Slots(asd).PenWidth)
             ' Inset keeps the whole border inside the rectangle. Otherwise the right and bottom
             ' halves at Width and Height would fall outside the control.
             pen.Alignment = Drawing2D.PenAlignment.Inset
@@ -63,7 +63,7 @@ Partial Public Class MainForm
                 ' stored per-line values. An ArrowType outside 1 to 4 keeps this start arrow and
                 ' no custom end cap.
                 pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(AppState.ArrowSize, AppState.ArrowSize)
-                Select Case AppState.ArrowType
+                Select Case AppState.LineType
                     Case 1
                         pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
                         pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
@@ -122,7 +122,7 @@ Partial Public Class MainForm
             For i = 1 To AppState.MaxItems
                 If Slots(asd).LineVisible(i) = True Then
 
-                    Dim Stype = Slots(asd).LineArrowType(i)
+                    Dim Stype = Slots(asd).LineTypes(i)
 
                     pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(asd).LineArrowSize(i), Slots(asd).LineArrowSize(i))
 
@@ -162,25 +162,25 @@ Partial Public Class MainForm
                 ' taking text input.
                 zz = GetPage(sender.Tag)
 
-                If zz.Key = AppState.TextPage.Key Then
+                If zz.afx_Catename = AppState.chr.afx_Catename Then
                     Dim mypen As New Pen(Color.Red, 1)
                     mypen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
                     e.Graphics.DrawRectangle(mypen, Slots(asd).TextX(0), Slots(asd).TextY(0), 100, 20)
                 End If
 
-                If Slots(asd).TextVisible(0) Then
-                    myFont = Slots(asd).TextFont(0)
+                If Slots(asd).Drawn(0) Then
+                    myFont = Slots(asd).Fonts(0)
                     Dim outputstring As New StringFormat
                     Dim myBrushf As SolidBrush
-                    myBrushf = New SolidBrush(Slots(asd).TextColor(0))
+                    myBrushf = New SolidBrush(Slots(asd).Colors(0))
 
-                    e.Graphics.DrawString(Slots(asd).TextValue(0), myFont, myBrushf, Slots(asd).TextX(0), Slots(asd).TextY(0))
+                    e.Graphics.DrawString(Slots(asd).Texts(0), myFont, myBrushf, Slots(asd).TextX(0), Slots(asd).TextY(0))
 
                     ' Text is measured on a scratch bitmap after drawing, with wrapping at 1000
                     ' pixels. The size kept is from the last paint.
                     Dim image As New Bitmap(PictureBox1.Width, PictureBox1.Height)
                     Dim g As Graphics = Graphics.FromImage(image)
-                    Dim SizeF = g.MeasureString(Slots(asd).TextValue(0), myFont, 1000, outputstring)
+                    Dim SizeF = g.MeasureString(Slots(asd).Texts(0), myFont, 1000, outputstring)
                     Slots(asd).TextWidth(0) = SizeF.Width
                     Slots(asd).TextHeight(0) = SizeF.Height
 
@@ -193,28 +193,28 @@ Partial Public Class MainForm
 
             For i = 1 To AppState.MaxItems
 
-                If Slots(asd).TextVisible(i) = True Then
-                    myFont = Slots(asd).TextFont(i)
+                If Slots(asd).Drawn(i) = True Then
+                    myFont = Slots(asd).Fonts(i)
                     Dim myBrushf As SolidBrush
-                    myBrushf = New SolidBrush(Slots(asd).TextColor(i))
-                    Dim text2 = Slots(asd).TextValue(i)
+                    myBrushf = New SolidBrush(Slots(asd).Colors(i))
+                    Dim text2 = Slots(asd).Texts(i)
                     Dim textX = Slots(asd).TextX(i)
                     e.Graphics.DrawString(text2, myFont, myBrushf, textX, Slots(asd).TextY(i))
                 End If
             Next
 
             '------署名文字--------
-            If Slots(asd).SignatureVisible Or Slots(asd).CopyrightVisible Then
+            If Slots(asd).SignatureVisible Or Slots(asd).sigison Then
 
-                Dim opacity1 As Integer = Slots(asd).SignatureAlpha
-                Dim signaturecolor As Color = Slots(asd).SignatureColor
+                Dim opacity1 As Integer = Slots(asd).CaptionAlpha
+                Dim signaturecolor As Color = Slots(asd).CaptionColor
                 Dim myBrushf As SolidBrush
                 myBrushf = New SolidBrush(Color.FromArgb(opacity1, signaturecolor))
 
-                Dim myFont2 As Font = Slots(asd).SignatureFont
-                Dim text As String = Slots(asd).SignatureText
+                Dim myFont2 As Font = Slots(asd).CaptionFont
+                Dim text As String = Slots(asd).CaptionText
 
-                If Slots(asd).CopyrightVisible Then
+                If Slots(asd).sigison Then
                     opacity1 = My.Settings.signature1A
                     signaturecolor = My.Settings.signature1Color
                     text = My.Settings.signature1Text
@@ -222,7 +222,7 @@ Partial Public Class MainForm
 
                     myBrushf = New SolidBrush(Color.FromArgb(opacity1, signaturecolor))
 
-                    e.Graphics.DrawString(text, myFont2, myBrushf, My.Settings.CopyrightLeftOffset, Slots(asd).Canvas.Height - My.Settings.CopyrightBottomOffset)
+                    e.Graphics.DrawString(text, myFont2, myBrushf, My.Settings.CopyrightLeftOffset, Slots(asd).ViewBox.Height - My.Settings.CopyrightBottomOffset)
 
                 Else
                     e.Graphics.DrawString(text, myFont2, myBrushf, Slots(asd).SignatureX, Slots(asd).SignatureY)
@@ -260,12 +260,12 @@ Partial Public Class MainForm
         z = GetPage(in_pictbox.Tag)
 
         ' An open text entry or line edit blocks every click, either button, until it is finished.
-        If AppState.TextEditing And CharacterAShown = True Then
+        If AppState.ReChrWrite And CharacterAShown = True Then
             MessageBox.Show("文字の入力を先に完了させて下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
 
-        If AppState.LineEditing Then
+        If AppState.IsEditingLine Then
             MessageBox.Show("線の編集を先に完了させて下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -290,9 +290,9 @@ Partial Public Class MainForm
             ' check on z, since it does not use z.
             gra = HitTestEllipse(FormPoint)
             If gra <> 0 Then '移動枠があり
-                AppState.FrameSelected = True
-                AppState.SelectedFrame = gra
-                AppState.TextPage = z
+                AppState.EditFlg = True
+                AppState.ChrTextCount = gra
+                AppState.chr = z
                 OpenPreviewWindow()
                 Exit Sub
             End If
@@ -307,9 +307,9 @@ Partial Public Class MainForm
             For jj = 1 To AppState.MaxItems
                 If z.LineVisible(jj) = True Then
                     If ScreenLayout.IsNearLine(z.LineStartX(jj), z.LineStartY(jj), z.LineEndX(jj), z.LineEndY(jj), e.X, e.Y) Then
-                        AppState.LineEditing = True
-                        AppState.EditLineIndex = jj
-                        AppState.EditLinePage = z
+                        AppState.IsEditingLine = True
+                        AppState.SelectedLine = jj
+                        AppState.Canvas = z
                         LineStyleForm.StartPosition = FormStartPosition.Manual
                         LineStyleForm.Location = New Point(Me.Location.X + 700, Me.Location.Y + 20) '右にセット
                         Dim fdf As New LineStyleForm
@@ -359,7 +359,7 @@ Partial Public Class MainForm
                 End If
             End If
 
-            z.Canvas.Invalidate()
+            z.ViewBox.Invalidate()
 
             ' A right click never leaves a drag pending.
             AppState.DragReady = False
@@ -406,10 +406,10 @@ Partial Public Class MainForm
         Next
 
         If AppState.LineMode Then
-            If z.SourceImage Is Nothing Then
+            If z.imgsrc Is Nothing Then
                 MessageBox.Show("画像がロードされるまでは、線は作成できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 AppState.LineMode = False
-                Button_MakeLine.Image = Image.FromFile(AppState.ImageFolder & "\line.bmp")
+                Button_MakeLine.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\line.bmp"))
                 Exit Sub
             End If
 
@@ -420,7 +420,7 @@ Partial Public Class MainForm
             z.LineStartY(0) = asd.Y
             z.LineColor(0) = AppState.LineColor
             z.LineWidth(0) = AppState.LineWidth
-            z.LineArrowType(0) = AppState.ArrowType
+            z.LineTypes(0) = AppState.LineType
             z.LineVisible(0) = True '線描画開始
 
             Dim kata As Double
@@ -460,10 +460,10 @@ Partial Public Class MainForm
         End If
 
         If AppState.EllipseMode Then
-            If z.SourceImage Is Nothing Then
+            If z.imgsrc Is Nothing Then
                 MessageBox.Show("画像がロードされるまでは、楕円は作成できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 AppState.EllipseMode = False
-                Button_ellipse.Image = Image.FromFile(AppState.ImageFolder & "\ellipse.bmp")
+                Button_ellipse.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\ellipse.bmp"))
                 Exit Sub
             End If
 
@@ -486,7 +486,7 @@ Partial Public Class MainForm
         ' Clicks outside OuterWidth x OuterHeight in canvas coordinates are dropped here. Line and
         ' ellipse creation were already handled above this check.
         ArrowRegion = New HitRegion(0, 0, OuterWidth, OuterHeight, 0, "")
-        If ArrowRegion.Contains(FormPoint) Then
+        If ArrowRegion.IsTouchCable(FormPoint) Then
             'OK　画像内の座標
         Else
             Exit Sub
@@ -495,23 +495,23 @@ Partial Public Class MainForm
         '--------------------文字----------------
         If CharacterAShown Then
 
-            If z.SourceImage Is Nothing Then
+            If z.imgsrc Is Nothing Then
                 CharacterAShown = False
-                AppState.TextEditing = False
-                Button_A.Image = Image.FromFile(AppState.ImageFolder & "\character.bmp")
+                AppState.ReChrWrite = False
+                Button_A.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
                 MessageBox.Show("画像がロードされるまでは、文字は作成できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
 
             '----------------文字作成ENTRY----------------
-            AppState.TextEditing = True
-            AppState.TextPage = z
+            AppState.ReChrWrite = True
+            AppState.chr = z
             AppState.DragReady = False
-            Button_A.Image = Image.FromFile(AppState.ImageFolder & "\characterA.bmp")
-            AppState.FrameSelected = False
+            Button_A.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\characterA.bmp"))
+            AppState.EditFlg = False
             z.TextX(0) = AppState.ClickPoint.X
             z.TextY(0) = AppState.ClickPoint.Y
-            z.Canvas.Invalidate()
+            z.ViewBox.Invalidate()
 
             OpenPreviewWindow()
 
@@ -545,12 +545,12 @@ Partial Public Class MainForm
             Cursor.Current = SignatureCursor
         End If
 
-        Dim target As HitRegion = ScreenLayout.FindTarget(FormPoint, AppState.TargetName)
+        Dim target As HitRegion = ScreenLayout.FindTarget(FormPoint, AppState.CurrentFrameTag)
 
         ' An unlisted CursorName leaves the current cursor unchanged.
         If HitRegion.Differs(target, AppState.NoRegion) Then
-            AppState.CurrentRegion = target
-            AppState.CurrentRegionId = target.Id
+            AppState.checkarea = target
+            AppState.tabEnstateD = target.Id
             OriginalCursor = Cursor.Current
             Select Case target.CursorName 'カーソルの種類
                 Case "SizeWE"
@@ -570,7 +570,7 @@ Partial Public Class MainForm
         Else
 
             Cursor.Current = Cursors.Hand '手のひら
-            AppState.CurrentRegion = AppState.NoRegion
+            AppState.checkarea = AppState.NoRegion
 
             ' DragReady was set True at entry, and every path that clears it exits earlier, so it
             ' is always True here.
@@ -586,7 +586,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Copies the line in slot 0 into the first free slot 1 to MaxItems, searched on
-    ''' AppState.ActivePage. When all slots are full, the line stays in slot 0 and LineMode stays
+    ''' AppState.crr. When all slots are full, the line stays in slot 0 and LineMode stays
     ''' on.
     ''' </summary>
     Public Sub FinishLineDrawing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -597,7 +597,7 @@ Partial Public Class MainForm
             Dim iz As Integer
             For iz = 1 To AppState.MaxItems
 
-                If AppState.ActivePage.LineVisible(iz) = False Then
+                If AppState.crr.LineVisible(iz) = False Then
                     ibv = True
                     Exit For '空いてますよ
                 End If
@@ -620,7 +620,7 @@ Partial Public Class MainForm
             za.LineEndY(iz) = za.LineEndY(0)
             ' Arrow type, size, width and color come from the current tool settings, not from slot
             ' 0.
-            za.LineArrowType(iz) = AppState.ArrowType
+            za.LineTypes(iz) = AppState.LineType
             za.LineArrowSize(iz) = AppState.ArrowSize
             za.LineWidth(iz) = AppState.LineWidth
             za.LineColor(iz) = AppState.LineColor
@@ -647,8 +647,8 @@ Partial Public Class MainForm
         Dim x As Single = c.X + clientPoint.X
         Dim y As Single = c.Y + clientPoint.Y
 
-        c.X = x - AppState.CanvasOffsetX
-        c.Y = y - AppState.CanvasOffsetY
+        c.X = x - gixevent
+        c.Y = y - giyevent
 
         Return c
 
@@ -674,8 +674,8 @@ Partial Public Class MainForm
 
     Public Sub ScalePage(ByRef page As AnnotationState, ByVal scaleX As Single, ByVal scaleY As Single)
 
-        page.SourceWidth = page.SourceWidth * scaleX
-        page.SourceHeight = page.SourceHeight * scaleY
+        page.bottom_x = page.bottom_x * scaleX
+        page.bottom_y = page.bottom_y * scaleY
 
     End Sub
 
@@ -685,14 +685,14 @@ Partial Public Class MainForm
     Private Sub HandleMoveRight(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rotateRight.Click
 
         If IsSubFormOpen() Then Exit Sub
-        RotateImage(AppState.ActivePage, "Right")
+        RotateImage(AppState.crr, "Right")
 
     End Sub
 
     Private Sub HandleMoveLeft(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rotateLeft.Click
 
         If IsSubFormOpen() Then Exit Sub
-        RotateImage(AppState.ActivePage, "Left")
+        RotateImage(AppState.crr, "Left")
 
     End Sub
 

@@ -17,15 +17,15 @@ Partial Public Class MainForm
         End If
 
         Dim clientPoint As Point = Me.PointToClient(Cursor.Position)
-        Dim viewPoint As New Point(clientPoint.X - AppState.ViewOffsetX, clientPoint.Y - AppState.ViewOffsetY)
+        Dim viewPoint As New Point(clientPoint.X - gixevent, clientPoint.Y - giyevent)
 
         ' Outside ArrowRegion the cursor is left to the rest of the form.
-        If Not ArrowRegion.HitTest(viewPoint) Then Exit Sub
+        If Not ArrowRegion.IsTouchCable(viewPoint) Then Exit Sub
 
-        Dim eb As HitRegion = ScreenLayout.FindTarget(viewPoint, AppState.LayoutMode)
+        Dim eb As HitRegion = ScreenLayout.FindTarget(viewPoint, AppState.CurrentFrameTag)
 
         ' Cursor names not listed below leave the cursor unchanged.
-        If HitRegion.IsActive(eb, AppState.ActiveRegion) Then
+        If HitRegion.Differs(eb, AppState.NoRegion) Then
             Select Case eb.CursorName
                 Case "SizeWE"
                     Cursor.Current = System.Windows.Forms.Cursors.SizeWE
@@ -60,12 +60,12 @@ Partial Public Class MainForm
         ' Adding the offset back cancels the one taken off above, so dx,dy are the cursor relative
         ' to the panel, the frame the line endpoints are stored in. Example: client (250,130) over
         ' a panel at (200,100) gives (50,30).
-        dx = viewPoint.X + AppState.ViewOffsetX - state.HostPanel.Location.X
-        dy = viewPoint.Y + AppState.ViewOffsetY - state.HostPanel.Location.Y
+        dx = viewPoint.X + gixevent - state.ViewBox.Location.X
+        dy = viewPoint.Y + giyevent - state.ViewBox.Location.Y
 
         ' Both endpoint handles are tested before the line body, and the first line hit wins, so
         ' where lines overlap the lowest index sets the cursor.
-        For i = 1 To AppState.MaxLines
+        For i = 1 To AppState.MaxItems
             If state.LineVisible(i) = True Then
                 Dim rec As Drawing.Rectangle
                 ' A 14x14 square centred on the endpoint. Rectangle.Contains leaves out the right
@@ -84,8 +84,8 @@ Partial Public Class MainForm
                 If ScreenLayout.IsNearLine(state.LineStartX(i), state.LineStartY(i), state.LineEndX(i), state.LineEndY(i), dx, dy) Then
                     ' While a line is selected, only that line shows the changing cursor. Hovering
                     ' any other line still ends the search, but leaves the cursor as it was.
-                    If AppState.IsLineSelected Then
-                        If state.Key = AppState.SelectedAnnotation.Key And i = AppState.SelectedLineIndex Then
+                    If AppState.IsEditingLine Then
+                        If state.afx_Catename = AppState.Canvas.afx_Catename And i = AppState.SelectedLine Then
                             Cursor.Current = ChangingCursor
                         End If
                     Else
@@ -98,8 +98,8 @@ Partial Public Class MainForm
         Next
 
         ' Reached only when no handle or line is under the cursor.
-        If state.HasPicture = True Then
-            Dim rec4 As New Drawing.Rectangle(state.PictureX, state.PictureY, state.PictureWidth, state.PictureHeight)
+        If state.SignatureVisible = True Then
+            Dim rec4 As New Drawing.Rectangle(state.SignatureX, state.SignatureY, state.SignatureWidth, state.SignatureHeight)
             If rec4.Contains(New Point(dx, dy)) Then
                 Cursor.Current = AreaCursor
             End If
@@ -156,7 +156,7 @@ Partial Public Class MainForm
         OuterWidth = h
         OuterHeight = neww
 
-        ScreenLayout.EnforceMinimumSize(AppState.LayoutMode, OuterWidth, OuterHeight)
+        ScreenLayout.EnforceMinimumSize(AppState.CurrentFrameTag, OuterWidth, OuterHeight)
 
         ' The text boxes are written after EnforceMinimumSize, so they show the size it leaves.
         ArrowRegion.Width = OuterWidth
@@ -173,7 +173,7 @@ Partial Public Class MainForm
         EastZone.Width = 25
         BottomEdgeRegion.Top = OuterHeight - 25
         BottomEdgeRegion.Height = 25
-        AppState.ImageMode = 2
+        AppState.tabEnstateD = 2
 
         ResizeBoxes(dx, dy)
         PictureBox1.Invalidate()
@@ -190,7 +190,7 @@ Partial Public Class MainForm
 
         ' The dialog opens 700 pixels right of and 20 below the main form's corner.
         LineStyleForm.Location = New Point(formposition.X + 700, formposition.Y + 20)
-        AppState.IsLineFormShown = True
+        AppState.IsNewLineMode = True
         Dim rapFrm As LineStyleForm = New LineStyleForm
         rapFrm.ShowDialog(Me)
 
@@ -199,8 +199,8 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnEllipseButtonClick(sender As System.Object, e As System.EventArgs) Handles Button_ellipse.Click
-        Button_ellipse.Image = System.Drawing.Bitmap.FromFile(AppState.ImageFolder + "\ellipseA.bmp")
-        AppState.IsEllipseMode = True
+        Button_ellipse.Image = System.Drawing.Bitmap.FromFile(IO.Path.GetFullPath(s_Imagedir + "\ellipseA.bmp"))
+        AppState.EllipseMode = True
         AppState.EllipseStep = 0
     End Sub
 
@@ -233,11 +233,11 @@ Partial Public Class MainForm
     'スクリーンタブのライン描画ボタン
     '同時に、ラインボタンの画像を変更
     Private Sub OnLineButtonClick(sender As System.Object, e As System.EventArgs) Handles Button_MakeLine.Click
-        If Form2.Visible Then Exit Sub
-        AppState.IsLineDrawMode = True
+        If CharacterEditForm.Visible Then Exit Sub
+        AppState.LineMode = True
 
         'ライン描画ボタンの画像を変更する
-        Button_MakeLine.Image = System.Drawing.Bitmap.FromFile(AppState.ImageFolder + "\lineA.bmp")
+        Button_MakeLine.Image = System.Drawing.Bitmap.FromFile(IO.Path.GetFullPath(s_Imagedir + "\lineA.bmp"))
 
     End Sub
 
@@ -246,27 +246,27 @@ Partial Public Class MainForm
         Dim linepen As Pen
         linepen = New Pen(AppState.LineColor, AppState.LineWidth)
 
-        For i = 1 To AppState.MaxLines
+        For i = 1 To AppState.MaxItems
             If x.LineVisible(i) = True Then
                 Dim arrow As Integer
-                arrow = x.ArrowType(i)
+                arrow = x.LineTypes(i)
                 ' Each case below sets both caps: 1 none, 2 end only, 3 start only, 4 both. The
                 ' pen is reused across lines, so any cap not set here carries over from the
                 ' previous line.
-                linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(x.ArrowSize(i), x.ArrowSize(i))
+                linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(x.LineArrowSize(i), x.LineArrowSize(i))
                 Select Case arrow
                     Case 1
                         linepen.CustomEndCap = New Drawing2D.AdjustableArrowCap(0, 0)
                         linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(0, 0)
                     Case 2
                         linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(0, 0)
-                        linepen.CustomEndCap = New Drawing2D.AdjustableArrowCap(x.ArrowSize(i), x.ArrowSize(i))
+                        linepen.CustomEndCap = New Drawing2D.AdjustableArrowCap(x.LineArrowSize(i), x.LineArrowSize(i))
                     Case 3
-                        linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(x.ArrowSize(i), x.ArrowSize(i))
+                        linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(x.LineArrowSize(i), x.LineArrowSize(i))
                         linepen.CustomEndCap = New Drawing2D.AdjustableArrowCap(0, 0)
                     Case 4
-                        linepen.CustomEndCap = New Drawing2D.AdjustableArrowCap(x.ArrowSize(i), x.ArrowSize(i))
-                        linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(x.ArrowSize(i), x.ArrowSize(i))
+                        linepen.CustomEndCap = New Drawing2D.AdjustableArrowCap(x.LineArrowSize(i), x.LineArrowSize(i))
+                        linepen.CustomStartCap = New Drawing2D.AdjustableArrowCap(x.LineArrowSize(i), x.LineArrowSize(i))
                 End Select
 
                 ' Each line's own width and colour override the AppState values the pen was
@@ -277,7 +277,7 @@ Partial Public Class MainForm
                 ' Converts panel-local endpoints back to drawing coordinates by adding the panel
                 ' location and taking off the view offset, the reverse of the conversion in
                 ' OnTimerTick.
-                drawarea.DrawLine(linepen, x.HostPanel.Location.X - AppState.ViewOffsetX + x.LineStartX(i), x.HostPanel.Location.Y - AppState.ViewOffsetY + x.LineStartY(i), x.HostPanel.Location.X - AppState.ViewOffsetX + x.LineEndX(i), x.HostPanel.Location.Y - AppState.ViewOffsetY + x.LineEndY(i))
+                drawarea.DrawLine(linepen, x.ViewBox.Location.X - gixevent + x.LineStartX(i), x.ViewBox.Location.Y - giyevent + x.LineStartY(i), x.ViewBox.Location.X - gixevent + x.LineEndX(i), x.ViewBox.Location.Y - giyevent + x.LineEndY(i))
 
             End If
 
@@ -309,14 +309,14 @@ Partial Public Class MainForm
 
         Dim i, ix As Integer
         ' Both loops start at index 0, so slot 0 is hidden along with 1 to MaxLines.
-        For i = 0 To AppState.MaxLines
+        For i = 0 To AppState.MaxItems
             Box1Layout.EllipseVisible(i) = False
             Box2Layout.EllipseVisible(i) = False
             Box3Layout.EllipseVisible(i) = False
             Box4Layout.EllipseVisible(i) = False
         Next i
 
-        For ix = 0 To AppState.MaxLines
+        For ix = 0 To AppState.MaxItems
             Box1Layout.LineVisible(ix) = False
             Box2Layout.LineVisible(ix) = False
             Box3Layout.LineVisible(ix) = False
@@ -332,7 +332,7 @@ Partial Public Class MainForm
 
     Public Function IsSubFormOpen() As Boolean
         ' Any open sub form blocks the resize and the line dialog.
-        If Form2.Visible Or LineStyleForm.Visible Then Return True
+        If CharacterEditForm.Visible Or LineStyleForm.Visible Then Return True
         Return False
     End Function
 
@@ -385,6 +385,14 @@ Partial Public Class MainForm
     End Sub
     Public Sub UpdateImageLabels()
         qvLabels()
+    End Sub
+
+    Public Sub RefreshAfterSettings()
+        '設定の変更(枠線、Copyright表示)を各フレームに反映する
+        PictureBox1.Invalidate()
+        PictureBox2.Invalidate()
+        PictureBox3.Invalidate()
+        PictureBox4.Invalidate()
     End Sub
 
     Private Sub qvLabels()

@@ -13,22 +13,22 @@ Module ScreenLayout
     Public Function FindTarget(ByRef position As Point, ByRef type As String) As HitRegion
         ' The cable and both switches are tested before any shape, so they win wherever they
         ' overlap a shape.
-        If Form1.cable.IsTouchCable(position) Then
-            Return Form1.cable
+        If MainForm.CornerGrip.IsTouchCable(position) Then
+            Return MainForm.CornerGrip
         End If
-        If Form1.switch1.IsTouchCable(position) Then
-            Return Form1.switch1
+        If MainForm.EastZone.IsTouchCable(position) Then
+            Return MainForm.EastZone
         End If
 
-        If Form1.switch2.IsTouchCable(position) Then
-            Return Form1.switch2
+        If MainForm.BottomEdgeRegion.IsTouchCable(position) Then
+            Return MainForm.BottomEdgeRegion
         End If
 
         ' Within each code, shapes are tested in the order written and the first hit wins. Code
         ' "01" returns Shape01 without a hit test.
         Select Case type
             Case "01"
-                Return AppState.Shape01
+                Return AppState.NoRegion
 
             Case "02"
                 If AppState.Shape02.IsTouchCable(position) Then
@@ -103,7 +103,7 @@ Module ScreenLayout
 
         ' When nothing is hit or the code is unknown, Shape01 is returned, so this function never
         ' returns Nothing.
-        Return AppState.Shape01
+        Return AppState.NoRegion
     End Function
 
     ''''''''''''''''''''''''''''
@@ -112,7 +112,7 @@ Module ScreenLayout
     Public Function ClampByCategory(ByRef f As HitRegion, ByRef x As Single, ByRef y As Single) As Boolean
         ' Types that are not listed, such as 1 to 4, leave x and y unchanged. The result is always
         ' True.
-        Select Case f.type
+        Select Case f.Id
             Case 5
                 ' x and y are Single here but Integer in the clamp routines. They are converted on
                 ' the way in and copied back afterwards, so any fraction is rounded.
@@ -157,13 +157,13 @@ Module ScreenLayout
     Public Sub ClampHorizontal(ByRef f As HitRegion, ByRef x As Integer, ByRef y As Integer)
         ' xPosition is the element's horizontal centre after offset x is applied. The limit 50 is
         ' the margin kept from each edge of the drawing area.
-        xPosition = f.x + f.width / 2
+        xPosition = f.Left + f.Width / 2
         xPosition += x
         If xPosition < 50 Then
             x = 50 - xPosition
         End If
-        If xPosition > Form1.AreaWidth - 50 Then
-            x = Form1.AreaWidth - 50 - xPosition
+        If xPosition > MainForm.OuterWidth - 50 Then
+            x = MainForm.OuterWidth - 50 - xPosition
         End If
     End Sub
 
@@ -171,36 +171,36 @@ Module ScreenLayout
     Public Sub ClampVertical(ByRef f As HitRegion, ByRef x As Integer, ByRef y As Integer)
         ' yPosition is the element's vertical centre after offset y is applied, checked against
         ' the same 50 margin.
-        yPosition = f.y + f.height / 2
+        yPosition = f.Top + f.Height / 2
         yPosition += y
         If yPosition < 50 Then
             y = 50 - yPosition
         End If
 
-        If yPosition > Form1.AreaHeight - 50 Then
-            y = Form1.AreaHeight - 50 - yPosition
+        If yPosition > MainForm.OuterHeight - 50 Then
+            y = MainForm.OuterHeight - 50 - yPosition
         End If
     End Sub
 
     ' Set location by height and width
     Public Sub ClampBoth(ByRef f As HitRegion, ByRef x As Integer, ByRef y As Integer)
-        xPosition = f.x + f.width / 2
+        xPosition = f.Left + f.Width / 2
         xPosition += x
         If xPosition < 50 Then
             x = 50 - xPosition
         End If
-        If xPosition > Form1.AreaWidth - 50 Then
-            x = Form1.AreaWidth - 50 - xPosition
+        If xPosition > MainForm.OuterWidth - 50 Then
+            x = MainForm.OuterWidth - 50 - xPosition
         End If
 
-        yPosition = f.y + f.height / 2
+        yPosition = f.Top + f.Height / 2
         yPosition += y
         If yPosition < 50 Then
             y = 50 - yPosition
         End If
 
-        If yPosition > Form1.AreaHeight - 50 Then
-            y = Form1.AreaHeight - 50 - yPosition
+        If yPosition > MainForm.OuterHeight - 50 Then
+            y = MainForm.OuterHeight - 50 - yPosition
         End If
     End Sub
 
@@ -210,31 +210,31 @@ Module ScreenLayout
     Public Function GetButtonByCode(ByVal way As String) As Button
         Select Case way
             Case "01"
-                Return Form1.Button1
+                Return MainForm.Button1
 
             Case "02"
-                Return Form1.Button2
+                Return MainForm.Button2
 
             Case "03"
-                Return Form1.Button3
+                Return MainForm.Button3
 
             Case "04"
-                Return Form1.Button4
+                Return MainForm.Button4
 
             Case "05"
-                Return Form1.Button5
+                Return MainForm.Button5
 
             Case "06"
-                Return Form1.Button6
+                Return MainForm.Button6
 
             Case "07"
-                Return Form1.Button7
+                Return MainForm.Button7
 
             Case "08"
-                Return Form1.Button8
+                Return MainForm.Button8
 
             Case "09"
-                Return Form1.Button9
+                Return MainForm.Button9
         End Select
 
         ' Unknown codes give Nothing, so callers must check the result before using it.
@@ -274,8 +274,8 @@ Module ScreenLayout
                 End If
 
             Case "02"
-                If x < Form1.PictureBox1.Width + yUp Then
-                    x = Form1.PictureBox1.Width + yUp
+                If x < MainForm.PictureBox1.Width + yUp Then
+                    x = MainForm.PictureBox1.Width + yUp
                 End If
 
                 If y < yMin Then
@@ -287,40 +287,40 @@ Module ScreenLayout
                     x = yUp
                 End If
 
-                If y < Form1.PictureBox1.Height + yMin Then
-                    y = Form1.PictureBox1.Height + yMin
+                If y < MainForm.PictureBox1.Height + yMin Then
+                    y = MainForm.PictureBox1.Height + yMin
                 End If
 
             Case "04"
-                If x < Form1.PictureBox2.Width + yUp Then
-                    x = Form1.PictureBox2.Width + yUp
+                If x < MainForm.PictureBox2.Width + yUp Then
+                    x = MainForm.PictureBox2.Width + yUp
                 End If
 
-                If y < Form1.PictureBox1.Height + yMin Then
-                    y = Form1.PictureBox1.Height + yMin
+                If y < MainForm.PictureBox1.Height + yMin Then
+                    y = MainForm.PictureBox1.Height + yMin
                 End If
 
             Case "05", "06"
-                If x < Form1.PictureBox1.Width + yUp Then
-                    x = Form1.PictureBox1.Width + yUp
+                If x < MainForm.PictureBox1.Width + yUp Then
+                    x = MainForm.PictureBox1.Width + yUp
                 End If
 
-                If y < Form1.PictureBox1.Height + yMin Then
-                    y = Form1.PictureBox1.Height + yMin
+                If y < MainForm.PictureBox1.Height + yMin Then
+                    y = MainForm.PictureBox1.Height + yMin
                 End If
 
             Case "07"
-                If x < Form1.PictureBox3.Width + yUp Then
-                    x = Form1.PictureBox3.Width + yUp
+                If x < MainForm.PictureBox3.Width + yUp Then
+                    x = MainForm.PictureBox3.Width + yUp
                 End If
 
                 ' The taller of PictureBox1 and PictureBox2 sets the minimum. For example, heights
                 ' 200 and 320 give y at least 470.
                 Dim theTallest As Integer
-                If Form1.PictureBox1.Height > Form1.PictureBox2.Height Then
-                    theTallest = Form1.PictureBox1.Height
+                If MainForm.PictureBox1.Height > MainForm.PictureBox2.Height Then
+                    theTallest = MainForm.PictureBox1.Height
                 Else
-                    theTallest = Form1.PictureBox2.Height
+                    theTallest = MainForm.PictureBox2.Height
                 End If
 
                 If y < theTallest + yMin Then
@@ -329,30 +329,30 @@ Module ScreenLayout
 
             Case "08"
                 Dim theWidest As Integer
-                If Form1.PictureBox1.Width > Form1.PictureBox3.Width Then
-                    theWidest = Form1.PictureBox1.Width
+                If MainForm.PictureBox1.Width > MainForm.PictureBox3.Width Then
+                    theWidest = MainForm.PictureBox1.Width
                 Else
-                    theWidest = Form1.PictureBox3.Width
+                    theWidest = MainForm.PictureBox3.Width
                 End If
 
                 If x < theWidest + yUp Then
                     x = theWidest + yUp
                 End If
 
-                If y < Form1.PictureBox1.Height + yMin Then
-                    y = Form1.PictureBox1.Height + yMin
+                If y < MainForm.PictureBox1.Height + yMin Then
+                    y = MainForm.PictureBox1.Height + yMin
                 End If
 
             Case "09"
-                If x < Form1.PictureBox1.Width + yUp Then
-                    x = Form1.PictureBox1.Width + yUp
+                If x < MainForm.PictureBox1.Width + yUp Then
+                    x = MainForm.PictureBox1.Width + yUp
                 End If
 
                 Dim theTallest As Integer
-                If Form1.PictureBox1.Height > Form1.PictureBox2.Height Then
-                    theTallest = Form1.PictureBox1.Height
+                If MainForm.PictureBox1.Height > MainForm.PictureBox2.Height Then
+                    theTallest = MainForm.PictureBox1.Height
                 Else
-                    theTallest = Form1.PictureBox2.Height
+                    theTallest = MainForm.PictureBox2.Height
                 End If
 
                 If y < theTallest + yMin Then
@@ -370,24 +370,24 @@ Module ScreenLayout
 
         ' The rectangle uses the panel's Location, which is relative to its parent, so o must be
         ' in the same coordinates. Points on the right or bottom edge are not contained.
-        area = New Rectangle(Form1.VA01_Cir.Panel.Location.X, Form1.VA01_Cir.Panel.Location.Y, Form1.VA01_Cir.Panel.Width, Form1.VA01_Cir.Panel.Height)
+        area = New Rectangle(MainForm.Box1Layout.ViewBox.Location.X, MainForm.Box1Layout.ViewBox.Location.Y, MainForm.Box1Layout.ViewBox.Width, MainForm.Box1Layout.ViewBox.Height)
         If area.Contains(o) Then
-            Return Form1.VA01_Cir
+            Return MainForm.Box1Layout
         End If
 
-        area = New Rectangle(Form1.VA02_Cir.Panel.Location.X, Form1.VA02_Cir.Panel.Location.Y, Form1.VA02_Cir.Panel.Width, Form1.VA02_Cir.Panel.Height)
+        area = New Rectangle(MainForm.Box2Layout.ViewBox.Location.X, MainForm.Box2Layout.ViewBox.Location.Y, MainForm.Box2Layout.ViewBox.Width, MainForm.Box2Layout.ViewBox.Height)
         If area.Contains(o) Then
-            Return Form1.VA02_Cir
+            Return MainForm.Box2Layout
         End If
 
-        area = New Rectangle(Form1.VA03_Cir.Panel.Location.X, Form1.VA03_Cir.Panel.Location.Y, Form1.VA03_Cir.Panel.Width, Form1.VA03_Cir.Panel.Height)
+        area = New Rectangle(MainForm.Box3Layout.ViewBox.Location.X, MainForm.Box3Layout.ViewBox.Location.Y, MainForm.Box3Layout.ViewBox.Width, MainForm.Box3Layout.ViewBox.Height)
         If area.Contains(o) Then
-            Return Form1.VA03_Cir
+            Return MainForm.Box3Layout
         End If
 
-        area = New Rectangle(Form1.VA04_Cir.Panel.Location.X, Form1.VA04_Cir.Panel.Location.Y, Form1.VA04_Cir.Panel.Width, Form1.VA04_Cir.Panel.Height)
+        area = New Rectangle(MainForm.Box4Layout.ViewBox.Location.X, MainForm.Box4Layout.ViewBox.Location.Y, MainForm.Box4Layout.ViewBox.Width, MainForm.Box4Layout.ViewBox.Height)
         If area.Contains(o) Then
-            Return Form1.VA04_Cir
+            Return MainForm.Box4Layout
         End If
 
         Return Nothing

@@ -23,14 +23,14 @@ Public Class SetupForm
     Private Sub SetupForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' このフォームは親ウィンドウの左上隅から
         ' (450, 40)ずらした位置に表示するようにする
-        Me.Top = Form1.Top + 40
-        Me.Left = Form1.Left + 450
+        Me.Top = MainForm.Top + 40
+        Me.Left = MainForm.Left + 450
         loadOrganaize = True
         Me.TextBox_LRrate.Text = My.Settings.LRscale
         Me.TextBox_UpDownrate.Text = My.Settings.UpDownscale
         Me.TextBox_wheel.Text = My.Settings.wheelscale
 
-        Me.TextBox_LogFilepath.Text = aucInitialDirectory
+        Me.TextBox_LogFilepath.Text = g_Logfile
         ' Setting Text above raises TextChanged, which sets asfolderChanged to True, so it is
         ' cleared here afterwards. Swapping these two lines would leave the folder marked as
         ' changed on every open.
@@ -60,14 +60,14 @@ Public Class SetupForm
         Me.TextBox_F4width.Text = My.Settings.F4width.ToString()
         ' The stored widths and colours are pushed into Form1's frames on open, so they match the
         ' settings before any edit.
-        Form1.fra1area.PenWidth = My.Settings.F1width
-        Form1.fra2area.PenWidth = My.Settings.F2width
-        Form1.fra3area.PenWidth = My.Settings.F3width
-        Form1.fra4area.PenWidth = My.Settings.F4width
-        Form1.fra1area.Pencolor = My.Settings.F1color
-        Form1.fra2area.Pencolor = My.Settings.F2color
-        Form1.fra3area.Pencolor = My.Settings.F3color
-        Form1.fra4area.Pencolor = My.Settings.F4color
+        MainForm.Box1Layout.PenWidth = My.Settings.F1width
+        MainForm.Box2Layout.PenWidth = My.Settings.F2width
+        MainForm.Box3Layout.PenWidth = My.Settings.F3width
+        MainForm.Box4Layout.PenWidth = My.Settings.F4width
+        MainForm.Box1Layout.Pencolor = My.Settings.F1color
+        MainForm.Box2Layout.Pencolor = My.Settings.F2color
+        MainForm.Box3Layout.Pencolor = My.Settings.F3color
+        MainForm.Box4Layout.Pencolor = My.Settings.F4color
 
         Me.TextBox_F1color.BackColor = My.Settings.F1color
         Me.TextBox_F2color.BackColor = My.Settings.F2color
@@ -182,7 +182,7 @@ Public Class SetupForm
         End If
         ' Both the running variable and the stored setting are updated, so the new rate applies
         ' without a restart.
-        lrrate = intLRrate
+        dScale = intLRrate
         My.Settings.LRscale = intLRrate   '可変変数に値をセットする
 
         '  UpDownrate: Up/Downキーの微動感度の設定
@@ -198,10 +198,10 @@ Public Class SetupForm
             "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
-        updownrate = intUpDownrate
+        dScale2 = intUpDownrate
         My.Settings.UpDownscale = intUpDownrate    '可変変数に値をセットする     
 
-        '   wheelrate: Wheelキーの微動感度の設定
+        '   dScale3: Wheelキーの微動感度の設定
         Dim wheelrateText As String = Me.TextBox_wheel.Text
         Dim intwheelrate As Integer
         If Not Integer.TryParse(wheelrateText, intwheelrate) Then
@@ -215,7 +215,7 @@ Public Class SetupForm
             "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
-        wheelrate = intwheelrate
+        dScale3 = intwheelrate
         My.Settings.wheelscale = intwheelrate    '可変変数に値をセットする     
 
         '各フレームの線の太さ
@@ -254,7 +254,7 @@ Public Class SetupForm
         '  1.Formのカレントファイル表示を書き換える
 
         My.Settings.defaultFilename = provideName
-        Call Form1.placeDefaultfile()   '標準出力ファイル名をFormに表示
+        Call MainForm.UpdateImageLabels()   '標準出力ファイル名をFormに表示
 
         ' Example: Rootpath "C:\work", Foldername "A", name "item" gives "C:\work\A\item01.jpg".
         ' With an empty Foldername it gives "C:\work\item01.jpg".
@@ -265,19 +265,19 @@ Public Class SetupForm
         Else
             rootPath = rootPath + "\" + My.Settings.defaultFilename + "01.jpg"
         End If
-        Form1.Label_filename.Text = rootPath
+        MainForm.Label_filename.Text = rootPath
 
 ' RefreshAfterSettings runs whether or not the file name changed.
 NEXT_CHECK:
         'ファイル設定終了***************************************************************
-        Form1.RefreshAfterSettings()
+        MainForm.RefreshAfterSettings()
 
         'copyright設定     
         If (CheckBox_copyright.Checked) Then
             ' "F3" becomes "3", which selects fra(2). The frame number is the index plus one.
             Dim targetsignature As String = ComboBox_copyrightFrame.SelectedItem
             targetsignature = targetsignature.Replace("F", "")
-            Dim targetsig As AnnotationState = Form1.fra(Integer.Parse(targetsignature) - 1)  '（番号 = 添字 + 1）
+            Dim targetsig As AnnotationState = MainForm.Slots(Integer.Parse(targetsignature) - 1)  '（番号 = 添字 + 1）
             My.Settings.CopyrightBottomOffset = CInt(Me.TextBox_FromBottom.Text)
             My.Settings.CopyrightLeftOffset = CInt(Me.TextBox_FromLeft.Text)
             My.Settings.CopyrightFrameNo = CInt(targetsignature)
@@ -285,10 +285,10 @@ NEXT_CHECK:
             ' handler left them.
             targetsig.sigison = True
         Else
-            Form1.fra1area.sigison = False
-            Form1.fra2area.sigison = False
-            Form1.fra3area.sigison = False
-            Form1.fra4area.sigison = False
+            MainForm.Box1Layout.sigison = False
+            MainForm.Box2Layout.sigison = False
+            MainForm.Box3Layout.sigison = False
+            MainForm.Box4Layout.sigison = False
         End If
 
         My.Settings.CopyrightOn = CheckBox_copyright.Checked
@@ -316,10 +316,10 @@ NEXT_CHECK:
         Dim int_width As Integer
         Dim tellme As String = TextBox_Fwidthall.Text
         Integer.TryParse(tellme, int_width)   'intWidth=0 bad data in string
-        Form1.fra1area.PenWidth = int_width
-        Form1.fra2area.PenWidth = int_width
-        Form1.fra3area.PenWidth = int_width
-        Form1.fra4area.PenWidth = int_width
+        MainForm.Box1Layout.PenWidth = int_width
+        MainForm.Box2Layout.PenWidth = int_width
+        MainForm.Box3Layout.PenWidth = int_width
+        MainForm.Box4Layout.PenWidth = int_width
         My.Settings.F1width = int_width
         My.Settings.F2width = int_width
         My.Settings.F3width = int_width
@@ -340,16 +340,16 @@ NEXT_CHECK:
         Dim signame As Object = sender.Tag
         Select Case signame
             Case "01"
-                Form1.fra1area.PenWidth = int_width
+                MainForm.Box1Layout.PenWidth = int_width
                 My.Settings.F1width = int_width
             Case "02"
-                Form1.fra2area.PenWidth = int_width
+                MainForm.Box2Layout.PenWidth = int_width
                 My.Settings.F2width = int_width
             Case "03"
-                Form1.fra3area.PenWidth = int_width
+                MainForm.Box3Layout.PenWidth = int_width
                 My.Settings.F3width = int_width
             Case "04"
-                Form1.fra4area.PenWidth = int_width
+                MainForm.Box4Layout.PenWidth = int_width
                 My.Settings.F4width = int_width
         End Select
     End Sub
@@ -390,10 +390,10 @@ NEXT_CHECK:
             TextBox_F3color.BackColor = dlg.Color
             TextBox_F4color.BackColor = dlg.Color
 
-            Form1.fra1area.Pencolor = dlg.Color
-            Form1.fra2area.Pencolor = dlg.Color
-            Form1.fra3area.Pencolor = dlg.Color
-            Form1.fra4area.Pencolor = dlg.Color
+            MainForm.Box1Layout.Pencolor = dlg.Color
+            MainForm.Box2Layout.Pencolor = dlg.Color
+            MainForm.Box3Layout.Pencolor = dlg.Color
+            MainForm.Box4Layout.Pencolor = dlg.Color
 
             My.Settings.F1color = dlg.Color
             My.Settings.F2color = dlg.Color
@@ -429,16 +429,16 @@ NEXT_CHECK:
             Dim FrameNumber As Object = sender.Tag  '01,02,03,04
             Select Case FrameNumber
                 Case "01"
-                    Form1.fra1area.Pencolor = dlg.Color
+                    MainForm.Box1Layout.Pencolor = dlg.Color
                     My.Settings.F1color = dlg.Color
                 Case "02"
-                    Form1.fra2area.Pencolor = dlg.Color
+                    MainForm.Box2Layout.Pencolor = dlg.Color
                     My.Settings.F2color = dlg.Color
                 Case "03"
-                    Form1.fra3area.Pencolor = dlg.Color
+                    MainForm.Box3Layout.Pencolor = dlg.Color
                     My.Settings.F3color = dlg.Color
                 Case "04"
-                    Form1.fra4area.Pencolor = dlg.Color
+                    MainForm.Box4Layout.Pencolor = dlg.Color
                     My.Settings.F4color = dlg.Color
             End Select
         End If
@@ -563,10 +563,10 @@ NEXT_CHECK:
 
         If (Not CheckBox_copyright.Checked) Then
             'copyrigthが無効にされた場合
-            Form1.fra1area.sigison = False
-            Form1.fra2area.sigison = False
-            Form1.fra3area.sigison = False
-            Form1.fra4area.sigison = False
+            MainForm.Box1Layout.sigison = False
+            MainForm.Box2Layout.sigison = False
+            MainForm.Box3Layout.sigison = False
+            MainForm.Box4Layout.sigison = False
 
             Return
         End If
@@ -579,7 +579,7 @@ NEXT_CHECK:
         End If
 
         targetsignature = targetsignature.Replace("F", "")
-        Dim targetsig As AnnotationState = Form1.fra(Integer.Parse(targetsignature) - 1)
+        Dim targetsig As AnnotationState = MainForm.Slots(Integer.Parse(targetsignature) - 1)
         Dim int_targetfra As Integer = Integer.Parse(targetsignature)       '01,02,03,04 の数字部分 
 
         'copyrightされた時、各種設定を行う
@@ -587,7 +587,7 @@ NEXT_CHECK:
         '            intFromLeft 左端からの予定値
         Try
             '現在のフレームタイプで使えるフレーム数
-            Select Case selectedtype
+            Select Case AppState.CurrentFrameTag
                 Case "01"
                     fralimit = 1
                 Case "02", "03"
@@ -606,7 +606,7 @@ NEXT_CHECK:
             ' Bottom offset must be 5 to MainForm.Height and left offset 0 to MainForm.Width,
             ' inclusive. Empty text makes Integer.Parse throw, which ends in the Catch below.
             intFromBottom = Integer.Parse(TextBox_FromBottom.Text)
-            If (intFromBottom < 5 Or intFromBottom > targetsig.MainForm.Height) Then
+            If (intFromBottom < 5 Or intFromBottom > targetsig.ViewBox.Height) Then
                 MessageBox.Show("下からの位置の指定に間違いがあります。" +
               "修正して下さい。",
               "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -616,7 +616,7 @@ NEXT_CHECK:
             ' therefore returns with the new bottom already applied and sigison unchanged.
             targetsig.sigFromBottom = intFromBottom
             intFromLeft = Integer.Parse(TextBox_FromLeft.Text)
-            If (intFromLeft < 0 Or intFromLeft > targetsig.MainForm.Width) Then
+            If (intFromLeft < 0 Or intFromLeft > targetsig.ViewBox.Width) Then
                 MessageBox.Show("左からの位置の指定に間違いがあります。" +
               "修正して下さい。",
               "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -646,17 +646,17 @@ NEXT_CHECK:
     ''' afterwards. This handler does not look at CheckBox_copyright.
     ''' </summary>
     Private Sub ComboBox_copyrightFrame_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_copyrightFrame.SelectedIndexChanged
-        Form1.fra1area.sigison = False
-        Form1.fra2area.sigison = False
-        Form1.fra3area.sigison = False
-        Form1.fra4area.sigison = False
+        MainForm.Box1Layout.sigison = False
+        MainForm.Box2Layout.sigison = False
+        MainForm.Box3Layout.sigison = False
+        MainForm.Box4Layout.sigison = False
 
         '"F"の部分を取り除く
         Dim targetsignature As String = ComboBox_copyrightFrame.SelectedItem()
 
         targetsignature = targetsignature.Replace("F", "")
 
-        Dim targetsig As AnnotationState = Form1.fra(Integer.Parse(targetsignature) - 1)
+        Dim targetsig As AnnotationState = MainForm.Slots(Integer.Parse(targetsignature) - 1)
 
         Dim intFromBottom As Integer
         Dim intFromLeft As Integer
@@ -672,7 +672,7 @@ NEXT_CHECK:
                 Return
             Else
                 intFromBottom = Integer.Parse(Me.TextBox_FromBottom.Text)
-                If (intFromBottom < 5 Or intFromBottom > targetsig.MainForm.Height) Then
+                If (intFromBottom < 5 Or intFromBottom > targetsig.ViewBox.Height) Then
                     MessageBox.Show("下からの位置の指定に間違いがあります。" +
                      "修正して下さい。",
                      "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -680,7 +680,7 @@ NEXT_CHECK:
                 End If
                 targetsig.sigFromBottom = intFromBottom
                 intFromLeft = Integer.Parse(Me.TextBox_FromLeft.Text)
-                If (intFromLeft < 0 Or intFromLeft > targetsig.MainForm.Width) Then
+                If (intFromLeft < 0 Or intFromLeft > targetsig.ViewBox.Width) Then
                     MessageBox.Show("左からの位置の指定に間違いがあります。" +
                      "修正して下さい。",
                      "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -708,9 +708,9 @@ NEXT_CHECK:
             Dim targetsignature As String = ComboBox_copyrightFrame.SelectedItem
 
             targetsignature = targetsignature.Replace("F", "")
-            Dim targetsig As AnnotationState = Form1.fra(Integer.Parse(targetsignature) - 1)
+            Dim targetsig As AnnotationState = MainForm.Slots(Integer.Parse(targetsignature) - 1)
             intFromBottom = Integer.Parse(Me.TextBox_FromBottom.Text)
-            If (intFromBottom < 5 Or intFromBottom > targetsig.MainForm.Height) Then
+            If (intFromBottom < 5 Or intFromBottom > targetsig.ViewBox.Height) Then
                 MessageBox.Show("下からの位置の指定に間違いがあります。" +
                  "修正して下さい。",
                  "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -728,10 +728,10 @@ NEXT_CHECK:
         Try
             Dim targetsignature As String = ComboBox_copyrightFrame.SelectedItem
             targetsignature = targetsignature.Replace("F", "")
-            Dim targetsig As AnnotationState = Form1.fra(Integer.Parse(targetsignature) - 1)
+            Dim targetsig As AnnotationState = MainForm.Slots(Integer.Parse(targetsignature) - 1)
 
             intFromLeft = Integer.Parse(Me.TextBox_FromLeft.Text)
-            If (intFromLeft < 0 Or intFromLeft > targetsig.MainForm.Width) Then
+            If (intFromLeft < 0 Or intFromLeft > targetsig.ViewBox.Width) Then
                 MessageBox.Show("左からの位置の指定に間違いがあります。" +
                  "修正して下さい。",
                  "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -830,16 +830,16 @@ NEXT_CHECK:
             Dim FrameNumber As Object = sender.Tag  '01,02,03,04
             Select Case FrameNumber
                 Case "01"
-                    Form1.PictureBox1.BackColor = dlg.Color
+                    MainForm.PictureBox1.BackColor = dlg.Color
                     My.Settings.F1backcolor = dlg.Color
                 Case "02"
-                    Form1.PictureBox2.BackColor = dlg.Color
+                    MainForm.PictureBox2.BackColor = dlg.Color
                     My.Settings.F2backcolor = dlg.Color
                 Case "03"
-                    Form1.PictureBox3.BackColor = dlg.Color
+                    MainForm.PictureBox3.BackColor = dlg.Color
                     My.Settings.F3backcolor = dlg.Color
                 Case "04"
-                    Form1.PictureBox4.BackColor = dlg.Color
+                    MainForm.PictureBox4.BackColor = dlg.Color
                     My.Settings.F4backcolor = dlg.Color
             End Select
         End If
@@ -888,7 +888,7 @@ NEXT_CHECK:
             TextBox_LicensePath.Text = My.Settings.Licensefilepath
             TextBox_LicensePath.Update()
             alreadyLi = True
-            Form1.Label_ProVer.Text = "ライセンス版"
+            MainForm.Label_ProVer.Text = "ライセンス版"
 
             Label_msg.Text = "ライセンスキー登録処理終了"
             MessageBox.Show("aucImageLicense.txt ファイルをUSBメモリなど外部ファイルに保存しておいて下さい。" + vbNewLine +

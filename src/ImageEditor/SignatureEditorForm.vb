@@ -19,8 +19,8 @@ Public Class SignatureEditorForm
     End Sub
 
     Private Sub Form6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Top = Form1.Top + 20
-        Me.Left = Form1.Left + 300
+        Me.Top = MainForm.Top + 20
+        Me.Left = MainForm.Left + 300
 
         'ユーザー設定の内容をコンボボックスに表示
         Dim itemAAA As New NamedItem(My.Settings.signature1Text, "Copyright表示")
@@ -179,9 +179,9 @@ Public Class SignatureEditorForm
         ' Frames 0 to 3 are repainted, skipping any frame without a base image, so they pick up
         ' the saved values.
         Do Until j = 4
-            With Form1.frames(j)
-                If Not .baseBmap Is Nothing Then
-                    .pic.Invalidate()
+            With MainForm.Slots(j)
+                If Not .imgsrc Is Nothing Then
+                    .ViewBox.Invalidate()
                 End If
             End With
             j += 1
@@ -279,44 +279,44 @@ Public Class SignatureEditorForm
 
     Private Sub PictureBox_sample_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_sample.MouseDown
         AppState.switch1 = True
-        ' Stores the current cursor in Form1 before switching to Form1.spoid for the drag.
-        Form1.cursor_sp = System.Windows.Forms.Cursor.Current
-        System.Windows.Forms.Cursor.Current = Form1.spoid
+        ' Stores the current cursor in Form1 before switching to MainForm.SignatureCursor for the drag.
+        MainForm.OriginalCursor = System.Windows.Forms.Cursor.Current
+        System.Windows.Forms.Cursor.Current = MainForm.SignatureCursor
     End Sub
 
     Private Sub PictureBox_sample_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_sample.MouseUp
         If AppState.switch1 = True Then
             ' e.X and e.Y are relative to PictureBox_sample. The picture box keeps the mouse
             ' captured from MouseDown, so MouseUp arrives here even when the button is released
-            ' over Form1.
+            ' over MainForm.
             Dim loX As Integer = Me.Location.X + e.X
             Dim loY As Integer = Me.Location.Y + e.Y
 
             Dim point1 As New Point(loX + Me.PictureBox_sample.Location.X, loY + Me.PictureBox_sample.Location.Y)
 
-            Dim Rectangle1 As New Rectangle(Form1.Location.X + Form1.PictureBox1.Location.X, Form1.Location.Y + Form1.PictureBox1.Location.Y, Form1.PicBox1_width, Form1.PicBox1_height)
+            Dim Rectangle1 As New Rectangle(MainForm.Location.X + MainForm.PictureBox1.Location.X, MainForm.Location.Y + MainForm.PictureBox1.Location.Y, MainForm.OuterWidth, MainForm.OuterHeight)
 
             If Rectangle1.Contains(point1) Then
-                ' Makes the drop point relative to Form1's Location, the same origin as f1.pic and
+                ' Makes the drop point relative to Form1's Location, the same origin as f1.ViewBox and
                 ' PictureBox1 locations.
-                Dim point2 As New Point(point1.X - Form1.Location.X, point1.Y - Form1.Location.Y)
+                Dim point2 As New Point(point1.X - MainForm.Location.X, point1.Y - MainForm.Location.Y)
                 Dim f1 As AnnotationState
                 f1 = ScreenLayout.FindContainingPanel(point2)
 
-                If Not f1.bmap Is Nothing Then
+                If Not f1.imgsrc Is Nothing Then
                     If Not f1 Is Nothing Then
-                        f1.drawChar = True
-                        f1.steXT = Me._signatureText
-                        f1.steFONT = Me._signatureFont
-                        f1.steCOLOR = Me._signatureColor
-                        f1.steA = Me._signatureAlpha
+                        f1.SignatureVisible = True
+                        f1.CaptionText = Me._signatureText
+                        f1.CaptionFont = Me._signatureFont
+                        f1.CaptionColor = Me._signatureColor
+                        f1.CaptionAlpha = Me._signatureAlpha
 
-                        ' The PictureBox1 terms cancel, leaving point2.X minus f1.pic.Location.X.
+                        ' The PictureBox1 terms cancel, leaving point2.X minus f1.ViewBox.Location.X.
                         ' For example, 350 - 200 gives an x of 150 inside that frame.
-                        f1.point_x = point2.X - Form1.PictureBox1.Location.X - (f1.pic.Location.X - Form1.PictureBox1.Location.X)
-                        f1.point_y = point2.Y - Form1.PictureBox1.Location.Y - (f1.pic.Location.Y - Form1.PictureBox1.Location.Y)
+                        f1.SignatureX = point2.X - MainForm.PictureBox1.Location.X - (f1.ViewBox.Location.X - MainForm.PictureBox1.Location.X)
+                        f1.SignatureY = point2.Y - MainForm.PictureBox1.Location.Y - (f1.ViewBox.Location.Y - MainForm.PictureBox1.Location.Y)
 
-                        f1.pic.Invalidate()
+                        f1.ViewBox.Invalidate()
                     End If
                 Else
                     MessageBox.Show("画像がロードされていないフレームには署名は書けません。", "エラー", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)

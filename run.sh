@@ -1,0 +1,64 @@
+#!/usr/bin/env bash
+# Builds the program and starts it:   bash run.sh
+# Builds and runs the tests:          bash run.sh test
+# Both start the licence-server stand-in (stubs/LicenceServer) on 127.0.0.1, point the program's
+# Url setting at it through App.exe.config, and seed the stand-in Windows machine id into Mono's
+# registry. Without a DISPLAY they run under xvfb-run.
+set -euo pipefail
+top=$(cd "$(dirname "$0")" && pwd)
+port=${LICENCE_PORT:-18080}
+out=$top/src/bin/Debug/net48
+export MONO_IOMAP=all
+export MONO_REGISTRY_PATH=${MONO_REGISTRY_PATH:-$HOME/.mono/machine-registry}
+
+build() {
+  dotnet build -nologo -v q "$1" >/tmp/run-build.log 2>&1 || { cat /tmp/run-build.log; exit 1; }
+}
+
+# Windows' own machine id (HKLM ProductId, CurrentVersion), which Mono's registry lacks.
+seed_machine_id() {
+  local key="$MONO_REGISTRY_PATH/LocalMachine/software/microsoft/windows nt/currentversion"
+  mkdir -p "$key"
+  [ -f "$key/values.xml" ] || echo '<values><value name="ProductId" type="string">00000-00000-00000-AAAAA</value><value name="CurrentVersion" type="string">6.1</value></values>' >"$key/values.xml"
+}
+
+# The Url setting of the installed program, pointed at the stand-in (one line, replaced each run).
+point_url_at_standin() {
+  sed -i '/standin-url/d' "$1"
+  sed -i "s|^<configuration>\$|<configuration>\\n  <configSections><sectionGroup name=\"applicationSettings\" type=\"System.Configuration.ApplicationSettingsGroup, System\"><section name=\"My.UserSettings\" type=\"System.Configuration.ClientSettingsSection, System\" requirePermission=\"false\" /></sectionGroup></configSections><applicationSettings><My.UserSettings><setting name=\"Url\" serializeAs=\"String\"><value>http://127.0.0.1:$port</value></setting></My.UserSettings></applicationSettings><!-- standin-url -->|" "$1"
+}
+
+start_standin() {
+  build "$top/stubs/LicenceServer/LicenceServer.vbproj"
+  mono "$top/stubs/LicenceServer/bin/Debug/net48/LicenceServer.exe" "$port" &
+  standin=$!
+  trap 'kill $standin 2>/dev/null || true' EXIT
+  sleep 1
+}
+
+with_display() {
+  if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" "$@"; fi
+}
+
+if [ "${1:-}" = "test" ]; then
+  export HOME=$(mktemp -d)
+  export MONO_REGISTRY_PATH=$HOME/.mono/machine-registry
+  build "$top/tests/App.Tests.vbproj"
+  seed_machine_id
+  start_standin
+  tests=$top/tests/bin/Debug/net48
+  point_url_at_standin "$tests/App.Tests.dll.config"
+  runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
+  cd "$tests"
+  status=0
+  with_display mono "$runner" App.Tests.dll -parallel none -noshadow -xml "$HOME/results.xml" || status=$?
+  grep -o '<assembly [^>]*' "$HOME/results.xml" | sed 's/.* passed="\([0-9]*\)" failed="\([0-9]*\)".*/\1 passed, \2 failed/'
+  exit $status
+fi
+
+build "$top/src/App.vbproj"
+seed_machine_id
+start_standin
+point_url_at_standin "$out/App.exe.config"
+cd "$out"
+with_display mono App.exe

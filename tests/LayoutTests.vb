@@ -1,0 +1,15 @@
+Public Class LayoutTests
+    <Fact>
+    Public Sub Layout06PlacesTheFourFramesAndSwapsTheButtonPictures()
+        Dim f = Harness.Main()
+        f.Button6.PerformClick()
+        Harness.Pump()
+        Assert.Equal(New Rectangle(gixevent, giyevent, 350, 350), f.PictureBox1.Bounds)
+        Assert.Equal(New Rectangle(gixevent + 350, giyevent, 250, 250), f.PictureBox2.Bounds)
+        Assert.Equal(New Rectangle(gixevent, giyevent + 350, 250, 250), f.PictureBox3.Bounds)
+        Assert.Equal(New Rectangle(gixevent + 250, giyevent + 250, 350, 350), f.PictureBox4.Bounds)
+        Assert.Equal("06", AppState.CurrentFrameTag)
+        Assert.True(CType(f.Button6.Image, Bitmap).GetPixel(5, 5).R < &HC0, "06 shows its selected picture")
+        Assert.True(CType(f.Button1.Image, Bitmap).GetPixel(5, 5).R > &HC0, "01 shows its plain picture again")
+    End Sub
+End Class
