@@ -37,17 +37,20 @@ start_standin() {
 }
 
 with_display() {
-  if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" "$@"; fi
+  if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1600x1200x24 -noreset" "$@"; fi
 }
 
 if [ "${1:-}" = "test" ]; then
+  port=$((port + 1))   # beside a running program's stand-in
   export HOME=$(mktemp -d)
   export MONO_REGISTRY_PATH=$HOME/.mono/machine-registry
   build "$top/tests/App.Tests.vbproj"
   seed_machine_id
   start_standin
+  # The test host has no entry assembly for Mono's settings to find a config by: the tests set
+  # the Url setting from this.
+  export LICENCE_URL=http://127.0.0.1:$port
   tests=$top/tests/bin/Debug/net48
-  point_url_at_standin "$tests/App.Tests.dll.config"
   runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
   cd "$tests"
   status=0

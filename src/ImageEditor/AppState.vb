@@ -65,9 +65,9 @@ Public NotInheritable Class AppState
     Public Shared OutputFolder As String
 
     ' マウスで動かす領域(枠の境界と外枠のつまみ)
-    Public Shared checkarea As HitRegion
-    Public Shared tabEnstateD As Integer
     Public Shared NoRegion As HitRegion = New HitRegion(0, 0, 0, 0, 0, "")
+    Public Shared checkarea As HitRegion = NoRegion
+    Public Shared tabEnstateD As Integer
     Public Shared DragReady As Boolean
     Public Shared mouseEnter As Boolean
     Public Shared Shape02, Shape03, Shape04, Shape05, Shape06, Shape07 As HitRegion

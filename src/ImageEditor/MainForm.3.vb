@@ -115,6 +115,7 @@ Partial Public Class MainForm
             Else
                 dScale3 = ii
             End If
+            whatPicSize = My.Settings.originalPicRatio
 
             AppState.LineType = My.Settings.LineType
             AppState.LineWidth = My.Settings.LineWidth

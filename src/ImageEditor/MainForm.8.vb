@@ -584,6 +584,119 @@ Partial Public Class MainForm
 
     End Sub
 
+    'PictureBox 1～4 共通 ドラッグ中の動作(HandleMouseDown で始めたドラッグを進める)
+    Private Sub HandleMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
+        PictureBox1.MouseMove, PictureBox2.MouseMove, PictureBox3.MouseMove, PictureBox4.MouseMove
+
+        If e.Button <> MouseButtons.Left Then Exit Sub
+
+        Dim z As AnnotationState = GetPage(sender.Tag)
+
+        If AppState.GripDragging Then
+            '線の端点を移動
+            If AppState.GripAtStart Then
+                AppState.GripPage.LineStartX(AppState.GripLineIndex) = e.X
+                AppState.GripPage.LineStartY(AppState.GripLineIndex) = e.Y
+            Else
+                AppState.GripPage.LineEndX(AppState.GripLineIndex) = e.X
+                AppState.GripPage.LineEndY(AppState.GripLineIndex) = e.Y
+            End If
+            AppState.GripPage.ViewBox.Invalidate()
+
+        ElseIf AppState.LineDrawing Then
+            '作成中の線の終点がマウスに従う
+            z.LineEndX(0) = e.X
+            z.LineEndY(0) = e.Y
+            z.ViewBox.Invalidate()
+
+        ElseIf AppState.EllipseDrawing Then
+            '作成中の楕円の大きさがマウスに従う
+            z.EllipseRight(0) = e.X
+            z.EllipseBottom(0) = e.Y
+            z.ViewBox.Invalidate()
+
+        ElseIf ActiveTool <> 0 Then
+            '文字の移動
+            MoveAnnotation(ActiveTool, e.X - AppState.ClickPoint.X, e.Y - AppState.ClickPoint.Y)
+            AppState.ClickPoint = e.Location
+            AppState.crr.ViewBox.Invalidate()
+
+        ElseIf AppState.DragReady And AppState.TailHandle = 0 And Not HitRegion.Differs(AppState.checkarea, AppState.NoRegion) _
+            And sender Is AppState.crr.ViewBox And AppState.crr.IsLoaded Then
+            ' The picture follows the pointer: the source rectangle moves the other way, in picture
+            ' pixels (source width over frame width per frame pixel).
+            AppState.crr.top_x -= (e.X - AppState.ClickPoint.X) * AppState.crr.bottom_x / AppState.crr.ViewBox.Width
+            AppState.crr.top_y -= (e.Y - AppState.ClickPoint.Y) * AppState.crr.bottom_y / AppState.crr.ViewBox.Height
+            ClampImagePosition()
+            AppState.ClickPoint = e.Location
+            AppState.crr.ViewBox.Invalidate()
+        End If
+
+    End Sub
+
+    'PictureBox 1～4 共通 ドラッグの終了
+    Private Sub HandleMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
+        PictureBox1.MouseUp, PictureBox2.MouseUp, PictureBox3.MouseUp, PictureBox4.MouseUp
+
+        If e.Button <> MouseButtons.Left Then Exit Sub
+
+        If AppState.EllipseDrawing Then
+            '作成中の楕円を空いている番号に保存する
+            Dim z As AnnotationState = GetPage(sender.Tag)
+            Dim iz As Integer
+            For iz = 1 To AppState.MaxItems
+                If z.EllipseVisible(iz) = False Then
+                    Exit For '空いてますよ
+                End If
+            Next
+
+            If iz > AppState.MaxItems Then
+                MessageBox.Show("楕円の個数が制限値を超えたため、表示できません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                z.EllipseVisible(iz) = True
+                z.EllipseLeft(iz) = z.EllipseLeft(0)
+                z.EllipseTop(iz) = z.EllipseTop(0)
+                z.EllipseRight(iz) = z.EllipseRight(0)
+                z.EllipseBottom(iz) = z.EllipseBottom(0)
+                z.EllipseColor(iz) = z.EllipseColor(0)
+                z.EllipseWidth(iz) = z.EllipseWidth(0)
+                z.EllipseFilled(iz) = False
+            End If
+
+            z.EllipseVisible(0) = False
+            AppState.EllipseDrawing = False
+            AppState.EllipseMode = False
+            Button_ellipse.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\ellipse.bmp"))
+            z.ViewBox.Invalidate()
+        End If
+
+        If HitRegion.Differs(AppState.checkarea, AppState.NoRegion) Then
+            '枠の境界・外枠のつまみを、離した位置まで動かす
+            Dim dx As Integer = e.X - AppState.ClickPoint.X
+            Dim dy As Integer = e.Y - AppState.ClickPoint.Y
+            If AppState.tabEnstateD <= 4 Then
+                ' The outer grips change the output size the way the size button does.
+                TextBox_OuterWidth.Text = OuterWidth + If(AppState.tabEnstateD = 4, 0, dx)
+                TextBox_OUterHeight.Text = OuterHeight + If(AppState.tabEnstateD = 3, 0, dy)
+                ApplyFormSize(sender, e)
+            Else
+                ResizeBoxes(dx, dy)
+                PictureBox1.Invalidate()
+                PictureBox2.Invalidate()
+                PictureBox3.Invalidate()
+                PictureBox4.Invalidate()
+            End If
+        End If
+
+        AppState.checkarea = AppState.NoRegion
+        AppState.GripDragging = False
+        ActiveTool = 0
+        AppState.TailHandle = 0
+        AppState.CopyrightDragging = False
+        Cursor.Current = OriginalCursor
+
+    End Sub
+
     ''' <summary>
     ''' Copies the line in slot 0 into the first free slot 1 to MaxItems, searched on
     ''' AppState.crr. When all slots are full, the line stays in slot 0 and LineMode stays

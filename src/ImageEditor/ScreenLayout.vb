@@ -157,13 +157,13 @@ Module ScreenLayout
     Public Sub ClampHorizontal(ByRef f As HitRegion, ByRef x As Integer, ByRef y As Integer)
         ' xPosition is the element's horizontal centre after offset x is applied. The limit 50 is
         ' the margin kept from each edge of the drawing area.
-        xPosition = f.Left + f.Width / 2
+        xPosition = f.Left + f.OffsetX + f.Width / 2
         xPosition += x
         If xPosition < 50 Then
-            x = 50 - xPosition
+            x += 50 - xPosition
         End If
         If xPosition > MainForm.OuterWidth - 50 Then
-            x = MainForm.OuterWidth - 50 - xPosition
+            x += MainForm.OuterWidth - 50 - xPosition
         End If
     End Sub
 
@@ -171,36 +171,36 @@ Module ScreenLayout
     Public Sub ClampVertical(ByRef f As HitRegion, ByRef x As Integer, ByRef y As Integer)
         ' yPosition is the element's vertical centre after offset y is applied, checked against
         ' the same 50 margin.
-        yPosition = f.Top + f.Height / 2
+        yPosition = f.Top + f.OffsetY + f.Height / 2
         yPosition += y
         If yPosition < 50 Then
-            y = 50 - yPosition
+            y += 50 - yPosition
         End If
 
         If yPosition > MainForm.OuterHeight - 50 Then
-            y = MainForm.OuterHeight - 50 - yPosition
+            y += MainForm.OuterHeight - 50 - yPosition
         End If
     End Sub
 
     ' Set location by height and width
     Public Sub ClampBoth(ByRef f As HitRegion, ByRef x As Integer, ByRef y As Integer)
-        xPosition = f.Left + f.Width / 2
+        xPosition = f.Left + f.OffsetX + f.Width / 2
         xPosition += x
         If xPosition < 50 Then
-            x = 50 - xPosition
+            x += 50 - xPosition
         End If
         If xPosition > MainForm.OuterWidth - 50 Then
-            x = MainForm.OuterWidth - 50 - xPosition
+            x += MainForm.OuterWidth - 50 - xPosition
         End If
 
-        yPosition = f.Top + f.Height / 2
+        yPosition = f.Top + f.OffsetY + f.Height / 2
         yPosition += y
         If yPosition < 50 Then
-            y = 50 - yPosition
+            y += 50 - yPosition
         End If
 
         If yPosition > MainForm.OuterHeight - 50 Then
-            y = MainForm.OuterHeight - 50 - yPosition
+            y += MainForm.OuterHeight - 50 - yPosition
         End If
     End Sub
 

@@ -1,0 +1,41 @@
+Imports Microsoft.Win32
+
+Public Class StartUpTests
+    <Fact>
+    Public Sub StartsAtLayout01UnlicensedWithTheRootPathAndItsThumbnails()
+        Dim f = Harness.Main()
+        Assert.Equal(New Rectangle(gixevent, giyevent, 600, 600), StartUpFrame)
+        Assert.Equal("未ライセンス", f.Label_ProVer.Text)
+        Assert.Equal(Root, f.TextBox_rootpath.Text)
+        Assert.Equal(Root & "\image01.jpg", StartUpFileLabel)
+        Assert.NotNull(f.PictureBox_view1.Image)
+        Assert.Null(f.PictureBox_view2.Image)
+        ' The stand-in answers the trial as over; that is the only message on the way.
+        Assert.True(StartUpMessages.Count = 1, String.Join(" | ", StartUpMessages))
+        Assert.StartsWith("試用期間が過ぎました", StartUpMessages(0))
+        Assert.Equal(5.0F, dScale)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsKeepTheirValuesAndDefaultsAcrossASave()
+        Harness.Main()
+        Global.My.Settings.defaultFilename = "item"
+        Global.My.Settings.Save()
+        Dim reloaded As New Global.My.UserSettings()
+        Assert.Equal("item", reloaded.defaultFilename)
+        Assert.Equal(Color.BlanchedAlmond.ToArgb(), reloaded.F1backcolor.ToArgb())
+        Assert.Equal(5, reloaded.LRscale)
+        Global.My.Settings.defaultFilename = "image"
+    End Sub
+
+    <Fact>
+    Public Sub LicenceCheckRefusesWithoutTheRegistryValues()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\EvreTra\aucimage", False)
+        Assert.False(LicenseCheck.IsLicenseValid())
+        Dim key = Registry.CurrentUser.CreateSubKey("Software\EvreTra\aucimage")
+        key.SetValue("Licensekey", "ABCDEFGHIJKLMNOPQRST")
+        key.Close()
+        Assert.False(LicenseCheck.IsLicenseValid())
+        Registry.CurrentUser.DeleteSubKeyTree("Software\EvreTra\aucimage", False)
+    End Sub
+End Class
