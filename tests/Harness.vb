@@ -37,6 +37,14 @@ Public Module Harness
         Return Global.My.MyProject.Forms.MainForm
     End Function
 
+    ''' <summary>Chooses a layout anew (frames reset, 600x600), and forgets the prompt it asks.</summary>
+    Public Sub Fresh(ByVal layout As Button)
+        Dim f = Main()
+        If AppState.CurrentFrameTag = layout.Tag Then If layout Is f.Button1 Then f.Button2.PerformClick() Else f.Button1.PerformClick()
+        layout.PerformClick()
+        Messages.Clear()
+    End Sub
+
     Public Sub Pump()
         For i As Integer = 1 To 10
             Application.DoEvents()

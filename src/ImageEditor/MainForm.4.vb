@@ -105,14 +105,16 @@ Namespace ImageEditor
             ' Imageオブジェクトの作成
             Dim imageFile As String
             imageFile = AppState.crr.pic_path
-            ' Image.FromFile keeps the file open until the image is disposed. The scaled branch
-            ' releases it after copying, but the small-image branch returns the opened image
-            ' itself.
+            ' Image.FromFile keeps the file open until the image is disposed, so both branches
+            ' release it after copying. (A picture still tied to its file crashes libgdiplus when
+            ' it is rotated after being drawn.)
             Dim readed As Image = System.Drawing.Bitmap.FromFile(IO.Path.GetFullPath(imageFile))
 
             ' 小さい画像はそのまま読みこんでしまう
             If readed.Width < 1000 Or readed.Height < 1000 Then
-                Return readed
+                Dim copied As New Bitmap(readed)
+                readed.Dispose()
+                Return copied
             End If
 
             ' 新しい幅と高さを計算する
