@@ -54,7 +54,7 @@ if [ "${1:-}" = "test" ]; then
   runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
   cd "$tests"
   status=0
-  with_display mono "$runner" App.Tests.dll -parallel none -noshadow -xml "$HOME/results.xml" || status=$?
+  with_display mono "$runner" App.Tests.dll -parallel none -noshadow -verbose -xml "$HOME/results.xml" || status=$?
   grep -o '<assembly [^>]*' "$HOME/results.xml" | sed 's/.* passed="\([0-9]*\)" failed="\([0-9]*\)".*/\1 passed, \2 failed/'
   exit $status
 fi

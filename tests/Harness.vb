@@ -12,8 +12,11 @@ Public Module Harness
     Public StartUpFrame As Rectangle
     Public StartUpFileLabel As String
     Public Answer As DialogResult = DialogResult.OK
+    ''' <summary>Run once on the next tool window that opens (modal ones included).</summary>
+    Public OnDialog As Action(Of Form)
     Public ReadOnly Root As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "photos")
     Private WithEvents Watcher As Timer
+    Private WithEvents DialogWatcher As Timer
     Private started As Boolean
 
     Public Function Main() As MainForm
@@ -25,6 +28,7 @@ Public Module Harness
             Global.My.Settings.Rootpath = Root
             Global.My.Settings.Url = Environment.GetEnvironmentVariable("LICENCE_URL")
             Watcher = New Timer With {.Interval = 50, .Enabled = True}
+            DialogWatcher = New Timer With {.Interval = 50, .Enabled = True}
             Dim f = Global.My.MyProject.Forms.MainForm
             f.Show()
             Pump()
@@ -34,6 +38,7 @@ Public Module Harness
         End If
         Messages.Clear()
         Answer = DialogResult.OK
+        OnDialog = Nothing
         Return Global.My.MyProject.Forms.MainForm
     End Function
 
@@ -57,6 +62,17 @@ Public Module Harness
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Answer
+            End If
+        Next
+    End Sub
+
+    ' A timer of its own, so that message boxes the action raises are still answered.
+    Private Sub RunDialogAction(ByVal sender As Object, ByVal e As EventArgs) Handles DialogWatcher.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If OnDialog IsNot Nothing AndAlso f.Visible AndAlso Not TypeOf f Is MainForm AndAlso f.GetType().Name <> "MessageBoxForm" Then
+                Dim action = OnDialog
+                OnDialog = Nothing
+                action(f)
             End If
         Next
     End Sub

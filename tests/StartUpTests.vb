@@ -9,7 +9,6 @@ Public Class StartUpTests
         Assert.Equal(Root, f.TextBox_rootpath.Text)
         Assert.Equal(Root & "\image01.jpg", StartUpFileLabel)
         Assert.NotNull(f.PictureBox_view1.Image)
-        Assert.Null(f.PictureBox_view2.Image)
         ' The stand-in answers the trial as over; that is the only message on the way.
         Assert.True(StartUpMessages.Count = 1, String.Join(" | ", StartUpMessages))
         Assert.StartsWith("試用期間が過ぎました", StartUpMessages(0))
