@@ -28,8 +28,23 @@ point_url_at_standin() {
   sed -i "s|^<configuration>\$|<configuration>\\n  <configSections><sectionGroup name=\"applicationSettings\" type=\"System.Configuration.ApplicationSettingsGroup, System\"><section name=\"My.UserSettings\" type=\"System.Configuration.ClientSettingsSection, System\" requirePermission=\"false\" /></sectionGroup></configSections><applicationSettings><My.UserSettings><setting name=\"Url\" serializeAs=\"String\"><value>http://127.0.0.1:$port</value></setting></My.UserSettings></applicationSettings><!-- standin-url -->|" "$1"
 }
 
+# Where an installation puts what the diagnostics file reads: the program's config under
+# Program Files (x86), which is empty under Mono, so the program reads \aucImage\... at the root.
+install_config() {
+  local sudo
+  sudo=$(command -v sudo || true)
+  { $sudo mkdir -p /aucImage && $sudo cp "$out/App.exe.config" /aucImage/aucImage.exe.config; } || true
+}
+
+# The per-user config the diagnostics read, linked to the file Mono saves the settings in.
+link_user_config() {
+  local data=${XDG_DATA_HOME:-$HOME/.local/share}
+  local hash=$(printf 'file://%s' "$out/App.exe" | sha1sum | cut -c1-40)
+  mkdir -p "$data/App_evidencehere/1.0.0.0"
+  ln -sf "$data/App/App.exe_Url_$hash/user.config" "$data/App_evidencehere/1.0.0.0/user.config"
+}
+
 start_standin() {
-  build "$top/stubs/LicenceServer/LicenceServer.vbproj"
   mono "$top/stubs/LicenceServer/bin/Debug/net48/LicenceServer.exe" "$port" &
   standin=$!
   trap 'kill $standin 2>/dev/null || true' EXIT
@@ -42,16 +57,18 @@ with_display() {
 
 if [ "${1:-}" = "test" ]; then
   port=$((port + 1))   # beside a running program's stand-in
+  build "$top/tests/App.Tests.vbproj"
+  build "$top/stubs/LicenceServer/LicenceServer.vbproj"
+  runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
   export HOME=$(mktemp -d)
   export MONO_REGISTRY_PATH=$HOME/.mono/machine-registry
-  build "$top/tests/App.Tests.vbproj"
   seed_machine_id
+  install_config
   start_standin
   # The test host has no entry assembly for Mono's settings to find a config by: the tests set
   # the Url setting from this.
   export LICENCE_URL=http://127.0.0.1:$port
   tests=$top/tests/bin/Debug/net48
-  runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
   cd "$tests"
   status=0
   with_display mono "$runner" App.Tests.dll -parallel none -noshadow -verbose -xml "$HOME/results.xml" || status=$?
@@ -60,7 +77,10 @@ if [ "${1:-}" = "test" ]; then
 fi
 
 build "$top/src/App.vbproj"
+build "$top/stubs/LicenceServer/LicenceServer.vbproj"
 seed_machine_id
+install_config
+link_user_config
 start_standin
 point_url_at_standin "$out/App.exe.config"
 cd "$out"

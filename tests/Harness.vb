@@ -36,6 +36,10 @@ Public Module Harness
             StartUpFrame = f.PictureBox1.Bounds
             StartUpFileLabel = f.Label_filename.Text
         End If
+        ' A window a failed test left open.
+        For Each left As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If left.Visible AndAlso Not TypeOf left Is MainForm Then left.Close()
+        Next
         Messages.Clear()
         Answer = DialogResult.OK
         OnDialog = Nothing
@@ -66,15 +70,15 @@ Public Module Harness
         Next
     End Sub
 
-    ' A timer of its own, so that message boxes the action raises are still answered.
+    ' A timer of its own, and the action posted rather than run in the tick, so that message boxes
+    ' and windows the action opens are still seen.
     Private Sub RunDialogAction(ByVal sender As Object, ByVal e As EventArgs) Handles DialogWatcher.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If OnDialog IsNot Nothing AndAlso f.Visible AndAlso Not TypeOf f Is MainForm AndAlso f.GetType().Name <> "MessageBoxForm" Then
-                Dim action = OnDialog
-                OnDialog = Nothing
-                action(f)
-            End If
-        Next
+        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible AndAlso Not TypeOf o Is MainForm)
+        If OnDialog IsNot Nothing AndAlso f IsNot Nothing AndAlso f.GetType().Name <> "MessageBoxForm" Then
+            Dim action = OnDialog
+            OnDialog = Nothing
+            f.BeginInvoke(action, f)
+        End If
     End Sub
 
     ''' <summary>A JPEG whose left and right halves have the given colours.</summary>

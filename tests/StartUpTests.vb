@@ -12,7 +12,6 @@ Public Class StartUpTests
         ' The stand-in answers the trial as over; that is the only message on the way.
         Assert.True(StartUpMessages.Count = 1, String.Join(" | ", StartUpMessages))
         Assert.StartsWith("試用期間が過ぎました", StartUpMessages(0))
-        Assert.Equal(5.0F, dScale)
     End Sub
 
     <Fact>

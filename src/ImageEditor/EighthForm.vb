@@ -26,6 +26,18 @@ Public Class EighthForm
 
     End Sub
 
+    'OK: ライセンス認証を取り消す(レジストリのライセンス情報を削除)
+    Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
+        Dim regkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\EvreTra\aucimage", True)
+        If regkey IsNot Nothing Then
+            For Each valueName As String In {"Licensekey", "Authorizationykey", "Installdate", "Installkey"}
+                regkey.DeleteValue(valueName, False)
+            Next
+            regkey.Close()
+        End If
+        deleteLicence = True
+    End Sub
+
 
 End Class
 End Namespace

@@ -331,14 +331,14 @@ Partial Public Class MainForm
                     Box4Layout.a_lineClickOn(0) = False
                 End If
 
-                AppState.ReChrWrite = False
+                CharacterAShown = False
                 Button_A.Image = System.Drawing.Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
 
                 'フォーム表示の場合
                 If CharacterEditForm.Visible = True Then         '文字加工用フォーム
                     CharacterEditForm.Close()
                     CharacterAShown = False
-                    AppState.ReChrWrite = False
+                    CharacterAShown = False
                     Box1Layout.a_txtClickOn(0) = False
                     Box2Layout.a_txtClickOn(0) = False
                     Box3Layout.a_txtClickOn(0) = False

@@ -299,6 +299,7 @@ Partial Class SetupForm
         Me.TextBox_F1width.Name = "TextBox_F1width"
         Me.TextBox_F1width.Size = New System.Drawing.Size(25, 19)
         Me.TextBox_F1width.TabIndex = 22
+        Me.TextBox_F1width.Tag = "01"
         Me.TextBox_F1width.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'TextBox_F2width
@@ -309,6 +310,7 @@ Partial Class SetupForm
         Me.TextBox_F2width.Name = "TextBox_F2width"
         Me.TextBox_F2width.Size = New System.Drawing.Size(25, 19)
         Me.TextBox_F2width.TabIndex = 23
+        Me.TextBox_F2width.Tag = "02"
         Me.TextBox_F2width.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'TextBox_F3width
@@ -319,6 +321,7 @@ Partial Class SetupForm
         Me.TextBox_F3width.Name = "TextBox_F3width"
         Me.TextBox_F3width.Size = New System.Drawing.Size(25, 19)
         Me.TextBox_F3width.TabIndex = 24
+        Me.TextBox_F3width.Tag = "03"
         Me.TextBox_F3width.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'TextBox_F3color
@@ -469,6 +472,7 @@ Partial Class SetupForm
         Me.TextBox_F4width.Name = "TextBox_F4width"
         Me.TextBox_F4width.Size = New System.Drawing.Size(25, 19)
         Me.TextBox_F4width.TabIndex = 29
+        Me.TextBox_F4width.Tag = "04"
         Me.TextBox_F4width.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'RadioButton_Fullsize

@@ -1173,7 +1173,7 @@ NEXT_CHECK:
         Dim lineColorStore As Color
 
         'いくつか保持すべき設定項目があるため、それを保持する
-        '　1)ForeColor、2)ライセンスpath、3)Url
+        '　1)ForeColor、2)ライセンスpath、3)Url、4)線の色
         cF5forecolor = My.Settings.F5forecolor
         cF6forecolor = My.Settings.F6forecolor
         licenseFile = My.Settings.Licensefilepath
@@ -1187,6 +1187,7 @@ NEXT_CHECK:
         My.Settings.F6forecolor = cF6forecolor
         My.Settings.Licensefilepath = licenseFile
         My.Settings.Url = langStore
+        My.Settings.Linecolor = lineColorStore
         ' Save writes the reset at once. Values already copied into this form and Form1 are not
         ' refreshed here, hence the restart request.
         My.Settings.Save()
