@@ -100,7 +100,7 @@ Public Class ComposeTests
         Raise(f.PictureBox1, "OnClick", EventArgs.Empty)
         Assert.Equal(100.0F, AppState.crr.top_x)
         Raise(f.PictureBox1, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Left))
-        Assert.Equal(105.0F, AppState.crr.top_x)
+        Assert.Equal(100.0F + dScale, AppState.crr.top_x)
         For i As Integer = 1 To 30
             Raise(f.PictureBox1, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Left))
         Next

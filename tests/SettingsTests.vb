@@ -45,6 +45,7 @@ Public Class SettingsTests
 
         Setup(Sub(form)
                   form.TextBox_defaultFilename.Text = "image"
+                  form.TextBox_LRrate.Text = "5"
                   form.TextBox_F1width.Text = "0"
                   form.RadioButton_auto.Checked = True
                   form.TextBox_BrightnessAdjust.Text = "0"
