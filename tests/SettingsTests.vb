@@ -153,7 +153,6 @@ Public Class SettingsTests
         AddHandler f.FormClosing, keepOpen
         f.Button12.PerformClick()
         RemoveHandler f.FormClosing, keepOpen
-        Global.My.Application.Log.DefaultFileLogWriter.Flush()
         Dim log = Global.My.Application.Log.DefaultFileLogWriter.FullLogFileName
         Assert.Contains("Application Normal End.", IO.File.ReadAllText(log))
     End Sub

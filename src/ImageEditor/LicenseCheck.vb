@@ -868,6 +868,8 @@ Module LicenseCheck
         Try
             Dim dt As DateTime = DateTime.Now
             My.Application.Log.WriteEntry(dt.ToString() & " " & msg & msg2)
+            ' Mono keeps the entry in the writer's buffer and does not write it out at exit.
+            My.Application.Log.DefaultFileLogWriter.Flush()
         Catch ex As Exception
         End Try
     End Sub
