@@ -7,9 +7,16 @@ Public Class MouseTests
         Return f
     End Function
 
+    Private Shared Function HoverCursor(ByVal f As MainForm, ByVal box As PictureBox, ByVal x As Integer, ByVal y As Integer) As Cursor
+        Cursor.Position = box.PointToScreen(New Point(x, y))
+        f.Timer1.GetType().GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Timer1, {EventArgs.Empty})
+        Return Cursor.Current
+    End Function
+
     <Fact>
     Public Sub DraggingTheDividerResizesBothFramesAndStopsAtTheMargin()
         Dim f = Loaded(2)
+        Assert.Same(Cursors.SizeWE, HoverCursor(f, f.PictureBox1, 295, 300))
         Drag(f.PictureBox1, 295, 300, 395, 320)
         Assert.Equal(New Size(400, 600), f.PictureBox1.Size)
         Assert.Equal(New Rectangle(gixevent + 400, giyevent, 200, 600), f.PictureBox2.Bounds)
@@ -43,6 +50,8 @@ Public Class MouseTests
         Assert.False(z.LineVisible(0))
         Assert.Equal({50.0F, 50.0F, 200.0F, 120.0F}, {z.LineStartX(1), z.LineStartY(1), z.LineEndX(1), z.LineEndY(1)})
         Assert.False(AppState.LineMode)
+        Assert.Same(f.HandleCursor, HoverCursor(f, f.PictureBox1, 200, 120))
+        Assert.Same(f.CurChangeCursor, HoverCursor(f, f.PictureBox1, 125, 85))
 
         ' Its end grip drags the end.
         Drag(f.PictureBox1, 201, 121, 300, 300)

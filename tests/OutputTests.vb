@@ -32,6 +32,10 @@ Public Class OutputTests
         Assert.Same(f.PictureBox_view2, AppState.SelectedPictureBox)
         Dim viewer = Global.My.MyProject.Forms.ImageViewerForm
         Assert.True(viewer.Visible)
+        For i As Integer = 1 To 20
+            Harness.Pump()
+        Next
+        Assert.Equal(New Size(160, 120), viewer.PictureBox1.Image.Size)
         Assert.Equal("160", viewer.Label_width.Text)
         Assert.Equal("120", viewer.Label_Height.Text)
         viewer.Button_Back.PerformClick()
