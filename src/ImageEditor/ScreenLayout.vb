@@ -25,7 +25,7 @@ Module ScreenLayout
         End If
 
         ' Within each code, shapes are tested in the order written and the first hit wins. Code
-        ' "01" returns Shape01 without a hit test.
+        ' "01" returns NoRegion without a hit test.
         Select Case type
             Case "01"
                 Return AppState.NoRegion
@@ -101,7 +101,7 @@ Module ScreenLayout
                 End If
         End Select
 
-        ' When nothing is hit or the code is unknown, Shape01 is returned, so this function never
+        ' When nothing is hit or the code is unknown, NoRegion is returned, so this function never
         ' returns Nothing.
         Return AppState.NoRegion
     End Function
