@@ -32,9 +32,12 @@ Public Class OutputTests
         Assert.Same(f.PictureBox_view2, AppState.SelectedPictureBox)
         Dim viewer = Global.My.MyProject.Forms.ImageViewerForm
         Assert.True(viewer.Visible)
-        For i As Integer = 1 To 20
+        ' The picture box loads the file in the background.
+        Dim waited As Integer
+        Do While viewer.PictureBox1.Image.Width <> 160 And waited < 100
             Harness.Pump()
-        Next
+            waited += 1
+        Loop
         Assert.Equal(New Size(160, 120), viewer.PictureBox1.Image.Size)
         Assert.Equal("160", viewer.Label_width.Text)
         Assert.Equal("120", viewer.Label_Height.Text)
