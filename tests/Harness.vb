@@ -36,11 +36,6 @@ Public Module Harness
             StartUpFrame = f.PictureBox1.Bounds
             StartUpFileLabel = f.Label_filename.Text
         End If
-        ' Background work of the controls (a picture box loading its file) reports back on this thread,
-        ' as in the program, not on the test runner's context.
-        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        End If
         ' A window a failed test left open.
         For Each left As Form In Application.OpenForms.Cast(Of Form).ToList()
             If left.Visible AndAlso Not TypeOf left Is MainForm Then left.Close()

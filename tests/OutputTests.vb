@@ -27,17 +27,14 @@ Public Class OutputTests
         Assert.Equal(Root & "\image02.jpg", f.Label_filename.Text)
         Assert.Equal(Color.Lime, f.Panel_view2.BackColor)
 
+        Dim viewer = Global.My.MyProject.Forms.ImageViewerForm
+        ' The picture box loads at once rather than in the background, so the test can see it.
+        viewer.PictureBox1.WaitOnLoad = True
         Raise(f.PictureBox_view3, "OnClick", EventArgs.Empty)
         Raise(f.PictureBox_view3, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
         Assert.Same(f.PictureBox_view2, AppState.SelectedPictureBox)
-        Dim viewer = Global.My.MyProject.Forms.ImageViewerForm
         Assert.True(viewer.Visible)
-        ' The picture box loads the file in the background.
-        Dim waited As Integer
-        Do While viewer.PictureBox1.Image.Width <> 160 And waited < 100
-            Harness.Pump()
-            waited += 1
-        Loop
+        Assert.Empty(Messages)
         Assert.Equal(New Size(160, 120), viewer.PictureBox1.Image.Size)
         Assert.Equal("160", viewer.Label_width.Text)
         Assert.Equal("120", viewer.Label_Height.Text)

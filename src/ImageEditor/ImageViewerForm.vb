@@ -22,7 +22,7 @@ Public Class ImageViewerForm
             UpdateNavigationButtons(num)
 
             Try
-                Me.PictureBox1.ImageLocation = ls_filetname 'pictureBoxへ画像表示
+                Me.PictureBox1.ImageLocation = IO.Path.GetFullPath(ls_filetname) 'pictureBoxへ画像表示
             Catch exc As Exception
                 MessageBox.Show(ls_filetname & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 My.Application.Log.WriteException(New Exception(exc.Message))
@@ -43,7 +43,7 @@ Public Class ImageViewerForm
     'テキストボックスの更新で画像切り替え
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_filename.TextChanged
         Try
-            Me.PictureBox1.ImageLocation = Me.TextBox_filename.Text 'pictureBoxへ画像表示
+            Me.PictureBox1.ImageLocation = IO.Path.GetFullPath(Me.TextBox_filename.Text) 'pictureBoxへ画像表示
         Catch
             MessageBox.Show(Me.TextBox_filename.Text & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -89,7 +89,7 @@ Public Class ImageViewerForm
 
 
             Try
-                Me.PictureBox1.ImageLocation = ls_filename 'pictureBoxへ画像表示
+                Me.PictureBox1.ImageLocation = IO.Path.GetFullPath(ls_filename) 'pictureBoxへ画像表示
             Catch exc As Exception
                 MessageBox.Show(ls_filename & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 My.Application.Log.WriteException(New Exception(exc.Message))
@@ -150,7 +150,7 @@ Public Class ImageViewerForm
             UpdateNavigationButtons(num2)
 
             Try
-                Me.PictureBox1.ImageLocation = ls_filename 'pictureBoxへ画像表示
+                Me.PictureBox1.ImageLocation = IO.Path.GetFullPath(ls_filename) 'pictureBoxへ画像表示
             Catch exc As Exception
                 MessageBox.Show(ls_filename & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 My.Application.Log.WriteException(New Exception(exc.Message))
