@@ -28,8 +28,6 @@ Public Class OutputTests
         Assert.Equal(Color.Lime, f.Panel_view2.BackColor)
 
         Dim viewer = Global.My.MyProject.Forms.ImageViewerForm
-        ' The picture box loads at once rather than in the background, so the test can see it.
-        viewer.PictureBox1.WaitOnLoad = True
         Raise(f.PictureBox_view3, "OnClick", EventArgs.Empty)
         Raise(f.PictureBox_view3, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
         Assert.Same(f.PictureBox_view2, AppState.SelectedPictureBox)

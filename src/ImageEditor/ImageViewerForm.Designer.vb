@@ -46,6 +46,7 @@ Partial Class ImageViewerForm
         Me.PictureBox1.Size = New System.Drawing.Size(600, 600)
         Me.PictureBox1.TabIndex = 0
         Me.PictureBox1.TabStop = False
+        Me.PictureBox1.WaitOnLoad = True
         '
         'Button_Close
         '
