@@ -338,7 +338,6 @@ Partial Public Class MainForm
                 If CharacterEditForm.Visible = True Then         '文字加工用フォーム
                     CharacterEditForm.Close()
                     CharacterAShown = False
-                    CharacterAShown = False
                     Box1Layout.a_txtClickOn(0) = False
                     Box2Layout.a_txtClickOn(0) = False
                     Box3Layout.a_txtClickOn(0) = False
