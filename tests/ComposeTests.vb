@@ -113,17 +113,26 @@ Public Class ComposeTests
         Assert.Equal(212.0F, AppState.crr.bottom_x, 2)
         Raise(f.PictureBox1, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Up Or Keys.Control))
         Assert.Equal(203.52F, AppState.crr.bottom_x, 2)
+        ' A zoom step after a plain Up step zooms about the centre and pans nothing.
+        Raise(f.PictureBox1, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Up))
+        Dim centre As Single = AppState.crr.top_y + AppState.crr.bottom_y / 2
+        Raise(f.PictureBox1, "OnPreviewKeyDown", New PreviewKeyDownEventArgs(Keys.Up Or Keys.Control))
+        Assert.Equal(centre, AppState.crr.top_y + AppState.crr.bottom_y / 2, 2)
     End Sub
 
     <Fact>
     Public Sub RotationTurnsThePictureAndTypedDegreesAreChecked()
         Dim f = Harness.Main()
         Fresh(f.Button2)
-        Drop(f.PictureBox1, Photo(Root & "/wide.jpg", 400, 200, Color.Red, Color.Blue))
+        Drop(f.PictureBox1, Photo(Root & "/wide.jpg", 600, 200, Color.Red, Color.Blue))
         Raise(f.PictureBox1, "OnClick", EventArgs.Empty)
         f.Button_rotateRight.PerformClick()
-        Assert.Equal(New Size(200, 400), AppState.crr.imgsrc.Size)
+        Assert.Equal(New Size(200, 600), AppState.crr.imgsrc.Size)
         Assert.True(AppState.crr.imgsrc.GetPixel(100, 20).R > 200, "the left half is on top after a right turn")
+        ' The turned picture is fitted to the 300x600 frame and can be panned to its bottom.
+        Assert.Equal({0.0F, 100.0F, 200.0F, 400.0F}, {AppState.crr.top_x, AppState.crr.top_y, AppState.crr.bottom_x, AppState.crr.bottom_y})
+        Drag(f.PictureBox1, 100, 500, 100, -500)
+        Assert.Equal(200.0F, AppState.crr.top_y)
         f.Button_rotateLeft.PerformClick()
         Assert.True(AppState.crr.imgsrc.GetPixel(20, 100).R > 200, "a left turn brings it back")
 

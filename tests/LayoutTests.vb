@@ -16,6 +16,18 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
+    Public Sub AFrameTheLayoutLeavesOutStaysHiddenWhenAnotherIsClicked()
+        Dim f = Harness.Main()
+        Fresh(f.Button2)
+        Raise(f.PictureBox2, "OnClick", EventArgs.Empty)
+        f.Button1.PerformClick()
+        Raise(f.PictureBox1, "OnClick", EventArgs.Empty)
+        Assert.False(f.PictureBox2.Visible)
+        f.Button2.PerformClick()
+        Assert.True(f.PictureBox2.Visible)
+    End Sub
+
+    <Fact>
     Public Sub AnsweringNoToTheWarningKeepsTheLayout()
         Dim f = Harness.Main()
         Fresh(f.Button3)

@@ -42,9 +42,10 @@ Public Class MouseTests
         f.Button_MakeLine.PerformClick()
         Drag(f.PictureBox1, 50, 50, 200, 120)
         Assert.Equal(200.0F, f.Box1Layout.LineEndX(0))
-        Mouse(f.PictureBox1, "OnMouseDown", 50, 50)
-        Raise(f.PictureBox1, "OnDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 50, 50, 0))
-        Mouse(f.PictureBox1, "OnMouseUp", 50, 50)
+        ' The double-click that finishes it, at its end, keeps its start.
+        Mouse(f.PictureBox1, "OnMouseDown", 200, 120)
+        Raise(f.PictureBox1, "OnDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 200, 120, 0))
+        Mouse(f.PictureBox1, "OnMouseUp", 200, 120)
         Dim z = f.Box1Layout
         Assert.True(z.LineVisible(1))
         Assert.False(z.LineVisible(0))
@@ -58,6 +59,29 @@ Public Class MouseTests
         Assert.Equal({300.0F, 300.0F}, {z.LineEndX(1), z.LineEndY(1)})
     End Sub
 
+    ''' <summary>Mono's record of the Shift key, which Control.ModifierKeys reads.</summary>
+    Private Shared Sub HoldShift(ByVal down As Boolean)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim keyboard = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", flags).GetValue(Nothing)
+        CType(keyboard.GetType().GetField("key_state_table", flags).GetValue(keyboard), Byte())(Keys.ShiftKey) = If(down, &H80, 0)
+    End Sub
+
+    <Fact>
+    Public Sub ShiftSnapsALineDownToTheRightTo45Degrees()
+        Dim f = Loaded(1)
+        f.Button_MakeLine.PerformClick()
+        Drag(f.PictureBox1, 110, 130, 210, 220)
+        HoldShift(True)
+        Try
+            Mouse(f.PictureBox1, "OnMouseDown", 210, 220)
+        Finally
+            HoldShift(False)
+        End Try
+        Raise(f.PictureBox1, "OnDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 210, 220, 0))
+        Dim z = f.Box1Layout
+        Assert.Equal({110.0F, 130.0F, 210.0F, 230.0F}, {z.LineStartX(1), z.LineStartY(1), z.LineEndX(1), z.LineEndY(1)})
+    End Sub
+
     <Fact>
     Public Sub AnEllipseIsDrawnByDraggingAndStoredInTheFirstFreeSlotUntilAllAreUsed()
         Dim f = Loaded(1)
@@ -66,6 +90,7 @@ Public Class MouseTests
         Dim z = f.Box1Layout
         Assert.True(z.EllipseVisible(1))
         Assert.Equal({100.0F, 100.0F, 180.0F, 150.0F}, {z.EllipseLeft(1), z.EllipseTop(1), z.EllipseRight(1), z.EllipseBottom(1)})
+        Assert.Equal(CSng(Global.My.Settings.LineWidth), z.EllipseWidth(1))
         Assert.False(z.EllipseVisible(0))
         Assert.False(AppState.EllipseMode)
 
@@ -86,6 +111,8 @@ Public Class MouseTests
         Assert.Equal(170.0F, AppState.crr.top_x)
         Drag(f.PictureBox1, 100, 100, -200, 100)
         Assert.Equal(300.0F, AppState.crr.top_x)
+        Drag(f.PictureBox1, 100, 100, 500, 200)
+        Assert.Equal({0.0F, 0.0F}, {AppState.crr.top_x, AppState.crr.top_y})
     End Sub
 
     <Fact>
@@ -124,7 +151,8 @@ Public Class MouseTests
         Dim f = Loaded(1)
         Dim z = f.Box1Layout
         f.Button_ellipse.PerformClick()
-        Drag(f.PictureBox1, 100, 100, 200, 200)
+        ' Dragged up and to the left.
+        Drag(f.PictureBox1, 200, 200, 100, 100)
         OnDialog = Sub(d)
                        Dim form = CType(d, LineEditDialog)
                        form.TextBox_width.Text = "5"

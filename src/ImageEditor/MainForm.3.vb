@@ -123,6 +123,7 @@ Partial Public Class MainForm
             AppState.ArrowSize = My.Settings.ArrowSize
 
             AppState.EllipseColor = My.Settings.Linecolor
+            AppState.EllipseWidth = My.Settings.LineWidth
 
             ' Arrow keys are handled in each picture box's PreviewKeyDown, not at form level.
             KeyPreview = False
@@ -302,6 +303,7 @@ Partial Public Class MainForm
                 e.IsInputKey = True
                 If (e.Modifiers And Keys.Control) = Keys.Control Then
                     Call ZoomImage(-80)
+                    dY = 0
                 Else
                     dY = dScale2
                 End If
@@ -309,6 +311,7 @@ Partial Public Class MainForm
                 e.IsInputKey = True
                 If (e.Modifiers And Keys.Control) = Keys.Control Then
                     Call ZoomImage(80)
+                    dY = 0
                 Else
                     dY = dScale2 * (-1.0F)
                 End If

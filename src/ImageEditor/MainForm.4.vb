@@ -268,8 +268,8 @@ Namespace ImageEditor
             ratio_height = s.ViewBox.Height / s.ViewBox.Width
             ratio_width = AppState.crr.pb_height / AppState.crr.pb_width
 
-            ' When needFit is False, as after a rotation, the current region is kept and only the
-            ' sliders and repaint are reset.
+            ' When needFit is False, as after a layout change, the current region is kept and only
+            ' the sliders and repaint are reset.
             If needFit Then
 
                 ' The region takes the view's aspect and is centred on the longer axis. A 400x300
@@ -335,7 +335,9 @@ Namespace ImageEditor
             End If
 
             ' 次に，それに応じて画像の表示を適切なものに変更する
-            Call FitImageToView(s, False)
+            s.pb_height = s.imgsrc.Height
+            s.pb_width = s.imgsrc.Width
+            Call FitImageToView(s, True)
 
         End Sub
 

@@ -183,12 +183,17 @@ Partial Public Class MainForm
         PictureBox2.Location = New Point(gixevent + t(0), giyevent + t(1))
         PictureBox2.Width = t(2)
         PictureBox2.Height = t(3)
+        ' A frame the layout gives no size is hidden (Mono shows it again at its last size once
+        ' its border changes).
+        PictureBox2.Visible = t(2) > 0
         PictureBox3.Location = New Point(gixevent + w(0), giyevent + w(1))
         PictureBox3.Width = w(2)
         PictureBox3.Height = w(3)
+        PictureBox3.Visible = w(2) > 0
         PictureBox4.Location = New Point(gixevent + h(0), giyevent + h(1))
         PictureBox4.Width = h(2)
         PictureBox4.Height = h(3)
+        PictureBox4.Visible = h(2) > 0
         ' Set only after the old tag has served ClearSelection and the button reset.
         AppState.CurrentFrameTag = tag
         If Box1Layout.HasCanvas Then

@@ -415,9 +415,12 @@ Partial Public Class MainForm
 
             '----------------線作成ENTRY----------------
 
-            AppState.LineDrawing = True
-            z.LineStartX(0) = asd.X
-            z.LineStartY(0) = asd.Y
+            ' The presses that finish a line (its double-click) keep the start it was drawn from.
+            If Not AppState.LineDrawing Then
+                AppState.LineDrawing = True
+                z.LineStartX(0) = asd.X
+                z.LineStartY(0) = asd.Y
+            End If
             z.LineColor(0) = AppState.LineColor
             z.LineWidth(0) = AppState.LineWidth
             z.LineTypes(0) = AppState.LineType
@@ -444,7 +447,7 @@ Partial Public Class MainForm
                         z.LineEndY(0) = z.LineStartY(0)
 
                     Case 0.58 To 1.73
-                        z.LineEndY(0) = z.LineEndX(0)
+                        z.LineEndY(0) = z.LineStartY(0) + (z.LineEndX(0) - z.LineStartX(0))
 
                     Case Is >= 1.73
                         z.LineEndX(0) = z.LineStartX(0)
@@ -627,6 +630,9 @@ Partial Public Class MainForm
             ' pixels (source width over frame width per frame pixel).
             AppState.crr.top_x -= (e.X - AppState.ClickPoint.X) * AppState.crr.bottom_x / AppState.crr.ViewBox.Width
             AppState.crr.top_y -= (e.Y - AppState.ClickPoint.Y) * AppState.crr.bottom_y / AppState.crr.ViewBox.Height
+            ' The left and top edges stop at 0, as the arrow keys do.
+            If AppState.crr.top_x < 0 Then AppState.crr.top_x = 0
+            If AppState.crr.top_y < 0 Then AppState.crr.top_y = 0
             ClampImagePosition()
             AppState.ClickPoint = e.Location
             AppState.crr.ViewBox.Invalidate()
@@ -654,10 +660,11 @@ Partial Public Class MainForm
                 MessageBox.Show("楕円の個数が制限値を超えたため、表示できません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
                 z.EllipseVisible(iz) = True
-                z.EllipseLeft(iz) = z.EllipseLeft(0)
-                z.EllipseTop(iz) = z.EllipseTop(0)
-                z.EllipseRight(iz) = z.EllipseRight(0)
-                z.EllipseBottom(iz) = z.EllipseBottom(0)
+                ' Dragged up or to the left, the corners are swapped so that the size is positive.
+                z.EllipseLeft(iz) = Math.Min(z.EllipseLeft(0), z.EllipseRight(0))
+                z.EllipseTop(iz) = Math.Min(z.EllipseTop(0), z.EllipseBottom(0))
+                z.EllipseRight(iz) = Math.Max(z.EllipseLeft(0), z.EllipseRight(0))
+                z.EllipseBottom(iz) = Math.Max(z.EllipseTop(0), z.EllipseBottom(0))
                 z.EllipseColor(iz) = z.EllipseColor(0)
                 z.EllipseWidth(iz) = z.EllipseWidth(0)
                 z.EllipseFilled(iz) = False
