@@ -15,6 +15,8 @@ Public Class OutputTests
         Raise(f.TextBox_foldername, "OnLeave", EventArgs.Empty)
         Assert.Equal({"出品フォルダ名に使用できない文字が使われています。正しいフォルダ名を指定して下さい。"}, Messages)
         f.TextBox_foldername.Text = ""
+        Raise(f.TextBox_foldername, "OnLeave", EventArgs.Empty)
+        Assert.Equal(Root & "\image01.jpg", f.Label_filename.Text)
     End Sub
 
     <Fact>
@@ -22,6 +24,7 @@ Public Class OutputTests
         Dim f = Harness.Main()
         Photo(Root & "/image02.jpg", 320, 240, Color.Red, Color.Red)
         Photo(Root & "/image03.jpg", 160, 120, Color.Red, Color.Red)
+        Photo(Root & "/image10.jpg", 50, 40, Color.Red, Color.Red)
         Raise(f.PictureBox_view2, "OnClick", EventArgs.Empty)
         Assert.Same(f.PictureBox_view2, AppState.SelectedPictureBox)
         Assert.Equal(Root & "\image02.jpg", f.Label_filename.Text)
@@ -36,6 +39,11 @@ Public Class OutputTests
         Assert.Equal(New Size(160, 120), viewer.PictureBox1.Image.Size)
         Assert.Equal("160", viewer.Label_width.Text)
         Assert.Equal("120", viewer.Label_Height.Text)
+        ' Another thumbnail double-clicked while the viewer is open: its name, size and buttons.
+        Raise(f.PictureBox_view10, "OnDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+        Assert.Equal({"image10.jpg", "50", "40", "-"}, {viewer.Label_Filename.Text, viewer.Label_width.Text, viewer.Label_Height.Text, viewer.Button_Next.Text})
+        Raise(f.PictureBox_view3, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+        Assert.Equal({"image03.jpg", "160", "次へ"}, {viewer.Label_Filename.Text, viewer.Label_width.Text, viewer.Button_Next.Text})
         viewer.Button_Back.PerformClick()
         Assert.Equal("image02.jpg", viewer.Label_Filename.Text)
         Assert.Equal("240", viewer.Label_Height.Text)

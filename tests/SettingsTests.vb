@@ -55,6 +55,26 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub TheSettingsMarkTheCopyrightFrameOnlyWhileTheCopyrightIsOn()
+        Dim f = Harness.Main()
+        Fresh(f.Button2)
+        Global.My.Settings.CopyrightOn = False
+        Global.My.Settings.CopyrightFrameNo = 1
+        Setup(Sub(form) form.Button2.PerformClick())
+        Assert.False(f.Box1Layout.sigison)
+        Setup(Sub(form)
+                  form.ComboBox_copyrightFrame.SelectedIndex = 1
+                  form.Button2.PerformClick()
+              End Sub)
+        Assert.False(f.Box2Layout.sigison)
+        Global.My.Settings.CopyrightOn = True
+        Setup(Sub(form) form.Button2.PerformClick())
+        Assert.True(f.Box1Layout.sigison)
+        Global.My.Settings.CopyrightOn = False
+        f.Box1Layout.sigison = False
+    End Sub
+
+    <Fact>
     Public Sub RegistrationChecksTheKeyAndTheStandInRefusesIt()
         Harness.Main()
         Setup(Sub(form)
@@ -105,22 +125,36 @@ Public Class SettingsTests
     <Fact>
     Public Sub TheDiagnosticsFileIsWrittenEncryptedToDocuments()
         Harness.Main()
-        ' Where an installation has them: the per-user settings file the diagnostics read.
-        Global.My.Settings.Save()
         Dim data = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
-        Dim saved = IO.Directory.GetFiles(data, "user.config", IO.SearchOption.AllDirectories).First()
         Dim app = GetType(MainForm).Assembly.GetName()
         Dim expected = IO.Path.Combine(data, app.Name & "_evidencehere", app.Version.ToString(), "user.config")
+        Dim shown As String = ""
+        Dim diagnose = Function() As String
+                           IO.File.Delete(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "/aucImageDIAG.txt")
+                           Dim failure As Exception = Nothing
+                           Setup(Sub(form)
+                                     Try
+                                         form.Button3.PerformClick()
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                     shown = form.TextBox_DiagFile.Text
+                                     form.Button2.PerformClick()
+                                 End Sub)
+                           Assert.Null(failure)
+                           Return LicenseCheck.DecryptAes(IO.File.ReadAllText(shown), "copyrightaucimageDump.txt")
+                       End Function
+        ' On a first start there is no per-user settings file yet.
+        If IO.File.Exists(expected) Then IO.File.Delete(expected)
+        Assert.Contains("OS_Ver= ", diagnose())
+
+        ' Where an installation has them: the per-user settings file the diagnostics read.
+        Global.My.Settings.Save()
+        Dim saved = IO.Directory.GetFiles(data, "user.config", IO.SearchOption.AllDirectories).First()
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(expected))
         IO.File.Copy(saved, expected, True)
-        Dim shown As String = ""
-        Setup(Sub(form)
-                  form.Button3.PerformClick()
-                  shown = form.TextBox_DiagFile.Text
-                  form.Button2.PerformClick()
-              End Sub)
+        Dim text = diagnose()
         Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\aucImageDIAG.txt", shown)
-        Dim text = LicenseCheck.DecryptAes(IO.File.ReadAllText(shown), "copyrightaucimageDump.txt")
         Assert.Contains("OS_Ver= ", text)
         Assert.Contains("Machine_id= " & LicenseCheck.GetWindowsProductId(), text)
         Assert.Contains("defaultFilename", text)

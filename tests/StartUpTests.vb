@@ -15,6 +15,34 @@ Public Class StartUpTests
     End Sub
 
     <Fact>
+    Public Sub ARestartRestoresTheFrameLinesAndTheFolderName()
+        Dim f = Harness.Main()
+        IO.Directory.CreateDirectory(Root & "/lot7")
+        Photo(Root & "/lot7/image02.jpg", 200, 100, Color.Red, Color.Red)
+        f.TextBox_foldername.Text = ""
+        Global.My.Settings.Foldername = "lot7"
+        Global.My.Settings.F1width = 8
+        Global.My.Settings.F1color = Color.Lime
+        Try
+            Raise(f, "OnLoad", EventArgs.Empty)
+            Raise(f, "OnShown", EventArgs.Empty)
+            Assert.Equal("lot7", f.TextBox_foldername.Text)
+            Assert.Equal(Root & "\lot7\image01.jpg", f.Label_filename.Text)
+            Assert.NotNull(f.PictureBox_view2.Image)
+            Fresh(f.Button1)
+            Dim tag As String = AppState.SelectedPictureBox.Tag
+            f.Button11.PerformClick()
+            Dim line = PixelAt(Root & "/lot7/image" & tag & ".jpg", 3, 300)
+            Assert.True(line.G > 200 And line.R < 60, "frame line")
+        Finally
+            Global.My.Settings.F1width = 0
+            Global.My.Settings.F1color = Color.White
+            f.Box1Layout.PenWidth = 0
+            f.TextBox_foldername.Text = ""
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SettingsKeepTheirValuesAndDefaultsAcrossASave()
         Harness.Main()
         Global.My.Settings.defaultFilename = "item"

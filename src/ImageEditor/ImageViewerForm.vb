@@ -2,7 +2,7 @@ Imports System.IO
 
 Namespace ImageEditor
 Public Class ImageViewerForm
-    Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Friend Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim ls_filetname As String
         ls_filetname = AppState.alt

@@ -137,6 +137,14 @@ Partial Public Class MainForm
             PictureBox2.BackColor = My.Settings.F2backcolor
             PictureBox3.BackColor = My.Settings.F3backcolor
             PictureBox4.BackColor = My.Settings.F4backcolor
+            Box1Layout.PenWidth = My.Settings.F1width
+            Box2Layout.PenWidth = My.Settings.F2width
+            Box3Layout.PenWidth = My.Settings.F3width
+            Box4Layout.PenWidth = My.Settings.F4width
+            Box1Layout.Pencolor = My.Settings.F1color
+            Box2Layout.Pencolor = My.Settings.F2color
+            Box3Layout.Pencolor = My.Settings.F3color
+            Box4Layout.Pencolor = My.Settings.F4color
 
             ' Without AllowDrop the picture boxes raise no drag-and-drop events.
             PictureBox1.AllowDrop = True
@@ -203,6 +211,7 @@ Partial Public Class MainForm
                 My.Settings.Rootpath = ss
             End If
 
+            TextBox_foldername.Text = My.Settings.Foldername
             If System.IO.Directory.Exists(ss) Then
                 sf = TextBox_foldername.Text
                 If sf <> "" Then

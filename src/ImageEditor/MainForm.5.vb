@@ -365,11 +365,11 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        ' An already visible ImageViewerForm is updated and focused rather than shown again.
+        ' An already visible ImageViewerForm is updated as on opening (name, picture, size,
+        ' buttons) and focused rather than shown again.
         If My.Forms.ImageViewerForm.Visible = True Then
-            My.Forms.ImageViewerForm.TextBox_filename.Text = str1
-            My.Forms.ImageViewerForm.Label_Filename.Text = Path.GetFileName(str1)
             AppState.alt = str1
+            My.Forms.ImageViewerForm.Form5_Load(sender, e)
             My.Forms.ImageViewerForm.Refresh()
             My.Forms.ImageViewerForm.Focus()
         Else

@@ -217,7 +217,7 @@ Partial Public Class MainForm
         End If
 
 20:     fullpath = TextBox_rootpath.Text
-        If fullpath <> "" Then
+        If foldername <> "" Then
             ' Example: root "D:\photos", folder "item" and default name "img" give
             ' "D:\photos\item\img01.jpg".
             fullpath = fullpath & "\" & foldername & "\" & My.Settings.defaultFilename & "01.jpg"

@@ -643,7 +643,7 @@ NEXT_CHECK:
 
     ''' <summary>
     ''' Every selection clears all four frames first, so at most one frame has sigison set
-    ''' afterwards. This handler does not look at CheckBox_copyright.
+    ''' afterwards, and only while the copyright is on (CheckBox_copyright, on load the setting).
     ''' </summary>
     Private Sub ComboBox_copyrightFrame_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_copyrightFrame.SelectedIndexChanged
         MainForm.Box1Layout.sigison = False
@@ -665,10 +665,10 @@ NEXT_CHECK:
         'フレームの位置に制限がある場合、追加変更必要
         '
         Try
-            ' During Load, the chosen frame is marked without checking the offsets, because the
-            ' text boxes may not hold their stored values yet.
+            ' During Load, the chosen frame is marked (when the copyright is on) without checking
+            ' the offsets, because the text boxes may not hold their stored values yet.
             If (loadOrganaize = True) Then
-                targetsig.sigison = True
+                targetsig.sigison = My.Settings.CopyrightOn
                 Return
             Else
                 intFromBottom = Integer.Parse(Me.TextBox_FromBottom.Text)
@@ -687,8 +687,7 @@ NEXT_CHECK:
                     Return
                 End If
                 targetsig.sigFromLeft = intFromLeft
-                targetsig.sigison = True
-                targetsig.sigison = True
+                targetsig.sigison = CheckBox_copyright.Checked
                 targetsig.sigfont = My.Settings.signature1Font
                 targetsig.sigcolor = My.Settings.signature1Color
                 targetsig.sigA = My.Settings.signature1A
@@ -1113,9 +1112,13 @@ NEXT_CHECK:
         UserConfigPath = config.FilePath
         'フォルダパス
         Dim fn As String = UserConfigPath
-        Dim sr As System.IO.StreamReader = New System.IO.StreamReader(fn, System.Text.Encoding.GetEncoding("utf-8"))
-        configText = sr.ReadToEnd
-        sr.Close()
+        ' Before the first close there is no per-user settings file: the settings part stays empty.
+        Try
+            Dim sr As System.IO.StreamReader = New System.IO.StreamReader(fn, System.Text.Encoding.GetEncoding("utf-8"))
+            configText = sr.ReadToEnd
+            sr.Close()
+        Catch ex As IO.IOException
+        End Try
 
         'exe.configを読んで出力する
         Dim programPath As String
