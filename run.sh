@@ -23,9 +23,11 @@ seed_machine_id() {
 }
 
 # The Url setting of the installed program, pointed at the stand-in (one line, replaced each run).
+# Mono reads it from the applicationSettings group only; the userSettings group is declared beside
+# it, or Mono reads none of the settings saved in the per-user file.
 point_url_at_standin() {
   sed -i '/standin-url/d' "$1"
-  sed -i "s|^<configuration>\$|<configuration>\\n  <configSections><sectionGroup name=\"applicationSettings\" type=\"System.Configuration.ApplicationSettingsGroup, System\"><section name=\"My.UserSettings\" type=\"System.Configuration.ClientSettingsSection, System\" requirePermission=\"false\" /></sectionGroup></configSections><applicationSettings><My.UserSettings><setting name=\"Url\" serializeAs=\"String\"><value>http://127.0.0.1:$port</value></setting></My.UserSettings></applicationSettings><!-- standin-url -->|" "$1"
+  sed -i "s|^<configuration>\$|<configuration>\\n  <configSections><sectionGroup name=\"userSettings\" type=\"System.Configuration.UserSettingsGroup, System\"><section name=\"My.UserSettings\" type=\"System.Configuration.ClientSettingsSection, System\" allowExeDefinition=\"MachineToLocalUser\" requirePermission=\"false\" /></sectionGroup><sectionGroup name=\"applicationSettings\" type=\"System.Configuration.ApplicationSettingsGroup, System\"><section name=\"My.UserSettings\" type=\"System.Configuration.ClientSettingsSection, System\" requirePermission=\"false\" /></sectionGroup></configSections><applicationSettings><My.UserSettings><setting name=\"Url\" serializeAs=\"String\"><value>http://127.0.0.1:$port</value></setting></My.UserSettings></applicationSettings><!-- standin-url -->|" "$1"
 }
 
 # Where an installation puts what the diagnostics file reads: the program's config under
