@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The program's main window as the program itself makes it (the default instance that its
-''' modules and forms refer to), shown once in the test process from the program's folder, with
+''' modules and forms refer to), shown once in the test process from another working folder, with
 ''' Root (holding image01.jpg) as its root path. Message boxes are answered with Answer by a timer
 ''' and their texts kept in Messages. Mouse, key and drop events are raised on the controls.
 ''' </summary>
@@ -22,8 +22,8 @@ Public Module Harness
     Public Function Main() As MainForm
         If Not started Then
             started = True
-            IO.Directory.SetCurrentDirectory(IO.Path.GetDirectoryName(GetType(MainForm).Assembly.Location))
             IO.Directory.CreateDirectory(Root)
+            IO.Directory.SetCurrentDirectory(Root)
             Photo(IO.Path.Combine(Root, "image01.jpg"), 300, 200, Color.Red, Color.Red)
             Global.My.Settings.Rootpath = Root
             Global.My.Settings.Url = Environment.GetEnvironmentVariable("LICENCE_URL")

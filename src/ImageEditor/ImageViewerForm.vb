@@ -13,7 +13,7 @@ Public Class ImageViewerForm
         Dim num As String
         Dim m As Integer
         ' The match is case-sensitive, so ".JPG" gives -1 and nothing is shown.
-        m = ls_filetname.IndexOf(".jpg")
+        m = ls_filetname.LastIndexOf(".jpg")
 
         If m > 0 Then
             ' The two characters just before ".jpg" are the image number, e.g. "image07.jpg" gives
@@ -29,11 +29,17 @@ Public Class ImageViewerForm
             End Try
 
 
-            Dim ans As System.Drawing.Image = Bitmap.FromFile(IO.Path.GetFullPath(ls_filetname))
-            Me.Label_width.Text = ans.Width
-            Me.Label_Height.Text = ans.Height
-            ' The image from Bitmap.FromFile keeps the file locked until it is disposed.
-            ans.Dispose()
+            ' A file that is missing or cannot be read as a picture shows 0 × 0.
+            Try
+                Dim ans As System.Drawing.Image = Bitmap.FromFile(IO.Path.GetFullPath(ls_filetname))
+                Me.Label_width.Text = ans.Width
+                Me.Label_Height.Text = ans.Height
+                ' The image from Bitmap.FromFile keeps the file locked until it is disposed.
+                ans.Dispose()
+            Catch exc As Exception
+                Me.Label_width.Text = 0
+                Me.Label_Height.Text = 0
+            End Try
 
         End If
 
@@ -59,7 +65,7 @@ Public Class ImageViewerForm
         Dim ls_filename As String
         ls_filename = AppState.alt
         Dim m As Integer
-        m = ls_filename.IndexOf(".jpg")
+        m = ls_filename.LastIndexOf(".jpg")
 
         If m > 0 Then
 
@@ -123,7 +129,7 @@ Public Class ImageViewerForm
         Dim ls_filename As String
         ls_filename = AppState.alt
         Dim m As Integer
-        m = ls_filename.IndexOf(".jpg")
+        m = ls_filename.LastIndexOf(".jpg")
 
         If m > 0 Then
 

@@ -116,6 +116,7 @@ Public Class LineStyleForm
                 AppState.Canvas.LineColor(AppState.SelectedLine) = AppState.LineColor
             End If
         End If
+        cd.Dispose()
     End Sub
 
     Public Sub RedrawPreview()
@@ -154,6 +155,8 @@ Public Class LineStyleForm
         g.Dispose()
 
 
+        ' The preview it replaces is released.
+        If PictureBox_LineType.Image IsNot Nothing Then PictureBox_LineType.Image.Dispose()
         PictureBox_LineType.Image = bitmap
 
 
@@ -209,11 +212,12 @@ Public Class LineStyleForm
 
     Private Sub Button_LineChange_Click(sender As System.Object, e As System.EventArgs) Handles Button_LineChange.Click
         If AppState.IsNewLineMode = True Then
-            ' Stored in My.Settings so these choices become the defaults for new lines.
+            ' Stored in My.Settings so these choices become the defaults for new lines. Width and
+            ' arrow size are the last values the boxes accepted.
             My.Settings.LineType = AppState.LineType
-            My.Settings.LineWidth = Me.TextBox_LineWidth.Text
+            My.Settings.LineWidth = AppState.LineWidth
             My.Settings.Linecolor = Me.TextBox_Linecolor.BackColor
-            My.Settings.ArrowSize = Me.TextBox_ArrowSize.Text
+            My.Settings.ArrowSize = AppState.ArrowSize
             AppState.LineColor = My.Settings.Linecolor
             AppState.LineWidth = My.Settings.LineWidth
             AppState.LineColor = TextBox_Linecolor.BackColor

@@ -72,6 +72,7 @@ Partial Public Class MainForm
                 ' a neighbouring slot or past the bitmap edge.
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
+                penobject.Dispose()
 
                 rect1 = New RectangleF(Me.Box3Layout.top_x, Me.Box3Layout.top_y, Me.Box3Layout.bottom_x, Me.Box3Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
@@ -79,6 +80,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box3Layout.Pencolor, Me.Box3Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
+                penobject.Dispose()
 
                 rect1 = New RectangleF(Me.Box4Layout.top_x, Me.Box4Layout.top_y, Me.Box4Layout.bottom_x, Me.Box4Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
@@ -86,6 +88,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box4Layout.Pencolor, Me.Box4Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
+                penobject.Dispose()
 
                 ' Overlays go after Box4 and its border so they sit on top of it, but before Box1,
                 ' which may still cover them.
@@ -97,6 +100,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box1Layout.Pencolor, Me.Box1Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
+                penobject.Dispose()
             ' Same stacking rule with a different order: Box1, Box3, the Box3 overlays, Box4, then
             ' Box2 on top of everything.
             Case "07"
@@ -107,6 +111,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box1Layout.Pencolor, Me.Box1Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
+                penobject.Dispose()
 
                 rect1 = New RectangleF(Me.Box3Layout.top_x, Me.Box3Layout.top_y, Me.Box3Layout.bottom_x, Me.Box3Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
@@ -114,6 +119,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box3Layout.Pencolor, Me.Box3Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
+                penobject.Dispose()
 
                 Call Me.DrawOverlays(Me.Box3Layout, imagegrph)    'PictureBox3 の上にちゃんとかく
 
@@ -123,6 +129,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box4Layout.Pencolor, Me.Box4Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
+                penobject.Dispose()
 
                 rect1 = New RectangleF(Me.Box2Layout.top_x, Me.Box2Layout.top_y, Me.Box2Layout.bottom_x, Me.Box2Layout.bottom_y)
                 rect2 = New RectangleF(PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
@@ -130,6 +137,7 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box2Layout.Pencolor, Me.Box2Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
+                penobject.Dispose()
             Case "08", "09"
                 iscount = 4
                 rect1 = New RectangleF(Me.Box1Layout.top_x, Me.Box1Layout.top_y, Me.Box1Layout.bottom_x, Me.Box1Layout.bottom_y)
@@ -159,18 +167,24 @@ Partial Public Class MainForm
                 penobject = New Pen(Me.Box1Layout.Pencolor, Me.Box1Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
+                penobject.Dispose()
                 penobject = New Pen(Me.Box2Layout.Pencolor, Me.Box2Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
+                penobject.Dispose()
                 penobject = New Pen(Me.Box3Layout.Pencolor, Me.Box3Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
+                penobject.Dispose()
                 penobject = New Pen(Me.Box4Layout.Pencolor, Me.Box4Layout.PenWidth)
                 penobject.Alignment = System.Drawing.Drawing2D.PenAlignment.Inset
                 imagegrph.DrawRectangle(penobject, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
+                penobject.Dispose()
         End Select
 
         RenderPixelColor = imagebit.GetPixel(xlong, yint)
+        imagegrph.Dispose()
+        imagebit.Dispose()
     End Function
 
 
@@ -295,6 +309,8 @@ Partial Public Class MainForm
                 g.DrawImage(img, 0, 0, picboxfile.Width, picboxfile.Height * tscale)
                 picboxfile.Height = picboxfile.Height * tscale
             End If
+            ' The thumbnail it replaces is released.
+            If picboxfile.Image IsNot Nothing Then picboxfile.Image.Dispose()
             picboxfile.Image = bmp
             img.Dispose()
             g.Dispose()

@@ -59,9 +59,9 @@ Partial Public Class MainForm
             AppState.chr = BaseSlot
 
 
-            ' Images load from the process working directory, not the executable's folder, so
-            ' starting the tool from another directory changes where every image is looked up.
-            sCurrentDirectory = Directory.GetCurrentDirectory()
+            ' Images load from the executable's folder, so starting the tool from another
+            ' directory finds them too.
+            sCurrentDirectory = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar)
 
             s_Imagedir = sCurrentDirectory & "\image"
 
@@ -159,6 +159,8 @@ Partial Public Class MainForm
 
             bmp = New Bitmap(PictureBox1.Width, PictureBox1.Height)
             g = Graphics.FromImage(bmp)
+            g.Dispose()
+            bmp.Dispose()
 
             ' WorkingSet is in bytes and is shown in MB. For example, 52,428,800 bytes gives 50MB.
             ' CInt rounds half to even.
@@ -171,7 +173,7 @@ Partial Public Class MainForm
 
         Catch ex As Exception
 
-            MsgBox("予期せぬエラーが発生しました。Error code =82\n" & ex.ToString)
+            MsgBox("予期せぬエラーが発生しました。Error code =82" & vbNewLine & ex.ToString)
             LOGc = "Error code =82 " : Call LicenseCheck.WriteLog(LOGc, ex.ToString)
 
         End Try
@@ -278,7 +280,7 @@ Partial Public Class MainForm
 
         Catch ex As Exception
 
-            MsgBox("予期せぬエラーが発生しました。Error code =83\n" & ex.ToString)
+            MsgBox("予期せぬエラーが発生しました。Error code =83" & vbNewLine & ex.ToString)
             sf = "Error code =83 " : ss = ex.ToString
             Call LicenseCheck.WriteLog(sf, ss)
 

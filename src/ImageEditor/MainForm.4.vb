@@ -44,16 +44,22 @@ Namespace ImageEditor
             End Select
 
             ' どれに画像を入れるかで場合分けをする
-            Select Case sender.Tag
-                Case "1"
-                    Call LoadDroppedImage(Box1Layout, revise, e)
-                Case "2"
-                    Call LoadDroppedImage(Box2Layout, revise, e)
-                Case "3"
-                    Call LoadDroppedImage(Box3Layout, revise, e)
-                Case "4"
-                    Call LoadDroppedImage(Box4Layout, revise, e)
-            End Select
+            Try
+                Select Case sender.Tag
+                    Case "1"
+                        Call LoadDroppedImage(Box1Layout, revise, e)
+                    Case "2"
+                        Call LoadDroppedImage(Box2Layout, revise, e)
+                    Case "3"
+                        Call LoadDroppedImage(Box3Layout, revise, e)
+                    Case "4"
+                        Call LoadDroppedImage(Box4Layout, revise, e)
+                End Select
+            Catch exc As Exception
+                ' A file that is no picture is reported, and the frame keeps what it held.
+                MessageBox.Show(AppState.crr.pic_path & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
 
             'フォーム座標の設定
             AppState.crr.pb_height = AppState.crr.imgsrc.Height
@@ -69,13 +75,6 @@ Namespace ImageEditor
         Public Sub LoadDroppedImage(ByRef gp As AnnotationState, ByRef revise As Single, ByVal e As System.Windows.Forms.DragEventArgs)
             '' 調べた結果，ここで古いpbをすべて削除しておかないと
             '' メモリーが不足するらしく，一定量を超えると画像の描画が止まる。
-            ' メモリリーク対策
-            If gp.IsLoaded Then
-                ' The previous bitmap is released only when one was loaded, before the slot gets a
-                ' new one.
-                gp.imgsrc.Dispose()
-            End If
-
             ' 現在操作を受けているcrrに画像を保存する
             AppState.crr = gp
             ' FileDrop yields an array of paths, and only the first dropped file is used.
@@ -84,7 +83,16 @@ Namespace ImageEditor
             gp.a_brtns_BackUp = 5
             gp.a_cntrst_BackUp = 5
 
-            AppState.crr.imgsrc = LoadScaledBitmap(revise)
+            ' Read before the old bitmap goes, so a file that is no picture throws here and the
+            ' slot keeps its picture.
+            Dim loaded As Bitmap = LoadScaledBitmap(revise)
+            ' メモリリーク対策
+            If gp.IsLoaded Then
+                ' The previous bitmap is released only when one was loaded, before the slot gets a
+                ' new one.
+                gp.imgsrc.Dispose()
+            End If
+            AppState.crr.imgsrc = loaded
 
             ' 画像を格納されると，instance状態とする
             gp.IsLoaded = True
@@ -343,19 +351,21 @@ Namespace ImageEditor
 
         Private Sub RotateBitmap(ByRef graph As Bitmap, degree As Single)
 
-            ' 回転後の画像
-            Dim rotated As New Bitmap(AppState.crr.imgsrc.Width, AppState.crr.imgsrc.Height)
-            Dim g As System.Drawing.Graphics
-            g = System.Drawing.Graphics.FromImage(rotated)
-
             ' 角度の変換
             Dim d As Double
             ' This converts degrees to radians, for example 90 to pi/2.
             d = degree / (180 / Math.PI)
 
-            ' 移動量など
-            Dim X1 As Single = 30
-            Dim Y1 As Single = 10
+            ' 回転後の画像: large enough for the turned picture, e.g. 400x300 at 90 degrees gives
+            ' 300x400.
+            Dim rotated As New Bitmap(CInt(Math.Abs(graph.Width * Math.Cos(d)) + Math.Abs(graph.Height * Math.Sin(d))), CInt(Math.Abs(graph.Width * Math.Sin(d)) + Math.Abs(graph.Height * Math.Cos(d))))
+            Dim g As System.Drawing.Graphics
+            g = System.Drawing.Graphics.FromImage(rotated)
+
+            ' 移動量など: the top-left corner goes where the turned picture touches the left and top
+            ' edges.
+            Dim X1 As Single = Math.Max(0, graph.Height * CSng(Math.Sin(d))) + Math.Max(0, -graph.Width * CSng(Math.Cos(d)))
+            Dim Y1 As Single = Math.Max(0, -graph.Width * CSng(Math.Sin(d))) + Math.Max(0, -graph.Height * CSng(Math.Cos(d)))
             Dim X2 As Single = X1 + graph.Width * CSng(Math.Cos(d))
             Dim Y2 As Single = Y1 + graph.Width * CSng(Math.Sin(d))
             Dim X3 As Single = X1 - graph.Height * CSng(Math.Sin(d))
@@ -375,6 +385,11 @@ Namespace ImageEditor
             AppState.crr.imgsrc = rotated
 
             g.Dispose()
+
+            ' As RotateImage does, the view is fitted to the turned picture's size.
+            AppState.crr.pb_height = rotated.Height
+            AppState.crr.pb_width = rotated.Width
+            Call FitImageToView(AppState.crr, True)
 
             ' 実行
             PictureBox1.Invalidate()
@@ -620,6 +635,7 @@ Namespace ImageEditor
 
                     MessageBox.Show("保存先のパスが指定されていません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+                    imageFile.Dispose()
                     Exit Sub
                 End If
 
@@ -628,12 +644,14 @@ Namespace ImageEditor
                 Dim chars() As Char = Path.GetInvalidPathChars()
                 If imagePath.IndexOfAny(chars) >= 0 Then
                     MessageBox.Show("ルートフォルダ名に使用できない文字が使われています。修正して下さい", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    imageFile.Dispose()
                     Exit Sub
                 End If
 
                 '対象folderがあるか?
                 If Not System.IO.Directory.Exists(imagePath) Then
                     MessageBox.Show("保存先のパスが存在しません。正しいパスを指定して下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    imageFile.Dispose()
                     Exit Sub
                 End If
 
@@ -644,6 +662,7 @@ Namespace ImageEditor
                 'ファイル名に使用できない文字がないかチェック
                 If Folder_CN.IndexOfAny(chars) >= 0 Then
                     MessageBox.Show("出品フォルダ名に使用できない文字が使われています。修正して下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    imageFile.Dispose()
                     Exit Sub
                 End If
 
@@ -687,6 +706,7 @@ Namespace ImageEditor
                         resp = MessageBox.Show("ファイルを上書きしますか？", "質問", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
 
                         If resp = Windows.Forms.DialogResult.No Then
+                            imageFile.Dispose()
                             Exit Sub
                         End If
 

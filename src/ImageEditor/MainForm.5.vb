@@ -22,6 +22,7 @@ Partial Public Class MainForm
                         annotation.ViewBox.Location.Y - giyevent + annotation.EllipseTop(i), _
                         annotation.EllipseRight(i) - annotation.EllipseLeft(i), _
                         annotation.EllipseBottom(i) - annotation.EllipseTop(i))
+                    myPen1.Dispose()
                 Else
                     ' Alpha is forced to 255, so filled shapes stay opaque whatever the alpha in
                     ' ShapeColor.
@@ -31,6 +32,7 @@ Partial Public Class MainForm
                         annotation.ViewBox.Location.Y - giyevent + annotation.EllipseTop(i), _
                         annotation.EllipseRight(i) - annotation.EllipseLeft(i), _
                         annotation.EllipseBottom(i) - annotation.EllipseTop(i))
+                    myBrush.Dispose()
                 End If
             End If
         Next i
@@ -52,6 +54,7 @@ Partial Public Class MainForm
                     v1, myFont, myBrush, _
                     CType(annotation.ViewBox.Location.X - gixevent + annotation.TextX(i), Single), _
                     CType(annotation.ViewBox.Location.Y - giyevent + annotation.TextY(i), Single))
+                myBrush.Dispose()
             End If
         Next i
 
@@ -66,12 +69,14 @@ Partial Public Class MainForm
             v1 = My.Settings.signature1Text
             myFont = My.Settings.signature1Font
 
+            myBrush.Dispose()
             myBrush = New SolidBrush(Color.FromArgb(My.Settings.signature1A, My.Settings.signature1Color))
             ' The vertical position counts up from the bottom edge. Example: a view box 480 high
             ' with offset 30 places the text 450 below its top.
             sender.DrawString(v1, myFont, myBrush, _
                 annotation.ViewBox.Location.X - gixevent + My.Settings.CopyrightLeftOffset, _
                 annotation.ViewBox.Location.Y - giyevent + annotation.ViewBox.Height - My.Settings.CopyrightBottomOffset)
+            myBrush.Dispose()
 
         ElseIf annotation.SignatureVisible = True Then
             Dim myBrush As New SolidBrush(Color.FromArgb(annotation.CaptionAlpha, annotation.CaptionColor))
@@ -125,6 +130,7 @@ Partial Public Class MainForm
             New System.Drawing.Rectangle(0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height), _
             0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height, _
             System.Drawing.GraphicsUnit.Pixel, ia)
+        ia.Dispose()
         g.Dispose()
 
         '元の画像を削除
@@ -173,6 +179,7 @@ Partial Public Class MainForm
             New System.Drawing.Rectangle(0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height), _
             0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height, _
             System.Drawing.GraphicsUnit.Pixel, ia)
+        ia.Dispose()
         g.Dispose()
         '元の画像を削除
         annotation.imgsrc.Dispose()
@@ -278,6 +285,7 @@ Partial Public Class MainForm
             End If
             Label_filename.Text = str
         End If
+        cd.Dispose()
     End Sub
 
     Private Sub OnOptionsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button10.Click
@@ -309,11 +317,11 @@ Partial Public Class MainForm
                     AppState.SelectedPictureBox.Image = b1
                     ' Image.FromFile keeps the file locked until the image is disposed.
                     image1.Dispose()
-                    g.Dispose()
                 End If
 
 
             Next
+            g.Dispose()
 
         End If
     End Sub

@@ -60,19 +60,23 @@ Partial Public Class MainForm
 
         If Not IsNothing(PictureBox1.Image) Then
             PictureBox1.Image.Dispose()
+            PictureBox1.Image = Nothing
             Box1Layout.Canvas.Dispose()
         End If
 
         If Not IsNothing(PictureBox2.Image) Then
             PictureBox2.Image.Dispose()
+            PictureBox2.Image = Nothing
             Box2Layout.Canvas.Dispose()
         End If
         If Not IsNothing(PictureBox3.Image) Then
             PictureBox3.Image.Dispose()
+            PictureBox3.Image = Nothing
             Box3Layout.Canvas.Dispose()
         End If
         If Not IsNothing(PictureBox4.Image) Then
             PictureBox4.Image.Dispose()
+            PictureBox4.Image = Nothing
             Box4Layout.Canvas.Dispose()
         End If
 
@@ -136,7 +140,7 @@ Partial Public Class MainForm
                 t = {0, 300, 300, 300}
                 w = {300, 300, 300, 300}
                 AppState.Shape04 = New HitRegion(0, 290, 600, 20, 7, "SizeNS")
-                AppState.Shape05 = New HitRegion(290, 300, 20, 600, 8, "SizeWE")
+                AppState.Shape05 = New HitRegion(290, 300, 20, 300, 8, "SizeWE")
             Case "05"
                 l = {0, 0, 300, 300}
                 t = {300, 0, 300, 300}

@@ -41,6 +41,7 @@ Partial Public Class MainForm
             backBrush = New SolidBrush(Color.FromArgb(255, myBrush))
 
             e.Graphics.FillRectangle(backBrush, DestRectangle)
+            backBrush.Dispose()
 
             '画像を描く
             Dim gu As GraphicsUnit = GraphicsUnit.Pixel 'グラフィックス単位の設定
@@ -54,6 +55,7 @@ Partial Public Class MainForm
             pen.Alignment = Drawing2D.PenAlignment.Inset
 
             e.Graphics.DrawRectangle(pen, 0, 0, sender.Width, sender.Height)
+            pen.Dispose()
 
             '線を描く
             Dim pen3 As New Pen(AppState.LineColor, AppState.LineWidth)
@@ -108,9 +110,11 @@ Partial Public Class MainForm
                         Dim arrowColor As Color
                         arrowColor = Slots(asd).EllipseColor(jj)
                         e.Graphics.DrawEllipse(pen2, Slots(asd).EllipseLeft(jj), Slots(asd).EllipseTop(jj), Slots(asd).EllipseRight(jj) - Slots(asd).EllipseLeft(jj), Slots(asd).EllipseBottom(jj) - Slots(asd).EllipseTop(jj))
+                        pen2.Dispose()
                     Else
                         Dim SB As New SolidBrush(Color.FromArgb(255, Slots(asd).EllipseColor(jj)))
                         e.Graphics.FillEllipse(SB, Slots(asd).EllipseLeft(jj), Slots(asd).EllipseTop(jj), Slots(asd).EllipseRight(jj) - Slots(asd).EllipseLeft(jj), Slots(asd).EllipseBottom(jj) - Slots(asd).EllipseTop(jj))
+                        SB.Dispose()
                     End If
 
                 End If
@@ -149,6 +153,7 @@ Partial Public Class MainForm
 
                 End If
             Next
+            pen3.Dispose()
 
             '文字を描く
             Dim myFont As Font
@@ -175,6 +180,7 @@ Partial Public Class MainForm
                     myBrushf = New SolidBrush(Slots(asd).Colors(0))
 
                     e.Graphics.DrawString(Slots(asd).Texts(0), myFont, myBrushf, Slots(asd).TextX(0), Slots(asd).TextY(0))
+                    myBrushf.Dispose()
 
                     ' Text is measured on a scratch bitmap after drawing, with wrapping at 1000
                     ' pixels. The size kept is from the last paint.
@@ -200,6 +206,7 @@ Partial Public Class MainForm
                     Dim text2 = Slots(asd).Texts(i)
                     Dim textX = Slots(asd).TextX(i)
                     e.Graphics.DrawString(text2, myFont, myBrushf, textX, Slots(asd).TextY(i))
+                    myBrushf.Dispose()
                 End If
             Next
 
@@ -220,6 +227,7 @@ Partial Public Class MainForm
                     text = My.Settings.signature1Text
                     myFont2 = My.Settings.signature1Font
 
+                    myBrushf.Dispose()
                     myBrushf = New SolidBrush(Color.FromArgb(opacity1, signaturecolor))
 
                     e.Graphics.DrawString(text, myFont2, myBrushf, My.Settings.CopyrightLeftOffset, Slots(asd).ViewBox.Height - My.Settings.CopyrightBottomOffset)
@@ -370,13 +378,13 @@ Partial Public Class MainForm
 
         '---------線の端点の移動枠----------
         Dim iz As Integer
-        ' Each endpoint grip is a 10 x 10 square around it. An end at (100,50) takes clicks at x
+        ' Each endpoint grip of a shown line is a 10 x 10 square around it. An end at (100,50) takes clicks at x
         ' 95 to 104 and y 45 to 54. The start grip is tested first, and any grip hit wins over
         ' creating lines or ellipses.
         For iz = 1 To AppState.MaxItems
 
             Dim rect3 As New Rectangle(z.LineStartX(iz) - 5, z.LineStartY(iz) - 5, 10, 10)
-            If rect3.Contains(asd) Then
+            If z.LineVisible(iz) AndAlso rect3.Contains(asd) Then
                 Cursor.Current = Cursors.Arrow
                 AppState.GripX = z.LineStartX(iz)
                 AppState.GripY = z.LineStartY(iz)
@@ -390,7 +398,7 @@ Partial Public Class MainForm
             End If
 
             Dim rect4 As New Rectangle(z.LineEndX(iz) - 5, z.LineEndY(iz) - 5, 10, 10)
-            If rect4.Contains(asd) Then
+            If z.LineVisible(iz) AndAlso rect4.Contains(asd) Then
                 Cursor.Current = Cursors.Arrow
                 AppState.GripX = z.LineEndX(iz)
                 AppState.GripY = z.LineEndY(iz)

@@ -214,6 +214,7 @@ Partial Public Class MainForm
         Dim chars As Char() = Path.GetInvalidFileNameChars()
         If foldername.IndexOfAny(chars) >= 0 Then
             MessageBox.Show("出品フォルダ名に使用できない文字が使われています。正しいフォルダ名を指定して下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
 20:     fullpath = TextBox_rootpath.Text
@@ -221,10 +222,10 @@ Partial Public Class MainForm
             ' Example: root "D:\photos", folder "item" and default name "img" give
             ' "D:\photos\item\img01.jpg".
             fullpath = fullpath & "\" & foldername & "\" & My.Settings.defaultFilename & "01.jpg"
-            AppState.OutputFolder = fullpath & "\" & foldername
+            AppState.OutputFolder = TextBox_rootpath.Text & "\" & foldername
         Else
             fullpath = fullpath & "\" & My.Settings.defaultFilename & "01.jpg"
-            AppState.OutputFolder = fullpath
+            AppState.OutputFolder = TextBox_rootpath.Text
         End If
         Label_filename.Text = fullpath
 
@@ -282,6 +283,7 @@ Partial Public Class MainForm
             End If
 
         Next
+        linepen.Dispose()
 
 
     End Sub
@@ -411,7 +413,7 @@ Partial Public Class MainForm
         Dim s As String
         s = Label_filename.Text
         filenamestartpos = s.LastIndexOf("\")
-        filenameendpos = s.IndexOf("jpg")
+        filenameendpos = s.LastIndexOf("jpg")
         If filenamestartpos >= 0 Then
             ' The file name ends in two digits, a dot and "jpg", so taking 3 off the "jpg"
             ' position drops the "01." part. Example: "D:\photos\item\img01.jpg" yields "img",
@@ -420,7 +422,8 @@ Partial Public Class MainForm
         Else
             filename = s.Substring(0, filenameendpos - 3)
         End If
-        Label_filename.Text = s.Replace(filename, My.Settings.defaultFilename)
+        ' Only the file name part is swapped, so a folder holding the same letters keeps them.
+        Label_filename.Text = s.Substring(0, filenamestartpos + 1) & My.Settings.defaultFilename & s.Substring(filenamestartpos + 1 + filename.Length)
 
     End Sub
 

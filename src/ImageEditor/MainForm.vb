@@ -150,16 +150,16 @@ Partial Public Class MainForm
     Public EastZone As HitRegion = New HitRegion(570, 0, 30, 570, 3, "SizeWE")
     Public BottomEdgeRegion As HitRegion = New HitRegion(0, 570, 570, 30, 4, "SizeNS")
     ''' <summary>
-    ''' These paths are relative, so they resolve against the current working directory, not the
-    ''' executable's folder. If any file is missing, the Cursor constructor throws during field
-    ''' setup and MainForm cannot be created.
+    ''' These files are in the image folder beside the executable, whatever the working directory.
+    ''' If any file is missing, the Cursor constructor throws during field setup and MainForm
+    ''' cannot be created.
     ''' </summary>
-    Public HandleCursor As Cursor = New Cursor("image\TerminalPoint.cur")
-    Public CurChangeCursor As Cursor = New Cursor("image\Curchange.cur")
-    Public ChangingCursor As Cursor = New Cursor("image\Changingcursor.cur")
-    Public SignatureCursor As Cursor = New Cursor("image\signature.cur")
-    Public EllipseCursor As Cursor = New Cursor("image\ellipse.cur")
-    Public AreaCursor As Cursor = New Cursor("image\Xsignature.cur")
+    Public HandleCursor As Cursor = New Cursor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image\TerminalPoint.cur"))
+    Public CurChangeCursor As Cursor = New Cursor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image\Curchange.cur"))
+    Public ChangingCursor As Cursor = New Cursor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image\Changingcursor.cur"))
+    Public SignatureCursor As Cursor = New Cursor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image\signature.cur"))
+    Public EllipseCursor As Cursor = New Cursor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image\ellipse.cur"))
+    Public AreaCursor As Cursor = New Cursor(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "image\Xsignature.cur"))
     Public ActiveTool As Integer = 0
     Public StepSize As Single = 5.0F
     Public CharacterAShown As Boolean = False

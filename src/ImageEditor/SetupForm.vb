@@ -46,9 +46,9 @@ Public Class SetupForm
             RichTextBox_sample.Font = ini_sample
         End If
         RichTextBox_sample.ForeColor = My.Settings.fontcolor
-        Me.TextBox_fontstyle.Text = My.Settings.fontinfo.Style
-        Me.TextBox_fontname.Text = My.Settings.fontinfo.Name
-        Me.TextBox_fontsize.Text = My.Settings.fontinfo.Size
+        Me.TextBox_fontstyle.Text = RichTextBox_sample.Font.Style
+        Me.TextBox_fontname.Text = RichTextBox_sample.Font.Name
+        Me.TextBox_fontsize.Text = RichTextBox_sample.Font.Size
         Me.TextBox_fontcolor.BackColor = My.Settings.fontcolor
 
         Me.CheckBox_override.Checked = My.Settings.OverrideWarning
@@ -244,6 +244,7 @@ Public Class SetupForm
                 MessageBox.Show("ファイル名に使用できない文字が使われています。" +
                           "正しいフォルダ名を指定して下さい。",
                 "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
             End If
         End If
 
@@ -276,10 +277,21 @@ NEXT_CHECK:
         If (CheckBox_copyright.Checked) Then
             ' "F3" becomes "3", which selects fra(2). The frame number is the index plus one.
             Dim targetsignature As String = ComboBox_copyrightFrame.SelectedItem
+            If targetsignature Is Nothing Then
+                MessageBox.Show("Copyrightのフレーム番号に空白は許されません。",
+                 "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
+            Dim intFromBottom, intFromLeft As Integer
+            If Not Integer.TryParse(Me.TextBox_FromBottom.Text, intFromBottom) Or Not Integer.TryParse(Me.TextBox_FromLeft.Text, intFromLeft) Then
+                MessageBox.Show("正の数字のみが入力可能です。修正して下さい。",
+                "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
             targetsignature = targetsignature.Replace("F", "")
             Dim targetsig As AnnotationState = MainForm.Slots(Integer.Parse(targetsignature) - 1)  '（番号 = 添字 + 1）
-            My.Settings.CopyrightBottomOffset = CInt(Me.TextBox_FromBottom.Text)
-            My.Settings.CopyrightLeftOffset = CInt(Me.TextBox_FromLeft.Text)
+            My.Settings.CopyrightBottomOffset = intFromBottom
+            My.Settings.CopyrightLeftOffset = intFromLeft
             My.Settings.CopyrightFrameNo = CInt(targetsignature)
             ' Only the chosen frame is switched on here. The others keep whatever the combo
             ' handler left them.
@@ -499,12 +511,12 @@ NEXT_CHECK:
         'ベクタフォントの選択を許可する
         FontDialog1.AllowVectorFonts = True
 
-        ' The boxes are reloaded from the stored settings first, so after a cancel they show the
-        ' saved font and colour.
+        ' The boxes are reloaded from the stored colour and the sample's font (the stored one, or
+        ' the form's initial font when none is stored) first, so after a cancel they show those.
         RichTextBox_sample.ForeColor = My.Settings.fontcolor
-        TextBox_fontstyle.Text = My.Settings.fontinfo.Style
-        TextBox_fontname.Text = My.Settings.fontinfo.Name
-        TextBox_fontsize.Text = My.Settings.fontinfo.Size
+        TextBox_fontstyle.Text = RichTextBox_sample.Font.Style
+        TextBox_fontname.Text = RichTextBox_sample.Font.Name
+        TextBox_fontsize.Text = RichTextBox_sample.Font.Size
         ' Any result other than Cancel counts as accepted. The size is limited to 10 to 72 by
         ' MinSize and MaxSize.
         If (FontDialog1.ShowDialog() <> Windows.Forms.DialogResult.Cancel) Then
@@ -734,6 +746,7 @@ NEXT_CHECK:
                 MessageBox.Show("左からの位置の指定に間違いがあります。" +
                  "修正して下さい。",
                  "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
             End If
             targetsig.sigFromLeft = intFromLeft
         Catch ex As Exception
@@ -762,7 +775,7 @@ NEXT_CHECK:
             Case 4
                 selectedFont = My.Settings.signature5Font
         End Select
-        targetsig.sigfont = My.Settings.signature5Font
+        targetsig.sigfont = selectedFont
     End Sub
 
     Private Sub CheckBox_Framechange_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Framechange.CheckedChanged
@@ -1085,6 +1098,7 @@ NEXT_CHECK:
                     diagnosisformat += regkey.GetValue(subKeyname).ToString + vbNewLine
             End Select
         Next
+        regkey.Close()
 
         cF5Color = My.Settings.F5forecolor
         cF6Color = My.Settings.F6forecolor
@@ -1149,7 +1163,7 @@ NEXT_CHECK:
             wf5.Write(SamplePath)
             wf5.Close()
         Catch ex As Exception
-            MsgBox("新しいaucImageDIAG.txtファイルが作成できませんでした。\n aucImageDIAG.txtファイルをオープンしているプログラムを停止して、再試行して下さい。")
+            MsgBox("新しいaucImageDIAG.txtファイルが作成できませんでした。" + vbNewLine + " aucImageDIAG.txtファイルをオープンしているプログラムを停止して、再試行して下さい。")
         End Try
         ' The path is shown even when the write failed.
         TextBox_DiagFile.Text = newDemofoldername

@@ -79,6 +79,8 @@ Public Class SignatureEditorForm
 
         g.Dispose()
 
+        ' The preview it replaces is released.
+        If PictureBox_sample.Image IsNot Nothing Then PictureBox_sample.Image.Dispose()
         PictureBox_sample.Image = bmap
 
     End Sub
@@ -230,7 +232,7 @@ Public Class SignatureEditorForm
     End Sub
 
     Private Sub TextBox_A_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_A.KeyPress
-        If e.KeyChar < "0"c OrElse "9"c < e.KeyChar Then
+        If (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             ' 数字ではない場合、イベントを取り消し、入力文字が表示されないようにする
             e.Handled = True
         End If
@@ -303,7 +305,8 @@ Public Class SignatureEditorForm
                 Dim f1 As AnnotationState
                 f1 = ScreenLayout.FindContainingPanel(point2)
 
-                If Not f1.imgsrc Is Nothing Then
+                ' A drop on no frame finds no page and does nothing.
+                If f1 Is Nothing OrElse Not f1.imgsrc Is Nothing Then
                     If Not f1 Is Nothing Then
                         f1.SignatureVisible = True
                         f1.CaptionText = Me._signatureText
