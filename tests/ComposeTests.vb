@@ -72,6 +72,12 @@ Public Class ComposeTests
         whatPicSize = 1
         Drop(f.PictureBox2, Photo(Root & "/small.jpg", 400, 300, Color.Red, Color.Blue))
         Assert.Equal(New Size(400, 300), AppState.crr.imgsrc.Size)
+        ' A file that is no picture is reported and the frame keeps its photo.
+        IO.File.WriteAllText(Root & "/notes.jpg", "no picture")
+        Drop(f.PictureBox2, Root & "/notes.jpg")
+        Assert.Equal({Root & "/notes.jpg" & "の表示処理でエラーが発生しました。"}, Messages)
+        Assert.Equal(New Size(400, 300), AppState.crr.imgsrc.Size)
+        Assert.True(AppState.crr.IsLoaded)
     End Sub
 
     <Fact>
@@ -135,6 +141,11 @@ Public Class ComposeTests
         Assert.Equal(200.0F, AppState.crr.top_y)
         f.Button_rotateLeft.PerformClick()
         Assert.True(AppState.crr.imgsrc.GetPixel(20, 100).R > 200, "a left turn brings it back")
+        ' 90 typed degrees turn the whole picture right, as the button does.
+        f.TextBox_degree.Text = "90"
+        f.button_lotate.PerformClick()
+        Assert.Equal(New Size(200, 600), AppState.crr.imgsrc.Size)
+        Assert.True(AppState.crr.imgsrc.GetPixel(100, 20).R > 200 And AppState.crr.imgsrc.GetPixel(100, 580).B > 200, "red on top, blue at the bottom")
 
         For Each typed In {"abc", "181", "0"}
             f.TextBox_degree.Text = typed

@@ -147,6 +147,40 @@ Public Class MouseTests
     End Sub
 
     <Fact>
+    Public Sub TheLineButtonStoresTheAcceptedStyleForNewLines()
+        Dim f = Harness.Main()
+        Dim width = Global.My.Settings.LineWidth
+        Dim failure As Exception = Nothing
+        OnDialog = Sub(d)
+                       Dim form = CType(d, LineStyleForm)
+                       form.TextBox_LineWidth.Text = "9"
+                       form.TextBox_ArrowSize.Text = "6"
+                       form.Button_LineChange.PerformClick()
+                   End Sub
+        f.Button_line.PerformClick()
+        Assert.Equal({9, 6}, {Global.My.Settings.LineWidth, Global.My.Settings.ArrowSize})
+        Assert.Equal(9.0F, AppState.LineWidth)
+        ' A refused or empty width keeps the last accepted one.
+        OnDialog = Sub(d)
+                       Dim form = CType(d, LineStyleForm)
+                       form.TextBox_LineWidth.Text = "60"
+                       form.TextBox_LineWidth.Text = ""
+                       Try
+                           form.Button_LineChange.PerformClick()
+                       Catch ex As Exception
+                           failure = ex
+                           form.Close()
+                       End Try
+                   End Sub
+        f.Button_line.PerformClick()
+        Assert.Null(failure)
+        Assert.Equal({"線の幅は、1～50の範囲で指定して下さい。"}, Messages)
+        Assert.Equal(9, Global.My.Settings.LineWidth)
+        Global.My.Settings.LineWidth = width
+        AppState.LineWidth = width
+    End Sub
+
+    <Fact>
     Public Sub AnEllipseIsChangedOrDeletedInItsDialog()
         Dim f = Loaded(1)
         Dim z = f.Box1Layout

@@ -11,6 +11,7 @@ Public Class OutputTests
         Assert.Equal("item", Global.My.Settings.Foldername)
         Raise(f.TextBox_foldername, "OnLeave", EventArgs.Empty)
         Assert.Empty(Messages)
+        Assert.Equal(Root & "\item", AppState.OutputFolder)
         f.TextBox_foldername.Text = "a/b"
         Raise(f.TextBox_foldername, "OnLeave", EventArgs.Empty)
         Assert.Equal({"出品フォルダ名に使用できない文字が使われています。正しいフォルダ名を指定して下さい。"}, Messages)
@@ -52,5 +53,17 @@ Public Class OutputTests
         Assert.Equal("image01.jpg", viewer.Label_Filename.Text)
         viewer.Button_Close.PerformClick()
         Assert.False(viewer.Visible)
+
+        ' A file that is no picture: no thumbnail, and the viewer reports it and shows 0 x 0.
+        IO.File.WriteAllText(Root & "/image04.jpg", "no picture")
+        f.TextBox_foldername.Text = "item"
+        f.TextBox_foldername.Text = ""
+        Assert.Null(f.PictureBox_view4.Image)
+        Raise(f.PictureBox_view4, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+        viewer = Global.My.MyProject.Forms.ImageViewerForm
+        Assert.Equal({"image04.jpg", "0", "0"}, {viewer.Label_Filename.Text, viewer.Label_width.Text, viewer.Label_Height.Text})
+        Assert.Contains(Root & "\image04.jpg" & "の表示処理でエラーが発生しました。", Messages)
+        viewer.Button_Close.PerformClick()
+        IO.File.Delete(Root & "/image04.jpg")
     End Sub
 End Class

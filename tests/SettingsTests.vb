@@ -16,6 +16,8 @@ Public Class SettingsTests
                   form.TextBox_LRrate.Text = "8"
                   form.TextBox_defaultFilename.Text = ""
                   form.Button_setup.PerformClick()
+                  form.TextBox_defaultFilename.Text = "a/b"
+                  form.Button_setup.PerformClick()
                   form.TextBox_defaultFilename.Text = "item"
                   form.TextBox_F1width.Text = "8"
                   form.RadioButton_half.Checked = True
@@ -25,6 +27,7 @@ Public Class SettingsTests
                   form.Button_setup.PerformClick()
               End Sub)
         Assert.Equal({"左右カーソル設定には、±20以内の数字を記入して下さい。", "ファイル名に空白は許されません。",
+                      "ファイル名に使用できない文字が使われています。正しいフォルダ名を指定して下さい。",
                       "補正値として-3から+3のみが指定できます。正しい数値を指定して下さい。"}, Messages)
         Assert.Equal(8.0F, dScale)
         Assert.Equal("item", Global.My.Settings.defaultFilename)
@@ -43,6 +46,9 @@ Public Class SettingsTests
             Assert.True(bmp.GetPixel(5, 300).G > 230, "frame line")
         End Using
 
+        ' A folder name holding "jpg" does not upset the file name swap in the label.
+        f.TextBox_foldername.Text = "jpgs"
+        Dim failure As Exception = Nothing
         Setup(Sub(form)
                   form.TextBox_defaultFilename.Text = "image"
                   form.TextBox_LRrate.Text = "5"
@@ -50,8 +56,16 @@ Public Class SettingsTests
                   form.RadioButton_auto.Checked = True
                   form.TextBox_BrightnessAdjust.Text = "0"
                   form.CheckBox_override.Checked = True
-                  form.Button_setup.PerformClick()
+                  Try
+                      form.Button_setup.PerformClick()
+                  Catch ex As Exception
+                      failure = ex
+                      form.Close()
+                  End Try
               End Sub)
+        Assert.Null(failure)
+        Assert.Equal(Root & "\jpgs\image01.jpg", f.Label_filename.Text)
+        f.TextBox_foldername.Text = ""
     End Sub
 
     <Fact>

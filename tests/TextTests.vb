@@ -172,8 +172,15 @@ Public Class TextTests
         Assert.True(Dark(path, New Rectangle(20, 560, 150, 30)) < 5, "none on frame 1")
         Messages.Clear()
 
+        Dim failure As Exception = Nothing
         OnDialog = Sub(d)
                        Dim form = CType(d, SetupForm)
+                       form.TextBox_FromBottom.Text = ""
+                       Try
+                           form.Button_setup.PerformClick()
+                       Catch ex As Exception
+                           failure = ex
+                       End Try
                        form.TextBox_FromBottom.Text = "4"
                        form.ComboBox_copyrightFrame.SelectedIndex = 0
                        form.TextBox_FromBottom.Text = "40"
@@ -183,7 +190,8 @@ Public Class TextTests
                        form.Button_setup.PerformClick()
                    End Sub
         f.Button10.PerformClick()
-        Assert.Equal({"下からの位置の指定に間違いがあります。修正して下さい。", "左からの位置の指定に間違いがあります。修正して下さい。"}, Messages)
+        Assert.Null(failure)
+        Assert.Equal({"正の数字のみが入力可能です。修正して下さい。", "下からの位置の指定に間違いがあります。修正して下さい。", "左からの位置の指定に間違いがあります。修正して下さい。"}, Messages)
         Assert.False(f.Box2Layout.sigison)
     End Sub
 End Class

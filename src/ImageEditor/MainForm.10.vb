@@ -297,7 +297,16 @@ Partial Public Class MainForm
             ' Image.FromFile keeps the file locked until the image is disposed. Copying it into
             ' bmp lets img be disposed, so the JPEG can be replaced while its thumbnail stays on
             ' screen.
-            Dim img As Image = Image.FromFile(IO.Path.GetFullPath(strgpath))
+            Dim img As Image
+            Try
+                img = Image.FromFile(IO.Path.GetFullPath(strgpath))
+            Catch exc As Exception
+                ' A file that is no picture gets no thumbnail.
+                g.Dispose()
+                bmp.Dispose()
+                picboxfile.Image = Nothing
+                Exit Sub
+            End Try
             tscale = img.Height / img.Width
             picboxfile.Width = 90
             picboxfile.Height = 90
