@@ -378,9 +378,9 @@ Partial Public Class MainForm
 
         '---------線の端点の移動枠----------
         Dim iz As Integer
-        ' Each endpoint grip of a shown line is a 10 x 10 square around it. An end at (100,50) takes clicks at x
-        ' 95 to 104 and y 45 to 54. The start grip is tested first, and any grip hit wins over
-        ' creating lines or ellipses.
+        ' Each endpoint grip of a shown line is a 10 x 10 square around it. An end at (100,50)
+        ' takes clicks at x 95 to 104 and y 45 to 54. The start grip is tested first, and any grip
+        ' hit wins over creating lines or ellipses.
         For iz = 1 To AppState.MaxItems
 
             Dim rect3 As New Rectangle(z.LineStartX(iz) - 5, z.LineStartY(iz) - 5, 10, 10)
