@@ -1,6 +1,0 @@
-Namespace ImageEditor
-Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
-
-End Class
-End Namespace
