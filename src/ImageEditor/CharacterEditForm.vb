@@ -26,7 +26,7 @@ Public Class CharacterEditForm
     '文字書き込みウィンドウを閉じる処理
     '(etc) ×ボタンで閉じようとしている場合否定する
     '===============================================================================
-    Private Sub ClosingOK(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub CharacterEditForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Every close path must set ClosingOK to True just before Me.Close, or the close is
         ' refused here.
         If AppState.ClosingOK = False Then   '文字書き込み画面が閉じても良い状態にない場合
@@ -45,7 +45,7 @@ Public Class CharacterEditForm
     '文字書き込みウィンドウの初期設定処理
     '(etc) 文字の編集で開いた場合は、編集前の設定を取り込む
     '===============================================================================
-    Private Sub LoadForm2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CharacterEditForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '文字書き込み画面をメイン画面の右上に配置する
         Me.Top = MainForm.Top + 20
         ' Placed relative to the main form, so the preview on the picture stays visible.
@@ -121,7 +121,7 @@ Public Class CharacterEditForm
     'キャンセルボタン処理
     '変更、新規書き込みをキャンセル
     '===============================================================================
-    Private Sub Cancel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_cancel.Click
+    Private Sub Button_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_cancel.Click
         ' Cleared first so that nothing in ResetState can leave the form closable.
         AppState.ClosingOK = False
         Call ResetState(False)          '変更をキャンセルする
@@ -137,7 +137,7 @@ Public Class CharacterEditForm
     '===============================================================================
     '文字の設定を反映する処理
     '===============================================================================
-    Private Sub _complete(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyText(ByVal sender As Object, ByVal e As EventArgs)
         AppState.ClosingOK = False
         If AppState.EditFlg = False Then    '新規書き込みの場合
             Dim rtn As Boolean = False
@@ -178,7 +178,7 @@ Public Class CharacterEditForm
     '完了ボタン処理
     '文字書き込みを終了
     '===============================================================================
-    Private Sub CompleteClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button_complete.Click
+    Private Sub Button_complete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_complete.Click
         ' Stays False on the limit-exceeded path, so the form cannot be closed with the × button
         ' after that error.
         AppState.ClosingOK = False
@@ -285,7 +285,7 @@ Public Class CharacterEditForm
     '===============================================================================
     ' 文字を削除する処理 
     '===============================================================================
-    Private Sub _delete(ByVal sender As Object, ByVal e As EventArgs) Handles Button_delete.Click
+    Private Sub Button_delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_delete.Click
         AppState.ClosingOK = False
 
         '文字書き込みが新規である場合は、カウントを無いことにする

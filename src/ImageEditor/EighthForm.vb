@@ -1,14 +1,14 @@
 Namespace ImageEditor
 Public Class EighthForm
 
-    Private Sub Dialog_loc_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub EighthForm_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        Call aOSinfo()
+        Call ShowOsInfo()
 
     End Sub
 
 
-    Private Sub aOSinfo()
+    Private Sub ShowOsInfo()
         Dim sysInfo As String
         Dim mid As String = GetWindowsProductId()
         Dim mbit As String

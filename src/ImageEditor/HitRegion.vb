@@ -24,7 +24,7 @@ Public Class HitRegion
         Me.CursorName = cursorName
     End Sub
 
-    Public Function IsTouchCable(ByVal p As Point) As Boolean
+    Public Function Contains(ByVal p As Point) As Boolean
         Return New Rectangle(Left + OffsetX, Top + OffsetY, Width, Height).Contains(p)
     End Function
 

@@ -2,36 +2,36 @@ Imports System.IO
 
 Namespace ImageEditor
 Public Class ImageViewerForm
-    Friend Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Friend Sub ImageViewerForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim ls_filetname As String
-        ls_filetname = AppState.alt
+        Dim ls_filename As String
+        ls_filename = AppState.alt
         ' Setting this text raises TextChanged, which also sets the picture box.
-        Me.TextBox_filename.Text = ls_filetname
-        Me.Label_Filename.Text = Path.GetFileName(ls_filetname)
+        Me.TextBox_filename.Text = ls_filename
+        Me.Label_Filename.Text = Path.GetFileName(ls_filename)
 
         Dim num As String
         Dim m As Integer
         ' The match is case-sensitive, so ".JPG" gives -1 and nothing is shown.
-        m = ls_filetname.LastIndexOf(".jpg")
+        m = ls_filename.LastIndexOf(".jpg")
 
         If m > 0 Then
             ' The two characters just before ".jpg" are the image number, e.g. "image07.jpg" gives
             ' "07".
-            num = ls_filetname.Substring(m - 2, 2) '番号だけ切り取る。
+            num = ls_filename.Substring(m - 2, 2) '番号だけ切り取る。
             UpdateNavigationButtons(num)
 
             Try
-                Me.PictureBox1.ImageLocation = IO.Path.GetFullPath(ls_filetname) 'pictureBoxへ画像表示
+                Me.PictureBox1.ImageLocation = IO.Path.GetFullPath(ls_filename) 'pictureBoxへ画像表示
             Catch exc As Exception
-                MessageBox.Show(ls_filetname & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ls_filename & "の表示処理でエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 My.Application.Log.WriteException(New Exception(exc.Message))
             End Try
 
 
             ' A file that is missing or cannot be read as a picture shows 0 × 0.
             Try
-                Dim ans As System.Drawing.Image = Bitmap.FromFile(IO.Path.GetFullPath(ls_filetname))
+                Dim ans As System.Drawing.Image = Bitmap.FromFile(IO.Path.GetFullPath(ls_filename))
                 Me.Label_width.Text = ans.Width
                 Me.Label_Height.Text = ans.Height
                 ' The image from Bitmap.FromFile keeps the file locked until it is disposed.

@@ -5,7 +5,7 @@ Namespace ImageEditor
 ''' </summary>
 Public Class LineStyleForm
 
-    Private Sub Form4_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub LineStyleForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Me.Top = MainForm.Top + 20
         Me.Left = MainForm.Left + 530
@@ -190,7 +190,7 @@ Public Class LineStyleForm
 
     End Sub
 
-    Private Sub Form4_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub LineStyleForm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
         ' Every way of closing ends editing, so later changes no longer reach the canvas.
         AppState.IsEditingLine = False

@@ -2,7 +2,6 @@ Imports System.Drawing.Imaging
 Imports System.Drawing.Drawing2D
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits Form
 
     ''' <summary>
     ''' Sizes the target to the image's own pixel size. Image.FromFile keeps the file open until the
@@ -44,7 +43,7 @@ Partial Public Class MainForm
             End If
         End If
         ' Runs before CurrentFrameTag changes, so it still sees the old tag.
-        ClearSelection(AppState.CurrentFrameTag, tag)
+        HideLinesAndEllipses(AppState.CurrentFrameTag, tag)
 
         Dim rb As Button
         ' The plain image restores the old button; the "s" suffix marks the selected one.
@@ -198,7 +197,7 @@ Partial Public Class MainForm
         PictureBox4.Width = h(2)
         PictureBox4.Height = h(3)
         PictureBox4.Visible = h(2) > 0
-        ' Set only after the old tag has served ClearSelection and the button reset.
+        ' Set only after the old tag has served HideLinesAndEllipses and the button reset.
         AppState.CurrentFrameTag = tag
         If Box1Layout.HasCanvas Then
             Box1Layout.Canvas.Dispose()

@@ -1,6 +1,5 @@
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Paints page index (0 to 3) only when it has an image and ImageVisible is set. Layers go
@@ -296,12 +295,12 @@ Partial Public Class MainForm
             Dim gra As Integer
             ' A nonzero result selects that frame for the preview. This runs before the Nothing
             ' check on z, since it does not use z.
-            gra = HitTestEllipse(FormPoint)
+            gra = HitTestText(FormPoint)
             If gra <> 0 Then '移動枠があり
                 AppState.EditFlg = True
                 AppState.ChrTextCount = gra
                 AppState.chr = z
-                OpenPreviewWindow()
+                OpenCharacterEditForm()
                 Exit Sub
             End If
 
@@ -497,7 +496,7 @@ Partial Public Class MainForm
         ' Clicks outside OuterWidth x OuterHeight in canvas coordinates are dropped here. Line and
         ' ellipse creation were already handled above this check.
         ArrowRegion = New HitRegion(0, 0, OuterWidth, OuterHeight, 0, "")
-        If ArrowRegion.IsTouchCable(FormPoint) Then
+        If ArrowRegion.Contains(FormPoint) Then
             'OK　画像内の座標
         Else
             Exit Sub
@@ -524,7 +523,7 @@ Partial Public Class MainForm
             z.TextY(0) = AppState.ClickPoint.Y
             z.ViewBox.Invalidate()
 
-            OpenPreviewWindow()
+            OpenCharacterEditForm()
 
             Me.Focus()
 
@@ -532,7 +531,7 @@ Partial Public Class MainForm
         End If
 
         Dim gra2 As Integer
-        gra2 = HitTestEllipse(FormPoint)
+        gra2 = HitTestText(FormPoint)
 
         If gra2 <> 0 Then
             ActiveTool = gra2
@@ -541,7 +540,7 @@ Partial Public Class MainForm
         End If
 
         Dim gra3 As Integer
-        gra3 = HitTestRectangle(FormPoint)
+        gra3 = HitTestEllipse(FormPoint)
 
         If gra3 <> 0 Then
             AppState.TailHandle = gra3
@@ -810,14 +809,14 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Page turns are ignored while a sub form is open.
     ''' </summary>
-    Private Sub HandleMoveRight(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rotateRight.Click
+    Private Sub Button_rotateRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rotateRight.Click
 
         If IsSubFormOpen() Then Exit Sub
         RotateImage(AppState.crr, "Right")
 
     End Sub
 
-    Private Sub HandleMoveLeft(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rotateLeft.Click
+    Private Sub Button_rotateLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rotateLeft.Click
 
         If IsSubFormOpen() Then Exit Sub
         RotateImage(AppState.crr, "Left")

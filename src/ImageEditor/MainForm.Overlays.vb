@@ -2,7 +2,6 @@ Imports System.IO
 
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     Public Sub DrawOverlays(ByRef annotation As AnnotationState, ByRef sender As Object)
         Dim i As Integer
@@ -140,7 +139,7 @@ Partial Public Class MainForm
         annotation.imgsrc = newBmp
 
     End Sub
-    Private Sub OnUnusedClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_brightness.ValueChanged
+    Private Sub TrackBar_brightness_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_brightness.ValueChanged
     End Sub
 
     Private Sub OnContrastChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_contrast.Scroll
@@ -187,7 +186,7 @@ Partial Public Class MainForm
         annotation.imgsrc = newBmp
 
     End Sub
-    Public Sub OpenPreviewWindow()
+    Public Sub OpenCharacterEditForm()
         SavedPointX = AppState.ClickPoint.X
         SavedPointY = AppState.ClickPoint.Y
         ' Without Manual, the Location set next would be ignored when the form is shown.
@@ -200,7 +199,7 @@ Partial Public Class MainForm
         ' ShowDialog does not dispose the form on close, so it is disposed here.
         form.Dispose()
     End Sub
-    Public Function HitTestEllipse(ByVal location As Object) As Integer
+    Public Function HitTestText(ByVal location As Object) As Integer
         'テキスト指定矩形内のヒットテスト
         Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
         Dim j As Integer
@@ -214,7 +213,7 @@ Partial Public Class MainForm
         Next j
         Return 0
     End Function
-    Public Function HitTestRectangle(ByVal location As Object) As Integer
+    Public Function HitTestEllipse(ByVal location As Object) As Integer
         '選択範囲矩形内のヒットテスト
         Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
         Dim j As Integer
@@ -327,7 +326,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub OnThumbnailEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub OnThumbnailClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
         PictureBox_view1.Click, PictureBox_view2.Click, PictureBox_view3.Click, PictureBox_view4.Click, PictureBox_view5.Click, _
         PictureBox_view6.Click, PictureBox_view7.Click, PictureBox_view8.Click, PictureBox_view9.Click, PictureBox_view10.Click
 
@@ -351,7 +350,7 @@ Partial Public Class MainForm
         Label_filename.Text = str
 
     End Sub
-    Private Sub OnThumbnailLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub OnThumbnailDoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
         PictureBox_view1.MouseDoubleClick, PictureBox_view2.MouseDoubleClick, PictureBox_view3.MouseDoubleClick, PictureBox_view4.MouseDoubleClick, PictureBox_view5.MouseDoubleClick, _
         PictureBox_view6.MouseDoubleClick, PictureBox_view7.MouseDoubleClick, PictureBox_view8.MouseDoubleClick, PictureBox_view9.MouseDoubleClick, PictureBox_view10.DoubleClick
         'ダブルクリックしたらプロパティーをみる
@@ -377,7 +376,7 @@ Partial Public Class MainForm
         ' buttons) and focused rather than shown again.
         If My.Forms.ImageViewerForm.Visible = True Then
             AppState.alt = str1
-            My.Forms.ImageViewerForm.Form5_Load(sender, e)
+            My.Forms.ImageViewerForm.ImageViewerForm_Load(sender, e)
             My.Forms.ImageViewerForm.Refresh()
             My.Forms.ImageViewerForm.Focus()
         Else
@@ -422,7 +421,7 @@ Partial Public Class MainForm
 
         annotation.SignatureVisible = False
     End Sub
-    Public Function GetViewPictureBox(ByVal capNum As String) As Object
+    Public Function GetNextViewPictureBox(ByVal capNum As String) As Object
         ' Returns the box after the given number: "01" gives view2. "09" and any other value give
         ' view10.
         Select Case (capNum)

@@ -4,7 +4,6 @@ Imports System.Drawing.Drawing2D
 
 Namespace ImageEditor
     Partial Public Class MainForm
-        Inherits Form
 
         ' 画面全体の大きさ
 
@@ -176,7 +175,7 @@ Namespace ImageEditor
 
         End Function
 
-        Private Sub RefreshIfEnabled(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Private Sub LayoutButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
              Handles Button1.Click, Button2.Click, Button3.Click, Button6.Click, Button7.Click, Button8.Click, Button9.Click, Button5.Click, Button4.Click
 
             ' Presets are ignored while a sub form is open.
@@ -187,41 +186,41 @@ Namespace ImageEditor
             Call ApplyLayoutPreset(sender)
         End Sub
 
-        Private Sub PaintPanel0(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
+        Private Sub PictureBox1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
             ' DrawPage takes a 0-based index, while the slot Tags run from "1" to "4".
             Call DrawPage(sender, e, 0)
 
         End Sub
 
-        Private Sub PaintPanel1(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox2.Paint
+        Private Sub PictureBox2_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox2.Paint
             Call DrawPage(sender, e, 1)
         End Sub
 
-        Private Sub PaintPanel2(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox3.Paint
+        Private Sub PictureBox3_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox3.Paint
             Call DrawPage(sender, e, 2)
         End Sub
 
-        Private Sub PaintPanel3(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox4.Paint
+        Private Sub PictureBox4_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PictureBox4.Paint
             Call DrawPage(sender, e, 3)
         End Sub
 
-        Private Sub HandlePictureBox1Mouse(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
+        Private Sub PictureBox1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
             Call HandleMouseDown(sender, e, Me.PictureBox1)
         End Sub
 
-        Private Sub HandlePictureBox2Mouse(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
+        Private Sub PictureBox2_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
             Call HandleMouseDown(sender, e, Me.PictureBox2)
         End Sub
 
-        Private Sub HandlePictureBox3Mouse(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
+        Private Sub PictureBox3_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
             Call HandleMouseDown(sender, e, Me.PictureBox3)
         End Sub
 
-        Private Sub HandlePictureBox4Mouse(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
+        Private Sub PictureBox4_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
             Call HandleMouseDown(sender, e, Me.PictureBox4)
         End Sub
 
-        Private Sub HandleCropDrag(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+        Private Sub FinishLineOnDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
             Call FinishLineDrawing(sender, e)
         End Sub
 
@@ -724,7 +723,7 @@ Namespace ImageEditor
 
                 ' 選択中の画像を次の状態にする
                 Dim nextImage As PictureBox
-                nextImage = Me.GetViewPictureBox(AppState.SelectedPictureBox.Tag)
+                nextImage = Me.GetNextViewPictureBox(AppState.SelectedPictureBox.Tag)
                 AppState.SelectedPictureBox = nextImage
 
                 Dim pb_tag_id As String

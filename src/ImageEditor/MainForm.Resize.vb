@@ -1,6 +1,5 @@
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits Form
 
     ''' <summary>
     ''' Recomputes pane sizes and positions for the layout in AppState.CurrentFrameTag, then rescales and refits

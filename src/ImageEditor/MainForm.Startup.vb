@@ -2,7 +2,6 @@ Imports System.IO
 
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     Public Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bmp As Bitmap
@@ -25,8 +24,8 @@ Partial Public Class MainForm
 
             g_Logfile = My.Application.Log.DefaultFileLogWriter.FullLogFileName
 
-            ZoomLevel = PictureBox1.Location.X   '20140521
-            ScrollX = PictureBox1.Location.Y   '20140521
+            WorkAreaX = PictureBox1.Location.X   '20140521
+            WorkAreaY = PictureBox1.Location.Y   '20140521
 
             OuterWidth = 600
             OuterHeight = 600

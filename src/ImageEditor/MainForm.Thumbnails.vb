@@ -4,7 +4,6 @@ Imports System.IO
 
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Composes the current layout into an off-screen bitmap and returns the colour at (xlong,
@@ -352,11 +351,11 @@ Partial Public Class MainForm
         Call LoadPictures()
     End Sub
 
-    Private Sub OnViewerResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_degree.TextChanged
+    Private Sub TextBox_degree_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_degree.TextChanged
 
     End Sub
 
-    Private Sub OnViewerPaint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_rootpath.TextChanged
+    Private Sub TextBox_rootpath_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_rootpath.TextChanged
 
     End Sub
 
@@ -364,20 +363,20 @@ Partial Public Class MainForm
     ''' The CType needs e to be a MouseEventArgs. Raising this event with plain EventArgs throws
     ''' InvalidCastException.
     ''' </summary>
-    Private Sub PictureMouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.DoubleClick
-        HandleCropDrag(sender, CType(e, MouseEventArgs))
+    Private Sub PictureBox2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.DoubleClick
+        FinishLineOnDoubleClick(sender, CType(e, MouseEventArgs))
     End Sub
 
-    Private Sub PictureMouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.DoubleClick
-        HandleCropDrag(sender, CType(e, MouseEventArgs))
+    Private Sub PictureBox3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.DoubleClick
+        FinishLineOnDoubleClick(sender, CType(e, MouseEventArgs))
     End Sub
 
-    Private Sub PictureMouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.DoubleClick
-        HandleCropDrag(sender, CType(e, MouseEventArgs))
+    Private Sub PictureBox4_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.DoubleClick
+        FinishLineOnDoubleClick(sender, CType(e, MouseEventArgs))
     End Sub
 
-    Private Sub PictureMouseWheel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.DoubleClick
-        HandleCropDrag(sender, CType(e, MouseEventArgs))
+    Private Sub PictureBox1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.DoubleClick
+        FinishLineOnDoubleClick(sender, CType(e, MouseEventArgs))
     End Sub
 End Class
 End Namespace

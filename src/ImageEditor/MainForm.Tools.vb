@@ -1,7 +1,6 @@
 Imports System.IO
 Namespace ImageEditor
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     Private Sub OnTimerTick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
 
@@ -20,7 +19,7 @@ Partial Public Class MainForm
         Dim viewPoint As New Point(clientPoint.X - gixevent, clientPoint.Y - giyevent)
 
         ' Outside ArrowRegion the cursor is left to the rest of the form.
-        If Not ArrowRegion.IsTouchCable(viewPoint) Then Exit Sub
+        If Not ArrowRegion.Contains(viewPoint) Then Exit Sub
 
         Dim eb As HitRegion = ScreenLayout.FindTarget(viewPoint, AppState.CurrentFrameTag)
 
@@ -181,7 +180,7 @@ Partial Public Class MainForm
         PictureBox3.Invalidate()
         PictureBox4.Invalidate()
     End Sub
-    Private Sub OpenDetailForm(sender As System.Object, e As System.EventArgs) Handles Button_line.Click
+    Private Sub Button_line_Click(sender As System.Object, e As System.EventArgs) Handles Button_line.Click
         If IsSubFormOpen() Then Exit Sub
 
         LineStyleForm.StartPosition = FormStartPosition.Manual
@@ -288,7 +287,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Public Sub ClearSelection(ByRef oldfilename As String, ByRef newfilename As String)
+    Public Sub HideLinesAndEllipses(ByRef oldfilename As String, ByRef newfilename As String)
         ' オブジェクト、ライン、円弧を全部Hide
         '画像選択を解除してから、　オブジェクト、ライン、円弧を全部Hide
         If Not Box1Layout.SelectionFrame Is Nothing Then
@@ -386,7 +385,7 @@ Partial Public Class MainForm
         control.text = centered
     End Sub
     Public Sub UpdateImageLabels()
-        qvLabels()
+        SetImageLabels()
     End Sub
 
     Public Sub RefreshAfterSettings()
@@ -397,7 +396,7 @@ Partial Public Class MainForm
         PictureBox4.Invalidate()
     End Sub
 
-    Private Sub qvLabels()
+    Private Sub SetImageLabels()
         SetCenteredText(Label_image01, My.Settings.defaultFilename + "01")
         SetCenteredText(Label_image02, My.Settings.defaultFilename + "02")
         SetCenteredText(Label_image03, My.Settings.defaultFilename + "03")
@@ -472,7 +471,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnInfoButtonClick(sender As System.Object, e As System.EventArgs) Handles Button1_signature.Click
+    Private Sub Button1_signature_Click(sender As System.Object, e As System.EventArgs) Handles Button1_signature.Click
         'サインボタンを押された時、署名フォームを表示する
 
         Dim rapFrm As SignatureEditorForm = New SignatureEditorForm

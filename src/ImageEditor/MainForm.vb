@@ -104,8 +104,8 @@ Partial Public Class MainForm
     Friend WithEvents Button_web As System.Windows.Forms.Button
     Friend WithEvents Label_Ver As System.Windows.Forms.Label
 
-    Public ZoomLevel As Integer
-    Public ScrollX As Integer
+    Public WorkAreaX As Integer
+    Public WorkAreaY As Integer
     Public OuterWidth As Integer
     Public OuterHeight As Integer
     ''' <summary>

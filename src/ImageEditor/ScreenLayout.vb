@@ -13,14 +13,14 @@ Module ScreenLayout
     Public Function FindTarget(ByRef position As Point, ByRef type As String) As HitRegion
         ' The cable and both switches are tested before any shape, so they win wherever they
         ' overlap a shape.
-        If MainForm.CornerGrip.IsTouchCable(position) Then
+        If MainForm.CornerGrip.Contains(position) Then
             Return MainForm.CornerGrip
         End If
-        If MainForm.EastZone.IsTouchCable(position) Then
+        If MainForm.EastZone.Contains(position) Then
             Return MainForm.EastZone
         End If
 
-        If MainForm.BottomEdgeRegion.IsTouchCable(position) Then
+        If MainForm.BottomEdgeRegion.Contains(position) Then
             Return MainForm.BottomEdgeRegion
         End If
 
@@ -31,72 +31,72 @@ Module ScreenLayout
                 Return AppState.NoRegion
 
             Case "02"
-                If AppState.Shape02.IsTouchCable(position) Then
+                If AppState.Shape02.Contains(position) Then
                     Return AppState.Shape02
                 End If
 
             Case "03"
-                If AppState.Shape03.IsTouchCable(position) Then
+                If AppState.Shape03.Contains(position) Then
                     Return AppState.Shape03
                 End If
 
             Case "04"
-                If AppState.Shape04.IsTouchCable(position) Then
+                If AppState.Shape04.Contains(position) Then
                     Return AppState.Shape04
                 End If
-                If AppState.Shape05.IsTouchCable(position) Then
+                If AppState.Shape05.Contains(position) Then
                     Return AppState.Shape05
                 End If
 
             Case "05"
-                If AppState.Shape06.IsTouchCable(position) Then
+                If AppState.Shape06.Contains(position) Then
                     Return AppState.Shape06
                 End If
-                If AppState.Shape07.IsTouchCable(position) Then
+                If AppState.Shape07.Contains(position) Then
                     Return AppState.Shape07
                 End If
 
             Case "06"
-                If AppState.Shape08.IsTouchCable(position) Then
+                If AppState.Shape08.Contains(position) Then
                     Return AppState.Shape08
                 End If
-                If AppState.Shape09.IsTouchCable(position) Then
+                If AppState.Shape09.Contains(position) Then
                     Return AppState.Shape09
                 End If
-                If AppState.Shape10.IsTouchCable(position) Then
+                If AppState.Shape10.Contains(position) Then
                     Return AppState.Shape10
                 End If
 
             Case "07"
-                If AppState.Shape11.IsTouchCable(position) Then
+                If AppState.Shape11.Contains(position) Then
                     Return AppState.Shape11
                 End If
-                If AppState.Shape12.IsTouchCable(position) Then
+                If AppState.Shape12.Contains(position) Then
                     Return AppState.Shape12
                 End If
-                If AppState.Shape13.IsTouchCable(position) Then
+                If AppState.Shape13.Contains(position) Then
                     Return AppState.Shape13
                 End If
 
             Case "08"
-                If AppState.Shape14.IsTouchCable(position) Then
+                If AppState.Shape14.Contains(position) Then
                     Return AppState.Shape14
                 End If
-                If AppState.Shape15.IsTouchCable(position) Then
+                If AppState.Shape15.Contains(position) Then
                     Return AppState.Shape15
                 End If
-                If AppState.Shape16.IsTouchCable(position) Then
+                If AppState.Shape16.Contains(position) Then
                     Return AppState.Shape16
                 End If
 
             Case "09"
-                If AppState.Shape17.IsTouchCable(position) Then
+                If AppState.Shape17.Contains(position) Then
                     Return AppState.Shape17
                 End If
-                If AppState.Shape18.IsTouchCable(position) Then
+                If AppState.Shape18.Contains(position) Then
                     Return AppState.Shape18
                 End If
-                If AppState.Shape19.IsTouchCable(position) Then
+                If AppState.Shape19.Contains(position) Then
                     Return AppState.Shape19
                 End If
         End Select

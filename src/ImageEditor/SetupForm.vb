@@ -816,7 +816,7 @@ NEXT_CHECK:
         Return rgbcolor
     End Function
 
-    Private Sub Panel_frame_backgroundcolor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_F1backcolor.Click, TextBox_F2backcolor.Click, TextBox_F3backcolor.Click, TextBox_F4backcolor.Click
+    Private Sub TextBox_F1backcolor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_F1backcolor.Click, TextBox_F2backcolor.Click, TextBox_F3backcolor.Click, TextBox_F4backcolor.Click
         '背景色を変更
         Dim dlg As New ColorDialog()
 

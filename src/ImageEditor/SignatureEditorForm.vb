@@ -18,7 +18,7 @@ Public Class SignatureEditorForm
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
     End Sub
 
-    Private Sub Form6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SignatureEditorForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Top = MainForm.Top + 20
         Me.Left = MainForm.Left + 300
 
