@@ -9,46 +9,42 @@ Partial Public Class MainForm
     ''' </summary>
     Public Sub DrawPage(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs, ByVal index As Integer)
 
-        Dim asd As Integer
-
-        asd = index
-
         Dim PictureBoxRectangle As RectangleF
         ' The source rectangle is stretched over the whole canvas. Shrinking SourceWidth through
         ' ScalePage therefore zooms in: 800 wide scaled by 0.5 gives 400, drawn twice as wide.
-        PictureBoxRectangle = New RectangleF(Slots(asd).top_x, Slots(asd).top_y, Slots(asd).bottom_x, Slots(asd).bottom_y)
+        PictureBoxRectangle = New RectangleF(Slots(index).top_x, Slots(index).top_y, Slots(index).bottom_x, Slots(index).bottom_y)
         Dim DestRectangle As RectangleF
-        DestRectangle = New RectangleF(0, 0, Slots(asd).ViewBox.Width, Slots(asd).ViewBox.Height)
+        DestRectangle = New RectangleF(0, 0, Slots(index).ViewBox.Width, Slots(index).ViewBox.Height)
 
         '--------通常MODE------------
-        If IsNothing(Slots(asd).imgsrc) = False AndAlso Slots(asd).IsLoaded Then
+        If IsNothing(Slots(index).imgsrc) = False AndAlso Slots(index).IsLoaded Then
 
             Dim backBrush As SolidBrush
-            Dim myBrush As Color
-            Select Case asd
+            Dim backColor As Color
+            Select Case index
                 Case 0
-                    myBrush = My.Settings.F1backcolor
+                    backColor = My.Settings.F1backcolor
                 Case 1
-                    myBrush = My.Settings.F2backcolor
+                    backColor = My.Settings.F2backcolor
                 Case 2
-                    myBrush = My.Settings.F3backcolor
+                    backColor = My.Settings.F3backcolor
                 Case 3
-                    myBrush = My.Settings.F4backcolor
+                    backColor = My.Settings.F4backcolor
             End Select
 
             ' Alpha 255 forces an opaque background whatever alpha the setting holds.
-            backBrush = New SolidBrush(Color.FromArgb(255, myBrush))
+            backBrush = New SolidBrush(Color.FromArgb(255, backColor))
 
             e.Graphics.FillRectangle(backBrush, DestRectangle)
             backBrush.Dispose()
 
             '画像を描く
             Dim gu As GraphicsUnit = GraphicsUnit.Pixel 'グラフィックス単位の設定
-            e.Graphics.DrawImage(Slots(asd).imgsrc, DestRectangle, _
+            e.Graphics.DrawImage(Slots(index).imgsrc, DestRectangle, _
                                 PictureBoxRectangle, gu)
 
             '枠を描く
-            Dim pen As New Pen(Slots(asd).Pencolor, Slots(asd).PenWidth)
+            Dim pen As New Pen(Slots(index).Pencolor, Slots(index).PenWidth)
             ' Inset keeps the whole border inside the rectangle. Otherwise the right and bottom
             ' halves at Width and Height would fall outside the control.
             pen.Alignment = Drawing2D.PenAlignment.Inset
@@ -82,9 +78,9 @@ Partial Public Class MainForm
                 ' Slot 0 of every per-item array holds the mark being created. Stored marks use
                 ' slots 1 to MaxItems, so each array needs MaxItems + 1 entries.
                 If AppState.LineDrawing Then
-                    If Slots(asd).LineVisible(0) = True Then '作成中の線
+                    If Slots(index).LineVisible(0) = True Then '作成中の線
                         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-                        e.Graphics.DrawLine(pen3, Slots(asd).LineStartX(0), Slots(asd).LineStartY(0), Slots(asd).LineEndX(0), Slots(asd).LineEndY(0))
+                        e.Graphics.DrawLine(pen3, Slots(index).LineStartX(0), Slots(index).LineStartY(0), Slots(index).LineEndX(0), Slots(index).LineEndY(0))
                     End If
                 End If
 
@@ -94,25 +90,25 @@ Partial Public Class MainForm
             If AppState.EllipseMode = True Then
                 ' The ellipse being drawn is always a 1 pixel red outline, whatever color was
                 ' chosen.
-                If Slots(asd).EllipseVisible(0) = True Then
+                If Slots(index).EllipseVisible(0) = True Then
 
-                    e.Graphics.DrawEllipse(Pens.Red, Slots(asd).EllipseLeft(0), Slots(asd).EllipseTop(0), Slots(asd).EllipseRight(0) - Slots(asd).EllipseLeft(0), Slots(asd).EllipseBottom(0) - Slots(asd).EllipseTop(0))
+                    e.Graphics.DrawEllipse(Pens.Red, Slots(index).EllipseLeft(0), Slots(index).EllipseTop(0), Slots(index).EllipseRight(0) - Slots(index).EllipseLeft(0), Slots(index).EllipseBottom(0) - Slots(index).EllipseTop(0))
                 End If
             End If
 
             Dim jj As Integer
             For jj = 1 To AppState.MaxItems
-                If Slots(asd).EllipseVisible(jj) = True Then
-                    If Slots(asd).EllipseFilled(jj) = False Then
-                        Dim pen2 As New Pen(Slots(asd).EllipseColor(jj), Slots(asd).EllipseWidth(jj))
+                If Slots(index).EllipseVisible(jj) = True Then
+                    If Slots(index).EllipseFilled(jj) = False Then
+                        Dim pen2 As New Pen(Slots(index).EllipseColor(jj), Slots(index).EllipseWidth(jj))
 
                         Dim arrowColor As Color
-                        arrowColor = Slots(asd).EllipseColor(jj)
-                        e.Graphics.DrawEllipse(pen2, Slots(asd).EllipseLeft(jj), Slots(asd).EllipseTop(jj), Slots(asd).EllipseRight(jj) - Slots(asd).EllipseLeft(jj), Slots(asd).EllipseBottom(jj) - Slots(asd).EllipseTop(jj))
+                        arrowColor = Slots(index).EllipseColor(jj)
+                        e.Graphics.DrawEllipse(pen2, Slots(index).EllipseLeft(jj), Slots(index).EllipseTop(jj), Slots(index).EllipseRight(jj) - Slots(index).EllipseLeft(jj), Slots(index).EllipseBottom(jj) - Slots(index).EllipseTop(jj))
                         pen2.Dispose()
                     Else
-                        Dim SB As New SolidBrush(Color.FromArgb(255, Slots(asd).EllipseColor(jj)))
-                        e.Graphics.FillEllipse(SB, Slots(asd).EllipseLeft(jj), Slots(asd).EllipseTop(jj), Slots(asd).EllipseRight(jj) - Slots(asd).EllipseLeft(jj), Slots(asd).EllipseBottom(jj) - Slots(asd).EllipseTop(jj))
+                        Dim SB As New SolidBrush(Color.FromArgb(255, Slots(index).EllipseColor(jj)))
+                        e.Graphics.FillEllipse(SB, Slots(index).EllipseLeft(jj), Slots(index).EllipseTop(jj), Slots(index).EllipseRight(jj) - Slots(index).EllipseLeft(jj), Slots(index).EllipseBottom(jj) - Slots(index).EllipseTop(jj))
                         SB.Dispose()
                     End If
 
@@ -123,11 +119,11 @@ Partial Public Class MainForm
             ' pen3 is shared by every stored line. Each pass resets caps, width and color before
             ' drawing.
             For i = 1 To AppState.MaxItems
-                If Slots(asd).LineVisible(i) = True Then
+                If Slots(index).LineVisible(i) = True Then
 
-                    Dim Stype = Slots(asd).LineTypes(i)
+                    Dim Stype = Slots(index).LineTypes(i)
 
-                    pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(asd).LineArrowSize(i), Slots(asd).LineArrowSize(i))
+                    pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(index).LineArrowSize(i), Slots(index).LineArrowSize(i))
 
                     Select Case Stype
                         Case 1
@@ -135,20 +131,20 @@ Partial Public Class MainForm
                             pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
                         Case 2
                             pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
-                            pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(asd).LineArrowSize(i), Slots(asd).LineArrowSize(i))
+                            pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(index).LineArrowSize(i), Slots(index).LineArrowSize(i))
                         Case 3
-                            pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(asd).LineArrowSize(i), Slots(asd).LineArrowSize(i))
+                            pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(index).LineArrowSize(i), Slots(index).LineArrowSize(i))
                             pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(0, 0)
                         Case 4
-                            pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(asd).LineArrowSize(i), Slots(asd).LineArrowSize(i))
-                            pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(asd).LineArrowSize(i), Slots(asd).LineArrowSize(i))
+                            pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(index).LineArrowSize(i), Slots(index).LineArrowSize(i))
+                            pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(Slots(index).LineArrowSize(i), Slots(index).LineArrowSize(i))
                     End Select
 
-                    pen3.Width = Slots(asd).LineWidth(i)
-                    pen3.Color = Slots(asd).LineColor(i)
+                    pen3.Width = Slots(index).LineWidth(i)
+                    pen3.Color = Slots(index).LineColor(i)
 
                     e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-                    e.Graphics.DrawLine(pen3, Slots(asd).LineStartX(i), Slots(asd).LineStartY(i), Slots(asd).LineEndX(i), Slots(asd).LineEndY(i))
+                    e.Graphics.DrawLine(pen3, Slots(index).LineStartX(i), Slots(index).LineStartY(i), Slots(index).LineEndX(i), Slots(index).LineEndY(i))
 
                 End If
             Next
@@ -169,25 +165,25 @@ Partial Public Class MainForm
                 If zz.afx_Catename = AppState.chr.afx_Catename Then
                     Dim mypen As New Pen(Color.Red, 1)
                     mypen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
-                    e.Graphics.DrawRectangle(mypen, Slots(asd).TextX(0), Slots(asd).TextY(0), 100, 20)
+                    e.Graphics.DrawRectangle(mypen, Slots(index).TextX(0), Slots(index).TextY(0), 100, 20)
                 End If
 
-                If Slots(asd).Drawn(0) Then
-                    myFont = Slots(asd).Fonts(0)
+                If Slots(index).Drawn(0) Then
+                    myFont = Slots(index).Fonts(0)
                     Dim outputstring As New StringFormat
                     Dim myBrushf As SolidBrush
-                    myBrushf = New SolidBrush(Slots(asd).Colors(0))
+                    myBrushf = New SolidBrush(Slots(index).Colors(0))
 
-                    e.Graphics.DrawString(Slots(asd).Texts(0), myFont, myBrushf, Slots(asd).TextX(0), Slots(asd).TextY(0))
+                    e.Graphics.DrawString(Slots(index).Texts(0), myFont, myBrushf, Slots(index).TextX(0), Slots(index).TextY(0))
                     myBrushf.Dispose()
 
                     ' Text is measured on a scratch bitmap after drawing, with wrapping at 1000
                     ' pixels. The size kept is from the last paint.
                     Dim image As New Bitmap(PictureBox1.Width, PictureBox1.Height)
                     Dim g As Graphics = Graphics.FromImage(image)
-                    Dim SizeF = g.MeasureString(Slots(asd).Texts(0), myFont, 1000, outputstring)
-                    Slots(asd).TextWidth(0) = SizeF.Width
-                    Slots(asd).TextHeight(0) = SizeF.Height
+                    Dim SizeF = g.MeasureString(Slots(index).Texts(0), myFont, 1000, outputstring)
+                    Slots(index).TextWidth(0) = SizeF.Width
+                    Slots(index).TextHeight(0) = SizeF.Height
 
                     g.Dispose()
 
@@ -198,29 +194,29 @@ Partial Public Class MainForm
 
             For i = 1 To AppState.MaxItems
 
-                If Slots(asd).Drawn(i) = True Then
-                    myFont = Slots(asd).Fonts(i)
+                If Slots(index).Drawn(i) = True Then
+                    myFont = Slots(index).Fonts(i)
                     Dim myBrushf As SolidBrush
-                    myBrushf = New SolidBrush(Slots(asd).Colors(i))
-                    Dim text2 = Slots(asd).Texts(i)
-                    Dim textX = Slots(asd).TextX(i)
-                    e.Graphics.DrawString(text2, myFont, myBrushf, textX, Slots(asd).TextY(i))
+                    myBrushf = New SolidBrush(Slots(index).Colors(i))
+                    Dim text2 = Slots(index).Texts(i)
+                    Dim textX = Slots(index).TextX(i)
+                    e.Graphics.DrawString(text2, myFont, myBrushf, textX, Slots(index).TextY(i))
                     myBrushf.Dispose()
                 End If
             Next
 
             '------署名文字--------
-            If Slots(asd).SignatureVisible Or Slots(asd).sigison Then
+            If Slots(index).SignatureVisible Or Slots(index).sigison Then
 
-                Dim opacity1 As Integer = Slots(asd).CaptionAlpha
-                Dim signaturecolor As Color = Slots(asd).CaptionColor
+                Dim opacity1 As Integer = Slots(index).CaptionAlpha
+                Dim signaturecolor As Color = Slots(index).CaptionColor
                 Dim myBrushf As SolidBrush
                 myBrushf = New SolidBrush(Color.FromArgb(opacity1, signaturecolor))
 
-                Dim myFont2 As Font = Slots(asd).CaptionFont
-                Dim text As String = Slots(asd).CaptionText
+                Dim myFont2 As Font = Slots(index).CaptionFont
+                Dim text As String = Slots(index).CaptionText
 
-                If Slots(asd).sigison Then
+                If Slots(index).sigison Then
                     opacity1 = My.Settings.signature1A
                     signaturecolor = My.Settings.signature1Color
                     text = My.Settings.signature1Text
@@ -229,10 +225,10 @@ Partial Public Class MainForm
                     myBrushf.Dispose()
                     myBrushf = New SolidBrush(Color.FromArgb(opacity1, signaturecolor))
 
-                    e.Graphics.DrawString(text, myFont2, myBrushf, My.Settings.CopyrightLeftOffset, Slots(asd).ViewBox.Height - My.Settings.CopyrightBottomOffset)
+                    e.Graphics.DrawString(text, myFont2, myBrushf, My.Settings.CopyrightLeftOffset, Slots(index).ViewBox.Height - My.Settings.CopyrightBottomOffset)
 
                 Else
-                    e.Graphics.DrawString(text, myFont2, myBrushf, Slots(asd).SignatureX, Slots(asd).SignatureY)
+                    e.Graphics.DrawString(text, myFont2, myBrushf, Slots(index).SignatureX, Slots(index).SignatureY)
                 End If
 
                 Dim outputstring As New StringFormat
@@ -241,8 +237,8 @@ Partial Public Class MainForm
 
                 Dim SizeF = g.MeasureString(text, myFont2, 1000, outputstring)
 
-                Slots(asd).SignatureWidth = SizeF.Width
-                Slots(asd).SignatureHeight = SizeF.Height
+                Slots(index).SignatureWidth = SizeF.Width
+                Slots(index).SignatureHeight = SizeF.Height
 
                 g.Dispose()
                 image.Dispose()
@@ -261,7 +257,7 @@ Partial Public Class MainForm
     Private Sub HandleMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs, ByVal in_pictbox As System.Windows.Forms.PictureBox)
 
         Dim z As AnnotationState
-        Dim asd As System.Drawing.Point
+        Dim clickPoint As System.Drawing.Point
 
         'in_pictboxは呼び出した奴
         z = GetPage(in_pictbox.Tag)
@@ -277,28 +273,28 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        asd.X = (e.X)
-        asd.Y = (e.Y)
+        clickPoint.X = (e.X)
+        clickPoint.Y = (e.Y)
 
         ' ClickPoint and stored mark coordinates are in picture box pixels. FormPoint is in canvas
         ' coordinates and is used for frame, handle and region hit tests.
-        AppState.ClickPoint = asd
+        AppState.ClickPoint = clickPoint
 
         AppState.DragReady = True
         'pictureboxの座標をFORM座標へ
         Dim FormPoint As Point
-        FormPoint = ComputeCanvasPoint(asd, in_pictbox)
+        FormPoint = ComputeCanvasPoint(clickPoint, in_pictbox)
 
         '----Rボタン押した時
         If e.Button = MouseButtons.Right Then
 
-            Dim gra As Integer
+            Dim textIndex As Integer
             ' A nonzero result selects that frame for the preview. This runs before the Nothing
             ' check on z, since it does not use z.
-            gra = HitTestText(FormPoint)
-            If gra <> 0 Then '移動枠があり
+            textIndex = HitTestText(FormPoint)
+            If textIndex <> 0 Then '移動枠があり
                 AppState.EditFlg = True
-                AppState.ChrTextCount = gra
+                AppState.ChrTextCount = textIndex
                 AppState.chr = z
                 OpenCharacterEditForm()
                 Exit Sub
@@ -319,9 +315,9 @@ Partial Public Class MainForm
                         AppState.Canvas = z
                         LineStyleForm.StartPosition = FormStartPosition.Manual
                         LineStyleForm.Location = New Point(Me.Location.X + 700, Me.Location.Y + 20) '右にセット
-                        Dim fdf As New LineStyleForm
-                        fdf.ShowDialog(Me)
-                        fdf.Dispose()
+                        Dim lineForm As New LineStyleForm
+                        lineForm.ShowDialog(Me)
+                        lineForm.Dispose()
 
                     End If
                 End If
@@ -335,15 +331,15 @@ Partial Public Class MainForm
                     rct2 = New Rectangle(z.EllipseLeft(index), z.EllipseTop(index), z.EllipseRight(index) - z.EllipseLeft(index), z.EllipseBottom(index) - z.EllipseTop(index))
                     ' The lowest index whose bounding rectangle holds the click wins. Corners
                     ' outside the curve still count.
-                    If rct2.Contains(asd) Then '矩形内にいるか
+                    If rct2.Contains(clickPoint) Then '矩形内にいるか
                         Cursor.Current = Cursors.Arrow
                         AppState.EditEllipsePage = z
                         AppState.EditEllipseIndex = index
                         AppState.EllipseEditing = True
                         AppState.DragReady = False
-                        Dim fff = New LineEditDialog
-                        fff.ShowDialog(Me)
-                        fff.Dispose()
+                        Dim ellipseForm = New LineEditDialog
+                        ellipseForm.ShowDialog(Me)
+                        ellipseForm.Dispose()
                         Exit Sub
                     End If
 
@@ -353,7 +349,7 @@ Partial Public Class MainForm
             If z.SignatureVisible Then
                 Dim rct As Rectangle
                 rct = New Rectangle(z.SignatureX, z.SignatureY, z.SignatureWidth, z.SignatureHeight)
-                If rct.Contains(asd) Then
+                If rct.Contains(clickPoint) Then
                     Dim result As DialogResult = MessageBox.Show("署名の文字列を削除しますか？", "確認", _
                                 MessageBoxButtons.YesNo, _
                                 MessageBoxIcon.Exclamation, _
@@ -383,7 +379,7 @@ Partial Public Class MainForm
         For iz = 1 To AppState.MaxItems
 
             Dim rect3 As New Rectangle(z.LineStartX(iz) - 5, z.LineStartY(iz) - 5, 10, 10)
-            If z.LineVisible(iz) AndAlso rect3.Contains(asd) Then
+            If z.LineVisible(iz) AndAlso rect3.Contains(clickPoint) Then
                 Cursor.Current = Cursors.Arrow
                 AppState.GripX = z.LineStartX(iz)
                 AppState.GripY = z.LineStartY(iz)
@@ -397,7 +393,7 @@ Partial Public Class MainForm
             End If
 
             Dim rect4 As New Rectangle(z.LineEndX(iz) - 5, z.LineEndY(iz) - 5, 10, 10)
-            If z.LineVisible(iz) AndAlso rect4.Contains(asd) Then
+            If z.LineVisible(iz) AndAlso rect4.Contains(clickPoint) Then
                 Cursor.Current = Cursors.Arrow
                 AppState.GripX = z.LineEndX(iz)
                 AppState.GripY = z.LineEndY(iz)
@@ -425,25 +421,25 @@ Partial Public Class MainForm
             ' The presses that finish a line (its double-click) keep the start it was drawn from.
             If Not AppState.LineDrawing Then
                 AppState.LineDrawing = True
-                z.LineStartX(0) = asd.X
-                z.LineStartY(0) = asd.Y
+                z.LineStartX(0) = clickPoint.X
+                z.LineStartY(0) = clickPoint.Y
             End If
             z.LineColor(0) = AppState.LineColor
             z.LineWidth(0) = AppState.LineWidth
             z.LineTypes(0) = AppState.LineType
             z.LineVisible(0) = True '線描画開始
 
-            Dim kata As Double
+            Dim slope As Double
             ' Slope from the start to the previous end point. Equal X values give an infinite or
             ' NaN Double. Infinite values land in the vertical cases and NaN goes to Case Else,
             ' which is also vertical.
-            kata = (z.LineEndY(0) - z.LineStartY(0)) / (z.LineEndX(0) - z.LineStartX(0))
+            slope = (z.LineEndY(0) - z.LineStartY(0)) / (z.LineEndX(0) - z.LineStartX(0))
 
             ' With Shift, 0.58 and 1.73 are roughly tan 30 and tan 60 degrees, snapping to
             ' horizontal, 45 degrees or vertical. Ranges overlap at their ends and the first
             ' listed case wins. For example, -0.58 is handled by the -1.73 To -0.58 case.
             If (Control.ModifierKeys And Keys.Shift) = Keys.Shift Then
-                Select Case kata
+                Select Case slope
                     Case Is <= -1.73
                         z.LineEndX(0) = z.LineStartX(0)
 
@@ -480,11 +476,11 @@ Partial Public Class MainForm
             '----------------楕円作成ENTRY----------------
             AppState.EllipseDrawing = True
 
-            z.EllipseLeft(0) = asd.X
-            z.EllipseTop(0) = asd.Y
+            z.EllipseLeft(0) = clickPoint.X
+            z.EllipseTop(0) = clickPoint.Y
             ' A 10 x 10 start size keeps the new ellipse visible before the first drag.
-            z.EllipseRight(0) = asd.X + 10
-            z.EllipseBottom(0) = asd.Y + 10
+            z.EllipseRight(0) = clickPoint.X + 10
+            z.EllipseBottom(0) = clickPoint.Y + 10
             z.EllipseColor(0) = AppState.EllipseColor
             z.EllipseWidth(0) = AppState.EllipseWidth
             z.EllipseVisible(0) = True
@@ -530,20 +526,20 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        Dim gra2 As Integer
-        gra2 = HitTestText(FormPoint)
+        Dim dragTextIndex As Integer
+        dragTextIndex = HitTestText(FormPoint)
 
-        If gra2 <> 0 Then
-            ActiveTool = gra2
+        If dragTextIndex <> 0 Then
+            ActiveTool = dragTextIndex
             OriginalCursor = Cursor.Current
             Cursor.Current = Cursors.Hand  '手のひら
         End If
 
-        Dim gra3 As Integer
-        gra3 = HitTestEllipse(FormPoint)
+        Dim ellipseIndex As Integer
+        ellipseIndex = HitTestEllipse(FormPoint)
 
-        If gra3 <> 0 Then
-            AppState.TailHandle = gra3
+        If ellipseIndex <> 0 Then
+            AppState.TailHandle = ellipseIndex
             OriginalCursor = Cursor.Current
             Cursor.Current = EllipseCursor
             Exit Sub

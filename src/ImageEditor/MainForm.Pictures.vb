@@ -460,8 +460,7 @@ Namespace ImageEditor
                 Exit Sub
             End If
 
-            Dim B_textbox, B_pictureBox_editinfo, B_pictureBox_info, B_frameupper As SolidBrush
-            Dim F_pictureBox_Info As Font
+            Dim Box1Brush, Box3Brush, Box2Brush, Box4Brush As SolidBrush
             Dim index As Integer
             Dim framePen As Pen
 
@@ -470,10 +469,10 @@ Namespace ImageEditor
             Dim g As Graphics = System.Drawing.Graphics.FromImage(imageFile)
 
             ' Alpha is forced to 255 so slot backgrounds are opaque in the JPEG.
-            B_textbox = New SolidBrush(Color.FromArgb(255, PictureBox1.BackColor))
-            B_pictureBox_info = New SolidBrush(Color.FromArgb(255, PictureBox2.BackColor))
-            B_pictureBox_editinfo = New SolidBrush(Color.FromArgb(255, PictureBox3.BackColor))
-            B_frameupper = New SolidBrush(Color.FromArgb(255, PictureBox4.BackColor))
+            Box1Brush = New SolidBrush(Color.FromArgb(255, PictureBox1.BackColor))
+            Box2Brush = New SolidBrush(Color.FromArgb(255, PictureBox2.BackColor))
+            Box3Brush = New SolidBrush(Color.FromArgb(255, PictureBox3.BackColor))
+            Box4Brush = New SolidBrush(Color.FromArgb(255, PictureBox4.BackColor))
 
             ' Layout 01 draws one slot, 02 and 03 draw two, 04 and 05 draw three, and 06 to 09
             ' draw four. Slots drawn later cover earlier ones.
@@ -481,24 +480,24 @@ Namespace ImageEditor
 
                 Case "01"
                     index = 1
-                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
+                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, Box1Brush)
 
                 Case "02", "03"
                     index = 2
-                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
-                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
+                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, Box1Brush)
+                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, Box2Brush)
 
                 Case "04", "05"
                     index = 3
-                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
-                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
-                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, B_pictureBox_editinfo)
+                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, Box1Brush)
+                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, Box2Brush)
+                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, Box3Brush)
 
                 ' Each frame is drawn right after its slot, so a later slot can cover an earlier
                 ' frame. Box1 is drawn last and stays on top.
                 Case "06"
                     index = 4
-                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
+                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, Box2Brush)
                     framePen = New Pen(Box2Layout.Pencolor, Box2Layout.PenWidth)
                     ' Inset keeps the frame line inside the slot rectangle.
                     framePen.Alignment = PenAlignment.Inset
@@ -506,12 +505,12 @@ Namespace ImageEditor
                     ' coordinates.
                     g.DrawRectangle(framePen, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
 
-                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, B_pictureBox_editinfo)
+                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, Box3Brush)
                     framePen = New Pen(Box3Layout.Pencolor, Box3Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
 
-                    Call DrawPictureSlot(g, Box4Layout, PictureBox4, B_frameupper)
+                    Call DrawPictureSlot(g, Box4Layout, PictureBox4, Box4Brush)
                     framePen = New Pen(Box4Layout.Pencolor, Box4Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
@@ -520,19 +519,19 @@ Namespace ImageEditor
                     ' they are not drawn twice.
                     Call DrawOverlays(Box4Layout, g)
 
-                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
+                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, Box1Brush)
                     framePen = New Pen(Box1Layout.Pencolor, Box1Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
 
                 Case "07"
                     index = 4
-                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
+                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, Box1Brush)
                     framePen = New Pen(Box1Layout.Pencolor, Box1Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox1.Location.X - gixevent, PictureBox1.Location.Y - giyevent, PictureBox1.Width, PictureBox1.Height)
 
-                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, B_pictureBox_editinfo)
+                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, Box3Brush)
                     framePen = New Pen(Box3Layout.Pencolor, Box3Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox3.Location.X - gixevent, PictureBox3.Location.Y - giyevent, PictureBox3.Width, PictureBox3.Height)
@@ -541,22 +540,22 @@ Namespace ImageEditor
                     ' 07.
                     Call DrawOverlays(Box3Layout, g)
 
-                    Call DrawPictureSlot(g, Box4Layout, PictureBox4, B_frameupper)
+                    Call DrawPictureSlot(g, Box4Layout, PictureBox4, Box4Brush)
                     framePen = New Pen(Box4Layout.Pencolor, Box4Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox4.Location.X - gixevent, PictureBox4.Location.Y - giyevent, PictureBox4.Width, PictureBox4.Height)
 
-                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
+                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, Box2Brush)
                     framePen = New Pen(Box2Layout.Pencolor, Box2Layout.PenWidth)
                     framePen.Alignment = PenAlignment.Inset
                     g.DrawRectangle(framePen, PictureBox2.Location.X - gixevent, PictureBox2.Location.Y - giyevent, PictureBox2.Width, PictureBox2.Height)
 
                 Case "08", "09"
                     index = 4
-                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, B_textbox)
-                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, B_pictureBox_info)
-                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, B_pictureBox_editinfo)
-                    Call DrawPictureSlot(g, Box4Layout, PictureBox4, B_frameupper)
+                    Call DrawPictureSlot(g, Box1Layout, PictureBox1, Box1Brush)
+                    Call DrawPictureSlot(g, Box2Layout, PictureBox2, Box2Brush)
+                    Call DrawPictureSlot(g, Box3Layout, PictureBox3, Box3Brush)
+                    Call DrawPictureSlot(g, Box4Layout, PictureBox4, Box4Brush)
 
             End Select
 
@@ -586,9 +585,6 @@ Namespace ImageEditor
             ' =============
             ' 文字列の挿入
             ' =============
-
-            ' 文字列フォントを設定する
-            F_pictureBox_Info = New Font("MS UI Gothic", 30)
 
             Call DrawOverlays(Box1Layout, g)
             Call DrawOverlays(Box2Layout, g)

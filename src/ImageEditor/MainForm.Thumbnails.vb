@@ -6,11 +6,11 @@ Namespace ImageEditor
 Partial Public Class MainForm
 
     ''' <summary>
-    ''' Composes the current layout into an off-screen bitmap and returns the colour at (xlong,
-    ''' yint), so the answer matches what the layout shows, borders included. xlong must be 0 to
-    ''' OuterWidth-1 and yint 0 to OuterHeight-1, or GetPixel throws.
+    ''' Composes the current layout into an off-screen bitmap and returns the colour at (x,
+    ''' y), so the answer matches what the layout shows, borders included. x must be 0 to
+    ''' OuterWidth-1 and y 0 to OuterHeight-1, or GetPixel throws.
     ''' </summary>
-    Public Function RenderPixelColor(ByVal xlong As Integer, ByVal yint As Integer) As Color
+    Public Function RenderPixelColor(ByVal x As Integer, ByVal y As Integer) As Color
 
         ' OuterWidth or OuterHeight of zero makes the Bitmap constructor throw, so both must be
         ' set first.
@@ -181,7 +181,7 @@ Partial Public Class MainForm
                 penobject.Dispose()
         End Select
 
-        RenderPixelColor = imagebit.GetPixel(xlong, yint)
+        RenderPixelColor = imagebit.GetPixel(x, y)
         imagegrph.Dispose()
         imagebit.Dispose()
     End Function
@@ -191,12 +191,12 @@ Partial Public Class MainForm
     ''' Resets indices 0 through AppState.MaxItems inclusive, so each of the three arrays needs at least
     ''' AppState.MaxItems + 1 elements.
     ''' </summary>
-    Public Sub ClearSlotFlags(ByVal strgname As AnnotationState)
+    Public Sub ClearSlotFlags(ByVal slot As AnnotationState)
         Dim ivalue As Integer : ivalue = 0
         For ivalue = 0 To AppState.MaxItems
-            strgname.bgchange(ivalue) = False
-            strgname.v_seled_color(ivalue) = False
-            strgname.v_seled_nonbrush(ivalue) = False
+            slot.bgchange(ivalue) = False
+            slot.v_seled_color(ivalue) = False
+            slot.v_seled_nonbrush(ivalue) = False
         Next
     End Sub
 

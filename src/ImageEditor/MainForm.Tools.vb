@@ -190,11 +190,11 @@ Partial Public Class MainForm
         ' The dialog opens 700 pixels right of and 20 below the main form's corner.
         LineStyleForm.Location = New Point(formposition.X + 700, formposition.Y + 20)
         AppState.IsNewLineMode = True
-        Dim rapFrm As LineStyleForm = New LineStyleForm
-        rapFrm.ShowDialog(Me)
+        Dim lineForm As LineStyleForm = New LineStyleForm
+        lineForm.ShowDialog(Me)
 
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-        rapFrm.Dispose()
+        lineForm.Dispose()
     End Sub
 
     Private Sub OnEllipseButtonClick(sender As System.Object, e As System.EventArgs) Handles Button_ellipse.Click
@@ -474,9 +474,9 @@ Partial Public Class MainForm
     Private Sub Button1_signature_Click(sender As System.Object, e As System.EventArgs) Handles Button1_signature.Click
         'サインボタンを押された時、署名フォームを表示する
 
-        Dim rapFrm As SignatureEditorForm = New SignatureEditorForm
-        rapFrm.ShowDialog(Me)
-        rapFrm.Dispose()
+        Dim signatureForm As SignatureEditorForm = New SignatureEditorForm
+        signatureForm.ShowDialog(Me)
+        signatureForm.Dispose()
     End Sub
 
 End Class

@@ -326,8 +326,8 @@ NEXT_CHECK:
         Me.TextBox_F3width.Text = Me.TextBox_Fwidthall.Text
         Me.TextBox_F4width.Text = Me.TextBox_Fwidthall.Text
         Dim int_width As Integer
-        Dim tellme As String = TextBox_Fwidthall.Text
-        Integer.TryParse(tellme, int_width)   'intWidth=0 bad data in string
+        Dim widthText As String = TextBox_Fwidthall.Text
+        Integer.TryParse(widthText, int_width)   'intWidth=0 bad data in string
         MainForm.Box1Layout.PenWidth = int_width
         MainForm.Box2Layout.PenWidth = int_width
         MainForm.Box3Layout.PenWidth = int_width

@@ -23,16 +23,16 @@ Public Class SignatureEditorForm
         Me.Left = MainForm.Left + 300
 
         'ユーザー設定の内容をコンボボックスに表示
-        Dim itemAAA As New NamedItem(My.Settings.signature1Text, "Copyright表示")
-        ComboBox_signature.Items.Add(itemAAA)
-        itemAAA = New NamedItem(My.Settings.signature2Text, "署名1")
-        ComboBox_signature.Items.Add(itemAAA)
-        itemAAA = New NamedItem(My.Settings.signature3Text, "署名2")
-        ComboBox_signature.Items.Add(itemAAA)
-        itemAAA = New NamedItem(My.Settings.signature4Text, "署名3")
-        ComboBox_signature.Items.Add(itemAAA)
-        itemAAA = New NamedItem(My.Settings.signature5Text, "署名4")
-        ComboBox_signature.Items.Add(itemAAA)
+        Dim item As New NamedItem(My.Settings.signature1Text, "Copyright表示")
+        ComboBox_signature.Items.Add(item)
+        item = New NamedItem(My.Settings.signature2Text, "署名1")
+        ComboBox_signature.Items.Add(item)
+        item = New NamedItem(My.Settings.signature3Text, "署名2")
+        ComboBox_signature.Items.Add(item)
+        item = New NamedItem(My.Settings.signature4Text, "署名3")
+        ComboBox_signature.Items.Add(item)
+        item = New NamedItem(My.Settings.signature5Text, "署名4")
+        ComboBox_signature.Items.Add(item)
         ' Setting the index from -1 to 0 fires SelectedValueChanged, which loads slot 1 into the
         ' fields and the text boxes before the DrawPreview below runs.
         ComboBox_signature.SelectedIndex = 0
