@@ -51,8 +51,8 @@ Partial Public Class MainForm
 
                 sender.DrawString( _
                     v1, myFont, myBrush, _
-                    CType(annotation.ViewBox.Location.X - gixevent + annotation.TextX(i), Single), _
-                    CType(annotation.ViewBox.Location.Y - giyevent + annotation.TextY(i), Single))
+                    annotation.ViewBox.Location.X - gixevent + annotation.TextX(i), _
+                    annotation.ViewBox.Location.Y - giyevent + annotation.TextY(i))
                 myBrush.Dispose()
             End If
         Next i
@@ -111,7 +111,7 @@ Partial Public Class MainForm
         Dim newBmp As New System.Drawing.Bitmap(annotation.imgsrc.Width, annotation.imgsrc.Height)
 
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(newBmp)
-        Dim x As Single = CType(db, Single) / 255
+        Dim x As Single = db / 255
         Dim cm As System.Drawing.Imaging.ColorMatrix = _
             New System.Drawing.Imaging.ColorMatrix(New Single()() _
                 {New Single() {1, 0, 0, 0, 0},
@@ -144,7 +144,7 @@ Partial Public Class MainForm
 
     Private Sub OnContrastChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_contrast.Scroll
         'コントラスト加減
-        Dim cur As Single = CType(TrackBar_contrast.Value, Single)
+        Dim cur As Single = TrackBar_contrast.Value
         ' A delta, for the same reason as brightness: every call compounds on the already adjusted
         ' WorkImage.
         Dim diff As Single = cur - AppState.crr.a_cntrst_BackUp
@@ -206,7 +206,7 @@ Partial Public Class MainForm
         ' The first match in 1..ItemCount wins, and 0 means no hit, so index 0 can never be
         ' returned. TextVisible is not checked here.
         For j = 1 To AppState.MaxItems
-            Dim rect As New RectangleF(CType(AppState.crr.TextX(j), Single), CType(AppState.crr.TextY(j), Single), CType(AppState.crr.TextWidth(j), Single), CType(AppState.crr.TextHeight(j), Single))
+            Dim rect As New RectangleF(AppState.crr.TextX(j), AppState.crr.TextY(j), AppState.crr.TextWidth(j), AppState.crr.TextHeight(j))
             If rect.Contains(localPoint) = True Then
                 Return j
             End If
@@ -220,7 +220,7 @@ Partial Public Class MainForm
         ' Only visible shapes can match. Overlapping shapes resolve to the lowest index.
         For j = 1 To AppState.MaxItems
             If AppState.crr.EllipseVisible(j) = True Then
-                Dim rect As New RectangleF(CType(AppState.crr.EllipseLeft(j), Single), CType(AppState.crr.EllipseTop(j), Single), CType(AppState.crr.EllipseRight(j) - AppState.crr.EllipseLeft(j), Single), CType(AppState.crr.EllipseBottom(j) - AppState.crr.EllipseTop(j), Single))
+                Dim rect As New RectangleF(AppState.crr.EllipseLeft(j), AppState.crr.EllipseTop(j), AppState.crr.EllipseRight(j) - AppState.crr.EllipseLeft(j), AppState.crr.EllipseBottom(j) - AppState.crr.EllipseTop(j))
                 If rect.Contains(localPoint) = True Then
                     Return j
                 End If
@@ -231,7 +231,7 @@ Partial Public Class MainForm
     Public Function IsOverCopyright(ByVal location As Object) As Boolean
         'キャプション矩形内のヒットテスト
         Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
-        Dim captionRect As New RectangleF(CType(AppState.crr.SignatureX, Single), CType(AppState.crr.SignatureY, Single), CType(AppState.crr.SignatureWidth, Single), CType(AppState.crr.SignatureHeight, Single))
+        Dim captionRect As New RectangleF(AppState.crr.SignatureX, AppState.crr.SignatureY, AppState.crr.SignatureWidth, AppState.crr.SignatureHeight)
         Return captionRect.Contains(localPoint)
     End Function
     ''' <summary>

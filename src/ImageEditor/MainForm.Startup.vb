@@ -247,10 +247,10 @@ Partial Public Class MainForm
                 Try
                     Dim i As Integer
                     i = My.Settings.CopyrightFrameNo
-                    Dim gb_gboutv = CType(Slots(i - 1), AnnotationState)
-                    gb_gboutv.sigison = True
-                    gb_gboutv.sigFromBottom = My.Settings.CopyrightBottomOffset
-                    gb_gboutv.sigFromLeft = My.Settings.CopyrightLeftOffset
+                    Dim copyrightSlot = Slots(i - 1)
+                    copyrightSlot.sigison = True
+                    copyrightSlot.sigFromBottom = My.Settings.CopyrightBottomOffset
+                    copyrightSlot.sigFromLeft = My.Settings.CopyrightLeftOffset
 
                 Catch ex As Exception
                     MessageBox.Show("CopyRight表示設定に誤りがあります。修正しておいて下さい", "警告", MessageBoxButtons.OK, MessageBoxIcon.Error)
