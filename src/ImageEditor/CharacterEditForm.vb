@@ -11,7 +11,7 @@
 Namespace ImageEditor
 ''' <summary>
 ''' Editing window for one text item. Slot 0 of AppState.chr holds the live preview of new text, and
-''' slots 1 to ChrTextMax hold confirmed items. AppState.ChrTextCount picks the slot being edited,
+''' slots 1 to AppState.MaxItems hold confirmed items. AppState.ChrTextCount picks the slot being edited,
 ''' and 0 means new text.
 ''' </summary>
 Public Class CharacterEditForm
@@ -233,7 +233,7 @@ Public Class CharacterEditForm
             MainForm.CharacterAShown = False
             AppState.ReChrWrite = False
 
-            ' When every slot 1 to ChrTextMax is in use, the form stays open and slot 0 keeps the
+            ' When every slot 1 to AppState.MaxItems is in use, the form stays open and slot 0 keeps the
             ' preview.
             If rtn = False Then      '文字カウントのカウントに可能な番号が無かった場合
                 MessageBox.Show("文字列の個数が制限値を超えたため、表示できません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -265,7 +265,7 @@ Public Class CharacterEditForm
         End If
 
         MainForm.CharacterAShown = False
-        ' character.bmp must exist in AppPath, otherwise Image.FromFile throws and the steps below
+        ' character.bmp must exist in s_Imagedir, otherwise Image.FromFile throws and the steps below
         ' do not run.
         MainForm.Button_A.Image = Image.FromFile(IO.Path.GetFullPath(s_Imagedir & "\character.bmp"))
         ' Reset to 0 so that later edits write to the preview slot, not to the item just stored.
@@ -388,7 +388,7 @@ Public Class CharacterEditForm
             AppState.chr.Texts(i) = TextBox_sample.Text        'チェックテキストにテキストボックスの内容をコピー
             AppState.chr.Colors(i) = TextBox_sample.ForeColor   'テキストボックスの文字の色を設定する
         Else
-            ' In new mode the preview is placed at MainForm.SavedPointX and pn_Y on every change. It is
+            ' In new mode the preview is placed at MainForm.SavedPointX and SavedPointY on every change. It is
             ' marked drawn even when the text is empty.
             AppState.chr.Drawn(0) = True
             AppState.chr.TextX(0) = MainForm.SavedPointX      '終点X座標を指定する

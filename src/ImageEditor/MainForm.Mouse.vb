@@ -2,7 +2,7 @@ Namespace ImageEditor
 Partial Public Class MainForm
 
     ''' <summary>
-    ''' Paints page index (0 to 3) only when it has an image and ImageVisible is set. Layers go
+    ''' Paints page index (0 to 3) only when it has an image and IsLoaded is set. Layers go
     ''' background, image, border, lines being drawn, ellipses, stored lines, text, then signature,
     ''' so later marks sit on top. It also writes measured text and signature sizes back into the
     ''' page state for click hit tests.
@@ -10,7 +10,7 @@ Partial Public Class MainForm
     Public Sub DrawPage(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs, ByVal index As Integer)
 
         Dim PictureBoxRectangle As RectangleF
-        ' The source rectangle is stretched over the whole canvas. Shrinking SourceWidth through
+        ' The source rectangle is stretched over the whole canvas. Shrinking bottom_x through
         ' ScalePage therefore zooms in: 800 wide scaled by 0.5 gives 400, drawn twice as wide.
         PictureBoxRectangle = New RectangleF(Slots(index).top_x, Slots(index).top_y, Slots(index).bottom_x, Slots(index).bottom_y)
         Dim DestRectangle As RectangleF
@@ -57,7 +57,7 @@ Partial Public Class MainForm
 
             If AppState.LineMode Then
                 ' This pen previews the line being drawn with the current tool settings, not
-                ' stored per-line values. An ArrowType outside 1 to 4 keeps this start arrow and
+                ' stored per-line values. A LineType outside 1 to 4 keeps this start arrow and
                 ' no custom end cap.
                 pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(AppState.ArrowSize, AppState.ArrowSize)
                 Select Case AppState.LineType

@@ -24,7 +24,7 @@ Partial Public Class MainForm
                     myPen1.Dispose()
                 Else
                     ' Alpha is forced to 255, so filled shapes stay opaque whatever the alpha in
-                    ' ShapeColor.
+                    ' EllipseColor.
                     Dim myBrush As New SolidBrush(Color.FromArgb(255, annotation.EllipseColor(i)))
                     sender.FillEllipse(myBrush, _
                         annotation.ViewBox.Location.X - gixevent + annotation.EllipseLeft(i), _
@@ -93,7 +93,7 @@ Partial Public Class MainForm
         '明るさ調整
         Dim cur As Single = TrackBar_brightness.Value
         ' Only the change since the last scroll is passed on, because ApplyBrightness rebakes
-        ' WorkImage each time. Passing the full slider value would add the earlier steps again.
+        ' imgsrc each time. Passing the full slider value would add the earlier steps again.
         Dim diff As Integer = CType(cur - AppState.crr.a_brtns_BackUp, Integer)
 
         AppState.crr.a_brtns_BackUp = TrackBar_brightness.Value
@@ -102,7 +102,7 @@ Partial Public Class MainForm
         AppState.crr.ViewBox.Invalidate()
     End Sub
     ''' <summary>
-    ''' Rebakes WorkImage, so effects stack: amount is a step relative to the previous call, not an
+    ''' Rebakes imgsrc, so effects stack: amount is a step relative to the previous call, not an
     ''' absolute level. Example: amount 3 gives db 30 and x = 30/255 ≈ 0.118, which adds about 11.8%
     ''' of full scale to R, G and B while alpha is untouched.
     ''' </summary>
@@ -124,7 +124,7 @@ Partial Public Class MainForm
         ia.SetColorMatrix(cm)
 
         ' The source must still be alive here, so it is disposed only after this draw. Anything
-        ' else holding the old WorkImage reference ends up with a disposed bitmap.
+        ' else holding the old imgsrc reference ends up with a disposed bitmap.
         g.DrawImage(annotation.imgsrc, _
             New System.Drawing.Rectangle(0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height), _
             0, 0, annotation.imgsrc.Width, annotation.imgsrc.Height, _
@@ -146,7 +146,7 @@ Partial Public Class MainForm
         'コントラスト加減
         Dim cur As Single = TrackBar_contrast.Value
         ' A delta, for the same reason as brightness: every call compounds on the already adjusted
-        ' WorkImage.
+        ' imgsrc.
         Dim diff As Single = cur - AppState.crr.a_cntrst_BackUp
 
         AppState.crr.a_cntrst_BackUp = CType(cur, Integer)
@@ -203,8 +203,8 @@ Partial Public Class MainForm
         'テキスト指定矩形内のヒットテスト
         Dim localPoint As New Point(location.x - (AppState.crr.ViewBox.Location.X - gixevent), location.Y - (AppState.crr.ViewBox.Location.Y - giyevent))
         Dim j As Integer
-        ' The first match in 1..ItemCount wins, and 0 means no hit, so index 0 can never be
-        ' returned. TextVisible is not checked here.
+        ' The first match in 1..AppState.MaxItems wins, and 0 means no hit, so index 0 can never be
+        ' returned. Drawn is not checked here.
         For j = 1 To AppState.MaxItems
             Dim rect As New RectangleF(AppState.crr.TextX(j), AppState.crr.TextY(j), AppState.crr.TextWidth(j), AppState.crr.TextHeight(j))
             If rect.Contains(localPoint) = True Then

@@ -25,8 +25,8 @@ Namespace ImageEditor
             Handles PictureBox2.DragDrop, PictureBox3.DragDrop, PictureBox4.DragDrop, PictureBox1.DragDrop
             ' 読み込み時の倍率を決める
             Dim revise As Single
-            ' Xzoom 0 is a marker for automatic scaling: revise 0 sends LoadScaledBitmap to the
-            ' square-root branch. Xzoom 3 and any unlisted value fall to 1.0.
+            ' whatPicSize 0 is a marker for automatic scaling: revise 0 sends LoadScaledBitmap to the
+            ' square-root branch. whatPicSize 3 and any unlisted value fall to 1.0.
             Select Case whatPicSize
                 Case 0
                     revise = 0
@@ -232,14 +232,12 @@ Namespace ImageEditor
         '
         ' 関数
         '
-        Private Sub ZoomImage(ByVal i As Integer)
+        Private Sub ZoomImage(ByVal delta As Integer)
             'マウスホイールの回転量を取得し，数字に応じて写真を変更する
-            Dim delta As Integer
             Dim scale As Single
 
-            delta = i
-            ' One standard wheel notch (delta 120) at SensitivityZoom 5 gives 1.06, and the
-            ' opposite notch gives 0.94. A larger SensitivityZoom makes each notch stronger.
+            ' One standard wheel notch (delta 120) at dScale3 5 gives 1.06, and the
+            ' opposite notch gives 0.94. A larger dScale3 makes each notch stronger.
             scale = 1 + (delta / 2000.0F) * (dScale3 / 5.0F)
 
             If scale > 1 Then
@@ -281,7 +279,7 @@ Namespace ImageEditor
 
                 ' The region takes the view's aspect and is centred on the longer axis. A 400x300
                 ' view over a 2000x1000 bitmap gives the full height 1000, width 1333 and
-                ' columnFrom 333.
+                ' top_x 333.
                 If ratio_height > ratio_width Then
                     AppState.crr.bottom_y = AppState.crr.pb_height
                     AppState.crr.bottom_x = AppState.crr.pb_height / ratio_height

@@ -385,7 +385,7 @@ Partial Public Class MainForm
             If AppState.crr.top_y < 0 Then
                 AppState.crr.top_y = 0
             End If
-            ' Same clamp vertically: the offset stays within 0 to frame_h - pctbx_h.
+            ' Same clamp vertically: the offset stays within 0 to pb_height - bottom_y.
             If AppState.crr.top_y + AppState.crr.bottom_y > AppState.crr.pb_height Then
                 AppState.crr.top_y = AppState.crr.pb_height - AppState.crr.bottom_y
             End If

@@ -309,7 +309,7 @@ Partial Public Class MainForm
 
 
         Dim i, ix As Integer
-        ' Both loops start at index 0, so slot 0 is hidden along with 1 to MaxLines.
+        ' Both loops start at index 0, so slot 0 is hidden along with 1 to AppState.MaxItems.
         For i = 0 To AppState.MaxItems
             Box1Layout.EllipseVisible(i) = False
             Box2Layout.EllipseVisible(i) = False
