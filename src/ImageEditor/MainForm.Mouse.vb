@@ -716,17 +716,17 @@ Partial Public Class MainForm
 
         If AppState.LineMode Then
 
-            Dim ibv As Boolean = False
+            Dim hasFreeSlot As Boolean = False
             Dim iz As Integer
             For iz = 1 To AppState.MaxItems
 
                 If AppState.crr.LineVisible(iz) = False Then
-                    ibv = True
+                    hasFreeSlot = True
                     Exit For '空いてますよ
                 End If
             Next
 
-            If ibv = False Then
+            If hasFreeSlot = False Then
                 MessageBox.Show("線の個数が制限値を超えたため、表示できません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If

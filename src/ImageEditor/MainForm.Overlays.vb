@@ -42,12 +42,10 @@ Partial Public Class MainForm
                 Dim v1 As String
                 Dim myFont As Font
                 Dim myBrush As SolidBrush
-                Dim myAngle As Single
 
                 myFont = annotation.Fonts(i)
                 myBrush = New SolidBrush(annotation.Colors(i))
                 v1 = annotation.Texts(i)
-                myAngle = annotation.TextX(i)
 
                 sender.DrawString( _
                     v1, myFont, myBrush, _

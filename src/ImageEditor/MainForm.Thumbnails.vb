@@ -331,19 +331,19 @@ Partial Public Class MainForm
         ' The folder is combined with the saved Rootpath setting, while LoadPictures reads
         ' TextBox_rootpath. The two must hold the same root for the label and the thumbnails to
         ' show the same folder.
-        Dim strgNAME0, strgfullpath As String : strgNAME0 = Me.TextBox_foldername.Text : strgfullpath = My.Settings.Rootpath
+        Dim folderName, strgfullpath As String : folderName = Me.TextBox_foldername.Text : strgfullpath = My.Settings.Rootpath
 
-        If strgNAME0 <> "" Then
+        If folderName <> "" Then
 
             ' An empty folder name makes the root itself the working directory.
-            AppState.OutputFolder = strgfullpath + "\" + strgNAME0
-            strgfullpath = strgfullpath + "\" + strgNAME0 + "\" + My.Settings.defaultFilename + "01.jpg"
+            AppState.OutputFolder = strgfullpath + "\" + folderName
+            strgfullpath = strgfullpath + "\" + folderName + "\" + My.Settings.defaultFilename + "01.jpg"
         Else
             AppState.OutputFolder = strgfullpath
             strgfullpath = strgfullpath + "\" + My.Settings.defaultFilename + "01.jpg"
         End If
 
-        My.Settings.Foldername = strgNAME0
+        My.Settings.Foldername = folderName
         ' The label always shows the path of image 01, whether or not that file exists.
         Me.Label_filename.Text = strgfullpath
 

@@ -21,11 +21,11 @@ Partial Public Class MainForm
         ' Outside ArrowRegion the cursor is left to the rest of the form.
         If Not ArrowRegion.Contains(viewPoint) Then Exit Sub
 
-        Dim eb As HitRegion = ScreenLayout.FindTarget(viewPoint, AppState.CurrentFrameTag)
+        Dim target As HitRegion = ScreenLayout.FindTarget(viewPoint, AppState.CurrentFrameTag)
 
         ' Cursor names not listed below leave the cursor unchanged.
-        If HitRegion.Differs(eb, AppState.NoRegion) Then
-            Select Case eb.CursorName
+        If HitRegion.Differs(target, AppState.NoRegion) Then
+            Select Case target.CursorName
                 Case "SizeWE"
                     Cursor.Current = System.Windows.Forms.Cursors.SizeWE
                 Case "SizeNS"
@@ -110,38 +110,38 @@ Partial Public Class MainForm
         'サイズ変更ボタンをクリックした時進入
         If IsSubFormOpen() Then Exit Sub
         Dim oldwidth, oldheight As Single
-        Dim neww As Integer
-        Dim subx, subh As String
+        Dim newHeight As Integer
+        Dim widthText, heightText As String
         oldwidth = OuterWidth
         oldheight = OuterHeight
 
-        subh = TextBox_OUterHeight.Text
+        heightText = TextBox_OUterHeight.Text
 
-        ' neww holds the height and h the width. An unparsable entry is reset to the current
-        ' value, but an out-of-range one is left as typed for the user to correct.
-        If Not Integer.TryParse(subh, neww) Then
+        ' An unparsable entry is reset to the current value, but an out-of-range one is left as
+        ' typed for the user to correct.
+        If Not Integer.TryParse(heightText, newHeight) Then
             MessageBox.Show("高さの指定が不適切です。。", "エラー", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
             TextBox_OUterHeight.Text = OuterHeight.ToString
             Exit Sub
         End If
 
         ' Both limits are inclusive: 100 and 600 are accepted.
-        If neww > 600 Or neww < 100 Then
+        If newHeight > 600 Or newHeight < 100 Then
             MessageBox.Show("高さは、100～600ピクセルの範囲のみ許されます。修正して下さい", "エラー", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
 
-        Dim h As Integer
+        Dim newWidth As Integer
 
-        subx = TextBox_OuterWidth.Text
+        widthText = TextBox_OuterWidth.Text
 
-        If Not Integer.TryParse(subx, h) Then
+        If Not Integer.TryParse(widthText, newWidth) Then
             MessageBox.Show("幅の指定が不適切です。", "エラー", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
             TextBox_OuterWidth.Text = OuterWidth.ToString
             Exit Sub
         End If
 
-        If h > 600 Or h < 100 Then
+        If newWidth > 600 Or newWidth < 100 Then
             MessageBox.Show("幅は、100～600ピクセルの範囲のみ許されます。修正して下さい", "エラー", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -149,11 +149,11 @@ Partial Public Class MainForm
         Dim dx, dy As Integer
         ' The deltas are taken against the old size before it is overwritten. Example: a width
         ' going from 400 to 500 gives dx = 100 for ResizeBoxes.
-        dx = h - OuterWidth
-        dy = neww - OuterHeight
+        dx = newWidth - OuterWidth
+        dy = newHeight - OuterHeight
 
-        OuterWidth = h
-        OuterHeight = neww
+        OuterWidth = newWidth
+        OuterHeight = newHeight
 
         ScreenLayout.EnforceMinimumSize(AppState.CurrentFrameTag, OuterWidth, OuterHeight)
 
