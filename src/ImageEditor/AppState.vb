@@ -55,7 +55,7 @@ Public NotInheritable Class AppState
 
     ' 署名
     Public Shared signatureBackfill As Boolean
-    Public Shared switch1 As Boolean
+    Public Shared SignaturePressed As Boolean
     Public Shared siSetumei_popup As Boolean
     Public Shared CopyrightDragging As Boolean
 

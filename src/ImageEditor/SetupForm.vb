@@ -4,7 +4,7 @@ Imports System.Text    'エンコードの指定のため必要
 
 Namespace ImageEditor
 ''' <summary>
-''' Most handlers write My.Settings and the Form1 frame objects as soon as a value changes. Closing
+''' Most handlers write My.Settings and the MainForm frame objects as soon as a value changes. Closing
 ''' with Button2 therefore keeps those changes; only the checks in Button_setup_Click are skipped.
 ''' </summary>
 Public Class SetupForm
@@ -58,7 +58,7 @@ Public Class SetupForm
         Me.TextBox_F2width.Text = My.Settings.F2width.ToString()
         Me.TextBox_F3width.Text = My.Settings.F3width.ToString()
         Me.TextBox_F4width.Text = My.Settings.F4width.ToString()
-        ' The stored widths and colours are pushed into Form1's frames on open, so they match the
+        ' The stored widths and colours are pushed into MainForm's frames on open, so they match the
         ' settings before any edit.
         MainForm.Box1Layout.PenWidth = My.Settings.F1width
         MainForm.Box2Layout.PenWidth = My.Settings.F2width
@@ -230,7 +230,7 @@ Public Class SetupForm
         My.Settings.F4width = CInt(TextBox_F4width.Text)
 
         '------------------------------------標準出力ファイル設定---------------------------------
-        'ファイル名の確認　出来なければエラー、設定時Form1のファイル表示を変更する
+        'ファイル名の確認　出来なければエラー、設定時MainFormのファイル表示を変更する
         Dim provideName As String = Me.TextBox_defaultFilename.Text
 
         'ファイル名のチェック　禁止文字を使っていないか？
@@ -835,7 +835,7 @@ NEXT_CHECK:
                 39168, 39219}
         End With
 
-        ' Tag "01" to "04" selects which Form1 picture box and background setting change.
+        ' Tag "01" to "04" selects which MainForm picture box and background setting change.
         If dlg.ShowDialog() = DialogResult.OK Then
             sender.BackColor = dlg.Color
             'Form色の指定
@@ -994,7 +994,7 @@ NEXT_CHECK:
 
 
     ''' <summary>
-    ''' This writes the settings and the swatches only; Form1's picture boxes keep their current
+    ''' This writes the settings and the swatches only; MainForm's picture boxes keep their current
     ''' colours here.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
@@ -1205,7 +1205,7 @@ NEXT_CHECK:
         My.Settings.Licensefilepath = licenseFile
         My.Settings.Url = langStore
         My.Settings.Linecolor = lineColorStore
-        ' Save writes the reset at once. Values already copied into this form and Form1 are not
+        ' Save writes the reset at once. Values already copied into this form and MainForm are not
         ' refreshed here, hence the restart request.
         My.Settings.Save()
         MsgBox("設定は初期状態に戻されました." + vbNewLine +

@@ -1,6 +1,6 @@
 Namespace ImageEditor
 Public Class SignatureEditorForm
-    '同じプロジェクトのForm1に、このフォームで編集した値を連絡する。
+    '同じプロジェクトのMainFormに、このフォームで編集した値を連絡する。
 
     Public _signatureText As String
     Public _signatureFont As Font
@@ -280,14 +280,14 @@ Public Class SignatureEditorForm
     End Sub
 
     Private Sub PictureBox_sample_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_sample.MouseDown
-        AppState.switch1 = True
-        ' Stores the current cursor in Form1 before switching to MainForm.SignatureCursor for the drag.
+        AppState.SignaturePressed = True
+        ' Stores the current cursor in MainForm before switching to MainForm.SignatureCursor for the drag.
         MainForm.OriginalCursor = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = MainForm.SignatureCursor
     End Sub
 
     Private Sub PictureBox_sample_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_sample.MouseUp
-        If AppState.switch1 = True Then
+        If AppState.SignaturePressed = True Then
             ' e.X and e.Y are relative to PictureBox_sample. The picture box keeps the mouse
             ' captured from MouseDown, so MouseUp arrives here even when the button is released
             ' over MainForm.
@@ -299,7 +299,7 @@ Public Class SignatureEditorForm
             Dim Rectangle1 As New Rectangle(MainForm.Location.X + MainForm.PictureBox1.Location.X, MainForm.Location.Y + MainForm.PictureBox1.Location.Y, MainForm.OuterWidth, MainForm.OuterHeight)
 
             If Rectangle1.Contains(point1) Then
-                ' Makes the drop point relative to Form1's Location, the same origin as f1.ViewBox and
+                ' Makes the drop point relative to MainForm's Location, the same origin as f1.ViewBox and
                 ' PictureBox1 locations.
                 Dim point2 As New Point(point1.X - MainForm.Location.X, point1.Y - MainForm.Location.Y)
                 Dim f1 As AnnotationState
@@ -327,7 +327,7 @@ Public Class SignatureEditorForm
             End If
             ' Cleared whether or not the drop landed on a frame, so a later MouseUp without a
             ' MouseDown does nothing.
-            AppState.switch1 = False
+            AppState.SignaturePressed = False
         End If
 
     End Sub
