@@ -61,13 +61,13 @@ Public NotInheritable Class AppState
 
     ' サムネイルと出力先
     Public Shared SelectedPictureBox As PictureBox
-    Public Shared alt As String
+    Public Shared SelectedFilePath As String
     Public Shared OutputFolder As String
 
     ' マウスで動かす領域(枠の境界と外枠のつまみ)
     Public Shared NoRegion As HitRegion = New HitRegion(0, 0, 0, 0, 0, "")
     Public Shared checkarea As HitRegion = NoRegion
-    Public Shared tabEnstateD As Integer
+    Public Shared CurrentRegionId As Integer
     Public Shared DragReady As Boolean
     Public Shared mouseEnter As Boolean
     Public Shared Shape02, Shape03, Shape04, Shape05, Shape06, Shape07 As HitRegion

@@ -5,7 +5,7 @@ Public Class ImageViewerForm
     Friend Sub ImageViewerForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim ls_filename As String
-        ls_filename = AppState.alt
+        ls_filename = AppState.SelectedFilePath
         ' Setting this text raises TextChanged, which also sets the picture box.
         Me.TextBox_filename.Text = ls_filename
         Me.Label_Filename.Text = Path.GetFileName(ls_filename)
@@ -63,7 +63,7 @@ Public Class ImageViewerForm
     '次へ処理
     Private Sub Button_Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Next.Click
         Dim ls_filename As String
-        ls_filename = AppState.alt
+        ls_filename = AppState.SelectedFilePath
         Dim m As Integer
         m = ls_filename.LastIndexOf(".jpg")
 
@@ -115,7 +115,7 @@ Public Class ImageViewerForm
 
             ' The next and previous buttons read the current path from here, so it is only moved
             ' on after the image was set without error.
-            AppState.alt = ls_filename
+            AppState.SelectedFilePath = ls_filename
 
             Me.Label_Filename.Text = Path.GetFileName(ls_filename)
             Me.TextBox_filename.Text = ls_filename
@@ -127,7 +127,7 @@ Public Class ImageViewerForm
     '前へ処理
     Private Sub Button_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Back.Click
         Dim ls_filename As String
-        ls_filename = AppState.alt
+        ls_filename = AppState.SelectedFilePath
         Dim m As Integer
         m = ls_filename.LastIndexOf(".jpg")
 
@@ -173,12 +173,12 @@ Public Class ImageViewerForm
                 Me.Label_Height.Text = 0
             End If
 
-            AppState.alt = ls_filename
+            AppState.SelectedFilePath = ls_filename
 
             Me.Label_Filename.Text = Path.GetFileName(ls_filename)
             Me.TextBox_filename.Text = ls_filename
 
-            AppState.alt = ls_filename
+            AppState.SelectedFilePath = ls_filename
 
         End If
     End Sub

@@ -556,7 +556,7 @@ Partial Public Class MainForm
         ' An unlisted CursorName leaves the current cursor unchanged.
         If HitRegion.Differs(target, AppState.NoRegion) Then
             AppState.checkarea = target
-            AppState.tabEnstateD = target.Id
+            AppState.CurrentRegionId = target.Id
             OriginalCursor = Cursor.Current
             Select Case target.CursorName 'カーソルの種類
                 Case "SizeWE"
@@ -684,10 +684,10 @@ Partial Public Class MainForm
             '枠の境界・外枠のつまみを、離した位置まで動かす
             Dim dx As Integer = e.X - AppState.ClickPoint.X
             Dim dy As Integer = e.Y - AppState.ClickPoint.Y
-            If AppState.tabEnstateD <= 4 Then
+            If AppState.CurrentRegionId <= 4 Then
                 ' The outer grips change the output size the way the size button does.
-                TextBox_OuterWidth.Text = OuterWidth + If(AppState.tabEnstateD = 4, 0, dx)
-                TextBox_OUterHeight.Text = OuterHeight + If(AppState.tabEnstateD = 3, 0, dy)
+                TextBox_OuterWidth.Text = OuterWidth + If(AppState.CurrentRegionId = 4, 0, dx)
+                TextBox_OUterHeight.Text = OuterHeight + If(AppState.CurrentRegionId = 3, 0, dy)
                 ApplyFormSize(sender, e)
             Else
                 ResizeBoxes(dx, dy)

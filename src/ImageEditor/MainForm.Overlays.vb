@@ -373,12 +373,12 @@ Partial Public Class MainForm
         ' An already visible ImageViewerForm is updated as on opening (name, picture, size,
         ' buttons) and focused rather than shown again.
         If My.Forms.ImageViewerForm.Visible = True Then
-            AppState.alt = str1
+            AppState.SelectedFilePath = str1
             My.Forms.ImageViewerForm.ImageViewerForm_Load(sender, e)
             My.Forms.ImageViewerForm.Refresh()
             My.Forms.ImageViewerForm.Focus()
         Else
-            AppState.alt = str1
+            AppState.SelectedFilePath = str1
             My.Forms.ImageViewerForm.Show()
         End If
 

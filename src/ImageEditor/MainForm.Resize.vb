@@ -27,7 +27,7 @@ Partial Public Class MainForm
         '                               so if I drag Picture box size, I should compute  value that common width to get  all picturebox size. 
         Select Case AppState.CurrentFrameTag
             Case "01"
-                ' With a single pane, the pane fills the whole outer area and tabEnstateD is not
+                ' With a single pane, the pane fills the whole outer area and CurrentRegionId is not
                 ' consulted.
                 PictureBox1.Width = OuterWidth
                 PictureBox1.Height = OuterHeight
@@ -37,7 +37,7 @@ Partial Public Class MainForm
                 ' This is the side-by-side layout. Any state other than the divider drag (5)
                 ' refits to the outer area. Pane 2 takes the leftover width: outer 1000 with pane
                 ' 1 at 600 gives pane 2 400.
-                If AppState.tabEnstateD <> 5 Then
+                If AppState.CurrentRegionId <> 5 Then
                     PictureBox1.Height = OuterHeight
                     PictureBox2.Height = OuterHeight
                     PictureBox2.Width = OuterWidth - PictureBox1.Width
@@ -58,7 +58,7 @@ Partial Public Class MainForm
                 FitImageToView(Box2Layout, False)
             Case "03"
                 ' This is the stacked layout. Pane 2 is never given less than 30 pixels of height.
-                If AppState.tabEnstateD <> 6 Then
+                If AppState.CurrentRegionId <> 6 Then
                     PictureBox1.Width = OuterWidth
                     PictureBox2.Width = OuterWidth
                     If OuterHeight - PictureBox1.Height < 30 Then
@@ -90,7 +90,7 @@ Partial Public Class MainForm
                 ' Pane 1 spans the full width on top, and panes 2 and 3 share the row below it.
                 ' For any state not listed here, sizes are unchanged and every scale factor below
                 ' is 1.
-                Select Case AppState.tabEnstateD
+                Select Case AppState.CurrentRegionId
                     Case 2, 3, 4
                         PictureBox1.Width = OuterWidth
                         PictureBox3.Width = OuterWidth - PictureBox2.Width
@@ -125,7 +125,7 @@ Partial Public Class MainForm
                 FitImageToView(Box2Layout, False)
                 FitImageToView(Box3Layout, False)
             Case "05"
-                Select Case AppState.tabEnstateD
+                Select Case AppState.CurrentRegionId
                     Case 2, 3, 4
                         ' Panes 1 and 2 share the top row, and pane 3 spans the full width below
                         ' them.
@@ -160,7 +160,7 @@ Partial Public Class MainForm
                 ' This is a 2x2 grid whose columns split independently. Pane 3's height follows
                 ' pane 1 and pane 4's height follows pane 2, so the left and right horizontal
                 ' dividers need not line up.
-                Select Case AppState.tabEnstateD
+                Select Case AppState.CurrentRegionId
                     Case 2, 3, 4
                         PictureBox2.Width = OuterWidth - PictureBox1.Width
                         PictureBox4.Width = OuterWidth - PictureBox3.Width
@@ -210,7 +210,7 @@ Partial Public Class MainForm
             Case "07"
                 ' This uses the same independent-column grid as "06", but here pane 2's corner is
                 ' the one dragged in both axes.
-                Select Case AppState.tabEnstateD
+                Select Case AppState.CurrentRegionId
                     Case 2, 3, 4
                         PictureBox4.Width = OuterWidth - PictureBox3.Width
                         PictureBox2.Width = OuterWidth - PictureBox1.Width
@@ -255,7 +255,7 @@ Partial Public Class MainForm
             Case "08"
                 ' The two rows share one horizontal divider, but each row has its own vertical
                 ' divider.
-                Select Case AppState.tabEnstateD
+                Select Case AppState.CurrentRegionId
                     Case 2, 3, 4
                         PictureBox2.Width = OuterWidth - PictureBox1.Width
                         PictureBox4.Width = OuterWidth - PictureBox3.Width
@@ -303,7 +303,7 @@ Partial Public Class MainForm
             Case "09"
                 ' The two columns share one vertical divider, and each column has its own
                 ' horizontal divider. Pane 4's width follows pane 1 for that reason.
-                Select Case AppState.tabEnstateD
+                Select Case AppState.CurrentRegionId
                     Case 2, 3, 4
                         PictureBox2.Width = OuterWidth - PictureBox1.Width
                         PictureBox4.Width = OuterWidth - PictureBox1.Width

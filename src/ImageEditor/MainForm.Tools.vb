@@ -172,7 +172,7 @@ Partial Public Class MainForm
         EastZone.Width = 25
         BottomEdgeRegion.Top = OuterHeight - 25
         BottomEdgeRegion.Height = 25
-        AppState.tabEnstateD = CornerGrip.Id
+        AppState.CurrentRegionId = CornerGrip.Id
 
         ResizeBoxes(dx, dy)
         PictureBox1.Invalidate()
