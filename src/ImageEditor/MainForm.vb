@@ -5,10 +5,6 @@ Partial Public Class MainForm
 
     'Windows フォーム デザイナーで必要です。
     Private _components As System.ComponentModel.IContainer
-    ''' <summary>
-    ''' WithEvents lets handlers attach through Handles clauses. Assigning another control to one of
-    ''' these fields moves those handlers to the new control.
-    ''' </summary>
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
@@ -169,10 +165,6 @@ Partial Public Class MainForm
     Private _activePictureBox As PictureBox
     Private TickCounter As Integer = 0
 
-    ''' <summary>
-    ''' Field initializers run before InitializeComponent, so no designer control exists yet while
-    ''' they run. An initializer that touches a control gets Nothing.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -187,7 +179,6 @@ Partial Public Class MainForm
                 _components.Dispose()
             End If
         Finally
-            ' Finally makes the base Dispose run even when disposing _components throws.
             MyBase.Dispose(disposing)
         End Try
     End Sub
