@@ -686,8 +686,8 @@ Partial Public Class MainForm
             Dim dy As Integer = e.Y - AppState.ClickPoint.Y
             If AppState.CurrentRegionId <= 4 Then
                 ' The outer grips change the output size the way the size button does.
-                TextBox_OuterWidth.Text = OuterWidth + If(AppState.CurrentRegionId = 4, 0, dx)
-                TextBox_OUterHeight.Text = OuterHeight + If(AppState.CurrentRegionId = 3, 0, dy)
+                TextBox_OuterWidth.Text = OuterWidth + If(AppState.CurrentRegionId = BottomEdgeRegion.Id, 0, dx)
+                TextBox_OUterHeight.Text = OuterHeight + If(AppState.CurrentRegionId = EastZone.Id, 0, dy)
                 ApplyFormSize(sender, e)
             Else
                 ResizeBoxes(dx, dy)
